@@ -1,0 +1,57 @@
+Partial Class frmBrushes
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tcBrushes As System.Windows.Forms.TabControl
+    Friend WithEvents tpSolidBrush As System.Windows.Forms.TabPage
+    Friend WithEvents tpHatchBrush As System.Windows.Forms.TabPage
+    Friend WithEvents tpLinearGradientBrush As System.Windows.Forms.TabPage
+    Friend WithEvents tpPathGradientBrush As System.Windows.Forms.TabPage
+    Friend WithEvents tpUserDefinedBrush As System.Windows.Forms.TabPage
+    Friend WithEvents tpNoBrush As System.Windows.Forms.TabPage
+    Friend WithEvents btnSolidBrushApply As System.Windows.Forms.Button
+    Friend WithEvents btnSolidBrushCancel As System.Windows.Forms.Button
+    Friend WithEvents btnColorDialog As System.Windows.Forms.Button
+    Friend WithEvents gbSolidBrushGray As System.Windows.Forms.GroupBox
+    Friend WithEvents lblSolidBrushGray As System.Windows.Forms.Label
+    Friend WithEvents tbSolidBrushGray As System.Windows.Forms.TrackBar
+    Friend WithEvents gbSolidBrushColor As System.Windows.Forms.GroupBox
+    Friend WithEvents lblSolidBrushGreen As System.Windows.Forms.Label
+    Friend WithEvents tbSolidBrushAlpha As System.Windows.Forms.TrackBar
+    Friend WithEvents lblSolidBrushAlpha As System.Windows.Forms.Label
+    Friend WithEvents tbSolidBrushRed As System.Windows.Forms.TrackBar
+    Friend WithEvents lblSolidBrushRed As System.Windows.Forms.Label
+    Friend WithEvents lblSolidBrushBlue As System.Windows.Forms.Label
+    Friend WithEvents tbSolidBrushGreen As System.Windows.Forms.TrackBar
+    Friend WithEvents tbSolidBrushBlue As System.Windows.Forms.TrackBar
+    Friend WithEvents pbPreviewSolidBrush As System.Windows.Forms.PictureBox
+    Friend WithEvents lblSolidBrush As System.Windows.Forms.Label
+    Friend WithEvents btnHatchBrushApply As System.Windows.Forms.Button
+    Friend WithEvents btnHatchBrushCancel As System.Windows.Forms.Button
+    Friend WithEvents gbPattern As System.Windows.Forms.GroupBox
+    Friend WithEvents tbHatchBrushPattern As System.Windows.Forms.TrackBar
+    Friend WithEvents pbPreviewHatchBrush As System.Windows.Forms.PictureBox
+    Friend WithEvents gbHatchBrushColor As System.Windows.Forms.GroupBox
+    Friend WithEvents lblHatchBrushBlue As System.Windows.Forms.Label
+    Friend WithEvents lblHatchBrushAlpha As System.Windows.Forms.Label
+    Friend WithEvents tbHatchBrushBlue As System.Windows.Forms.TrackBar
+    Friend WithEvents rbHatchBrushColorBackGround As System.Windows.Forms.RadioButton
+    Friend WithEvents lblHatchBrushGreen As System.Windows.Forms.Label
+    Friend WithEvents tbHatchBrushAlpha As System.Windows.Forms.TrackBar
+    Friend WithEvents tbHatchBrushGreen As System.Windows.Forms.TrackBar
+    Friend WithEvents rbHatchBrushColorLines As System.Windows.Forms.RadioButton
+    Friend WithEvents tbHatchBrushRed As System.Windows.Forms.TrackBar
+    Friend WithEvents lblHatchBrushRed As System.Windows.Forms.Label
+    Friend WithEvents lblHatchBrush As System.Windows.Forms.Label
+    Friend WithEvents btnLinearGradientBrushApply As System.Windows.Forms.Button
+    Friend WithEvents btnLinearGradientBrushCancel As System.Windows.Forms.Button
+    Friend WithEvents gbLinearGradientBrushRepeat As System.Windows.Forms.GroupBox
+    Friend WithEvents lblLinearGradientBrushRepeat As System.Windows.Forms.Label
+    Friend WithEvents tbLinearGradientBrushRepeat As System.Windows.Forms.TrackBar
+    Friend WithEvents gbLinearGradientBrushDirectionColors As System.Windows.Forms.GroupBox
+    Friend WithEvents gbLinearGradientBrushColors As System.Windows.Forms.GroupBox
+    Friend WithEvents lblLinearGradientBrushAlpha As System.Windows.Forms.Label
+    Friend WithEvents rbLinearGradientBrushStart As System.Windows.Forms.RadioButton
+    Friend WithEvents rbLinearGradientBrushEnd As System.Windows.Forms.RadioButton
+    Friend WithEvents tbLinearGradientBrushAlpha As System.Windows.Forms.TrackBar
+    Friend WithEvents lblLinearGradientBrushRed As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,49 @@
+Partial Class frmBrushes
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblLinearGradientBrushBlue As System.Windows.Forms.Label
+    Friend WithEvents tbLinearGradientBrushGreen As System.Windows.Forms.TrackBar
+    Friend WithEvents tbLinearGradientBrushRed As System.Windows.Forms.TrackBar
+    Friend WithEvents tbLinearGradientBrushBlue As System.Windows.Forms.TrackBar
+    Friend WithEvents lblLinearGradientBrushGreen As System.Windows.Forms.Label
+    Friend WithEvents gbLinearGradientBrushDirection As System.Windows.Forms.GroupBox
+    Friend WithEvents rbLinearGradientBrushDiagonal As System.Windows.Forms.RadioButton
+    Friend WithEvents rbLinearGradientBrushHorizontal As System.Windows.Forms.RadioButton
+    Friend WithEvents rbLinearGradientBrushVertical As System.Windows.Forms.RadioButton
+    Friend WithEvents pbLinearGradientBrushPreview As System.Windows.Forms.PictureBox
+    Friend WithEvents lblLinearGradientBrush As System.Windows.Forms.Label
+    Friend WithEvents btnPathGradientBrushApply As System.Windows.Forms.Button
+    Friend WithEvents btnPathGradientBrushCancel As System.Windows.Forms.Button
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblPathGradientBrushTile As System.Windows.Forms.Label
+    Friend WithEvents tbPathGradientBrushTile As System.Windows.Forms.TrackBar
+    Friend WithEvents gbColor As System.Windows.Forms.GroupBox
+    Friend WithEvents lblPathGradientBrushAlpha As System.Windows.Forms.Label
+    Friend WithEvents rbPathGradientBrushBottom As System.Windows.Forms.RadioButton
+    Friend WithEvents tbPathGradientBrushAlpha As System.Windows.Forms.TrackBar
+    Friend WithEvents rbPathGradientBrushRight As System.Windows.Forms.RadioButton
+    Friend WithEvents lblPathGradientBrushBlue As System.Windows.Forms.Label
+    Friend WithEvents rbPathGradientBrushTop As System.Windows.Forms.RadioButton
+    Friend WithEvents tbPathGradientBrushBlue As System.Windows.Forms.TrackBar
+    Friend WithEvents rbPathGradientBrushLeft As System.Windows.Forms.RadioButton
+    Friend WithEvents lblPathGradientBrushGreen As System.Windows.Forms.Label
+    Friend WithEvents rbPathGradientBrushCenter As System.Windows.Forms.RadioButton
+    Friend WithEvents tbPathGradientBrushGreen As System.Windows.Forms.TrackBar
+    Friend WithEvents tbPathGradientBrushRed As System.Windows.Forms.TrackBar
+    Friend WithEvents lblPathGradientBrushRed As System.Windows.Forms.Label
+    Friend WithEvents pbPathGradientBrushPreview As System.Windows.Forms.PictureBox
+    Friend WithEvents lblPathGradientBrush As System.Windows.Forms.Label
+    Friend WithEvents btnUserDefinedBrushCancel As System.Windows.Forms.Button
+    Friend WithEvents btnUserDefinedBrushApply As System.Windows.Forms.Button
+    Friend WithEvents pbPapyrus As System.Windows.Forms.PictureBox
+    Friend WithEvents lblPreviewGlyph As System.Windows.Forms.Label
+    Friend WithEvents pbUserDefinedBrushPreview As System.Windows.Forms.PictureBox
+    Friend WithEvents btnNewImage As System.Windows.Forms.Button
+    Friend WithEvents pnlUserdefined As System.Windows.Forms.Panel
+    Friend WithEvents pbUserDefined As System.Windows.Forms.PictureBox
+    Friend WithEvents vscUserDefined As System.Windows.Forms.VScrollBar
+    Friend WithEvents lblUserDefined As System.Windows.Forms.Label
+    Friend WithEvents btnNoFilling As System.Windows.Forms.Button
+    Friend WithEvents ofd As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents cd As System.Windows.Forms.ColorDialog
+End Class

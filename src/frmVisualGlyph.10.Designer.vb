@@ -1,0 +1,53 @@
+Partial Class frmVisualGlyph
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnShapeFilling As System.Windows.Forms.Button
+    Friend WithEvents gbPattern As System.Windows.Forms.GroupBox
+    Friend WithEvents btnShapePatternNone As System.Windows.Forms.Button
+    Friend WithEvents gbShapeFrame As System.Windows.Forms.GroupBox
+    Friend WithEvents cd As System.Windows.Forms.ColorDialog
+    Friend WithEvents tpRubric As System.Windows.Forms.TabPage
+    Friend WithEvents tbRubricGray As System.Windows.Forms.TrackBar
+    Friend WithEvents btnDetroyed3 As System.Windows.Forms.Button
+    Friend WithEvents btnDetroyed23 As System.Windows.Forms.Button
+    Friend WithEvents btnDetroyed21 As System.Windows.Forms.Button
+    Friend WithEvents btnDetroyed19 As System.Windows.Forms.Button
+    Friend WithEvents btnResetRubric As System.Windows.Forms.Button
+    Friend WithEvents btnRubric34 As System.Windows.Forms.Button
+    Friend WithEvents btnRubric9 As System.Windows.Forms.Button
+    Friend WithEvents btnRubric8 As System.Windows.Forms.Button
+    Friend WithEvents btnRubric7 As System.Windows.Forms.Button
+    Friend WithEvents gbRubricGray As System.Windows.Forms.GroupBox
+    Friend WithEvents btnRubricGray As System.Windows.Forms.Button
+    Friend WithEvents gbRubricPattern As System.Windows.Forms.GroupBox
+    Friend WithEvents gbPosition As System.Windows.Forms.GroupBox
+    Friend WithEvents btnBackground As System.Windows.Forms.Button
+    Friend WithEvents btnForeground As System.Windows.Forms.Button
+    Friend WithEvents btnShapesTriangle As System.Windows.Forms.Button
+    Friend WithEvents btnShapesRhombus As System.Windows.Forms.Button
+    Friend WithEvents btnShapesTrapeze As System.Windows.Forms.Button
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnCartouchePatternNone As System.Windows.Forms.Button
+    Friend WithEvents btnCartoucheFilling As System.Windows.Forms.Button
+    Friend WithEvents gbTableFrame As System.Windows.Forms.GroupBox
+    Friend WithEvents btnShapeTable As System.Windows.Forms.Button
+    Friend WithEvents lblTableCols As System.Windows.Forms.Label
+    Friend WithEvents lblTableRows As System.Windows.Forms.Label
+    Friend WithEvents nudTableCols As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudTableRows As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblGlyphEditorPreView As System.Windows.Forms.Label
+    Friend WithEvents btnShapeTableHorizontal As System.Windows.Forms.Button
+    Friend WithEvents btnShapeTableVertical As System.Windows.Forms.Button
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnGuidelinesTableHorizontal As System.Windows.Forms.Button
+    Friend WithEvents btnGuidelinesTableVertical As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents nudGuidesTableCols As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudGuidesTableRows As System.Windows.Forms.NumericUpDown
+    Friend WithEvents btnGuidelinesTable As System.Windows.Forms.Button
+    Friend WithEvents btnLinesBeziers As System.Windows.Forms.Button
+    Friend WithEvents btnShapesRightAngledTriangle As System.Windows.Forms.Button
+    Friend WithEvents lblPreViewPagecount As System.Windows.Forms.Label
+    Friend WithEvents pbPreViewPagecount As System.Windows.Forms.PictureBox
+End Class

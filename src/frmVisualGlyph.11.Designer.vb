@@ -1,0 +1,54 @@
+Partial Class frmVisualGlyph
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents nudPagecountInitialPagenumber As System.Windows.Forms.NumericUpDown
+    Friend WithEvents btnShapesClosedBeziers As System.Windows.Forms.Button
+    Friend WithEvents cbSubFonts As System.Windows.Forms.ComboBox
+    Friend WithEvents btnSelectedRubric As System.Windows.Forms.Button
+    Friend WithEvents btnSelectDestroyed As System.Windows.Forms.Button
+    Friend WithEvents gbDestroyedBlackPattern As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnCartoucheBorder As System.Windows.Forms.Button
+    Friend WithEvents btnCartoucheNoEnd As System.Windows.Forms.Button
+    Friend WithEvents cmsEditObjects As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuObjects01 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObjects02 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObjects03 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObjects04 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObjects05 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObjects06 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsEditGlyphs As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuGlyphsDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGlyphsFontSize As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGlyphsColor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGlyphsMirror As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGlyphsRotate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGlyphsChangeGlyphValue As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObjects07 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnNotes As System.Windows.Forms.Button
+    Friend WithEvents lblPageCounterInitialPN3 As System.Windows.Forms.Label
+    Friend WithEvents btnPageCounterDown As System.Windows.Forms.Button
+    Friend WithEvents btnPageCounterUp As System.Windows.Forms.Button
+    Friend WithEvents gbUpDown As System.Windows.Forms.GroupBox
+    Friend WithEvents cmsText As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuTextDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTextEdit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ppd As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents btnPrintPreview As System.Windows.Forms.Button
+    Friend WithEvents tbText As System.Windows.Forms.TabPage
+    Friend WithEvents tcVaria As System.Windows.Forms.TabControl
+    Friend WithEvents tpWordArt As System.Windows.Forms.TabPage
+    Friend WithEvents tpText As System.Windows.Forms.TabPage
+    Friend WithEvents lblGradientTextPreview As System.Windows.Forms.Label
+    Friend WithEvents pbGradientText As System.Windows.Forms.PictureBox
+    Friend WithEvents gbWordArt As System.Windows.Forms.GroupBox
+    Friend WithEvents btnTextEffectsDraw As System.Windows.Forms.Button
+    Friend WithEvents btnTextEffectsReset As System.Windows.Forms.Button
+    Friend WithEvents btnTextEffects As System.Windows.Forms.Button
+    Friend WithEvents lblChartPreviewTitle As System.Windows.Forms.Label
+    Friend WithEvents pbChart As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnChartDraw As System.Windows.Forms.Button
+    Friend WithEvents btnChartReset As System.Windows.Forms.Button
+    Friend WithEvents btnCreateChart As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmVisualGlyph
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtTextEffect As System.Windows.Forms.TextBox
+    Friend WithEvents tcGlyphs As System.Windows.Forms.TabControl
+    Friend WithEvents tpNew As System.Windows.Forms.TabPage
+    Friend WithEvents tpEdit As System.Windows.Forms.TabPage
+    Friend WithEvents gbEditFontSize As System.Windows.Forms.GroupBox
+    Friend WithEvents gbEditRotationAngle As System.Windows.Forms.GroupBox
+    Friend WithEvents btnEditRotate0 As System.Windows.Forms.Button
+    Friend WithEvents tbEditRotationAngle As System.Windows.Forms.TrackBar
+    Friend WithEvents btnEditRotate90 As System.Windows.Forms.Button
+    Friend WithEvents btnEditRotate180 As System.Windows.Forms.Button
+    Friend WithEvents btnEditRotate270 As System.Windows.Forms.Button
+    Friend WithEvents gbEditGlyph As System.Windows.Forms.GroupBox
+    Friend WithEvents btnEdtHieroGlyphs As System.Windows.Forms.Button
+    Friend WithEvents tbEditGlyph As System.Windows.Forms.TextBox
+    Friend WithEvents btnSelectDestroyedRed As System.Windows.Forms.Button
+    Friend WithEvents gbDestroyedRedPattern As System.Windows.Forms.GroupBox
+    Friend WithEvents btnDetroyed3Red As System.Windows.Forms.Button
+    Friend WithEvents btnDetroyed23Red As System.Windows.Forms.Button
+    Friend WithEvents btnDetroyed19Red As System.Windows.Forms.Button
+    Friend WithEvents btnDetroyed21Red As System.Windows.Forms.Button
+    Friend WithEvents btnResetDestroyedRed As System.Windows.Forms.Button
+    Friend WithEvents btnLinesBezier As System.Windows.Forms.Button
+    Public WithEvents btnLinesLines As System.Windows.Forms.Button
+    Friend WithEvents btnZoom100 As System.Windows.Forms.Button
+    Friend WithEvents gbSelectRubric As System.Windows.Forms.GroupBox
+    Friend WithEvents btnDirectHelp As System.Windows.Forms.Button
+    Friend WithEvents gbLineFrame As System.Windows.Forms.GroupBox
+    Friend WithEvents cmsEditDragPoint As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuDragPoint1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDragPoint2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblTextEffect As System.Windows.Forms.Label
+    Friend WithEvents btnClipToBoardWordClip As System.Windows.Forms.Button
+    Friend WithEvents grbClipboardInternal As System.Windows.Forms.GroupBox
+    Friend WithEvents gbTransparency As System.Windows.Forms.GroupBox
+    Friend WithEvents rbTransparenscyNo As System.Windows.Forms.RadioButton
+    Friend WithEvents rbTransparenscyYes As System.Windows.Forms.RadioButton
+    Friend WithEvents btnLoadBitmap As System.Windows.Forms.Button
+    Friend WithEvents btnImageSelect As System.Windows.Forms.Button
+    Friend WithEvents lblImagePreviewTitle As System.Windows.Forms.Label
+    Friend WithEvents gbéLines As System.Windows.Forms.GroupBox
+    Friend WithEvents btnEditBitmapGlyph As System.Windows.Forms.Button
+    Friend WithEvents tpFormattedText As System.Windows.Forms.TabPage
+    Friend WithEvents lblFormattedTextPreview As System.Windows.Forms.Label
+    Friend WithEvents pbFormattedText As System.Windows.Forms.PictureBox
+    Friend WithEvents gbFormattedText As System.Windows.Forms.GroupBox
+    Friend WithEvents btnFormattedTextDraw As System.Windows.Forms.Button
+    Friend WithEvents btnFormattedTextReset As System.Windows.Forms.Button
+    Friend WithEvents btnFormattedTextCreate As System.Windows.Forms.Button
+    Friend WithEvents mnuTextProperties As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsFormattedText As System.Windows.Forms.ContextMenuStrip
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmVisualGlyph
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuFormattedTextDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFormattedTextEdit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents nudFontSize As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudEditFontSize As System.Windows.Forms.NumericUpDown
+    Friend WithEvents tpOthers As System.Windows.Forms.TabControl
+    Friend WithEvents tpChart As System.Windows.Forms.TabPage
+    Friend WithEvents tpHex2Dec As System.Windows.Forms.TabPage
+    Friend WithEvents tbDec As System.Windows.Forms.TextBox
+    Friend WithEvents lbDecimal As System.Windows.Forms.Label
+    Friend WithEvents lbHex As System.Windows.Forms.Label
+    Friend WithEvents tbHex As System.Windows.Forms.TextBox
+    Friend WithEvents btnLoadLastFile As System.Windows.Forms.Button
+    Friend WithEvents gbSimpleShapes As System.Windows.Forms.GroupBox
+    Friend WithEvents gbShapes As System.Windows.Forms.GroupBox
+    Friend WithEvents grbTextColor As System.Windows.Forms.GroupBox
+    Friend WithEvents btnTextRed As System.Windows.Forms.Button
+    Friend WithEvents btnTextSelectUserColor As System.Windows.Forms.Button
+    Friend WithEvents btnTextColorSelected As System.Windows.Forms.Button
+    Friend WithEvents btnTextBlack As System.Windows.Forms.Button
+    Friend WithEvents gbNotes As System.Windows.Forms.GroupBox
+    Friend WithEvents gbHelp As System.Windows.Forms.GroupBox
+    Friend WithEvents grbDesign As System.Windows.Forms.GroupBox
+    Friend WithEvents rbDesignFilled As System.Windows.Forms.RadioButton
+    Friend WithEvents rbDesignOutline As System.Windows.Forms.RadioButton
+    Friend WithEvents rbDesignStandard As System.Windows.Forms.RadioButton
+    Friend WithEvents grbEditStyle As System.Windows.Forms.GroupBox
+    Friend WithEvents rbEditDesignFilled As System.Windows.Forms.RadioButton
+    Friend WithEvents rbEditDesignOutline As System.Windows.Forms.RadioButton
+    Friend WithEvents mnuGlyphsChangeDesign As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tpGlyphEditorVector As System.Windows.Forms.TabPage
+    Friend WithEvents btnEditFilledGlyph As System.Windows.Forms.Button
+    Friend WithEvents grbVectorGlyphColor As System.Windows.Forms.GroupBox
+    Friend WithEvents btnVectorGlyphColorBlack As System.Windows.Forms.Button
+    Friend WithEvents btnVectorGlyphSelectColor As System.Windows.Forms.Button
+    Friend WithEvents btnVectorGlyphAnyColor As System.Windows.Forms.Button
+    Friend WithEvents btnVectorGlyphColorRed As System.Windows.Forms.Button
+    Friend WithEvents grbVectorGlyphLineWidth As System.Windows.Forms.GroupBox
+    Friend WithEvents grbVectorGlyphTitle As System.Windows.Forms.Label
+    Friend WithEvents picVectorGlyphPreView As System.Windows.Forms.PictureBox
+    Friend WithEvents grbBmpAction As System.Windows.Forms.GroupBox
+    Friend WithEvents grbVectorGlyphAction As System.Windows.Forms.GroupBox
+    Friend WithEvents btnVectorGlyphEdit As System.Windows.Forms.Button
+    Friend WithEvents btnVectorGlyphLoad As System.Windows.Forms.Button
+    Friend WithEvents btnVectorGlyphNew As System.Windows.Forms.Button
+    Friend WithEvents btnVectorGlyphDrawGlyph As System.Windows.Forms.Button
+    Friend WithEvents grbVectorGlyphStyle As System.Windows.Forms.GroupBox
+    Friend WithEvents tbVectorGlyphLineWidth As System.Windows.Forms.TrackBar
+    Friend WithEvents grbVectorGlyphProperties As System.Windows.Forms.GroupBox
+    Friend WithEvents txtVectorGlyphFileName As System.Windows.Forms.TextBox
+    Friend WithEvents lblVectorGlyphFileName As System.Windows.Forms.Label
+    Friend WithEvents gbLinesComplex As System.Windows.Forms.GroupBox
+    Friend WithEvents gbLinesSLSimple As System.Windows.Forms.GroupBox
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmVisualGlyph
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblRGB As System.Windows.Forms.Label
+    Friend WithEvents tbCurrentPage As System.Windows.Forms.TextBox
+    Friend WithEvents lblPageCounter As System.Windows.Forms.Label
+    Friend WithEvents lblObjectXY As System.Windows.Forms.Label
+    Friend WithEvents lblObjectSize As System.Windows.Forms.Label
+    Friend WithEvents lblInputHieroGlyph As System.Windows.Forms.Label
+    Friend WithEvents btnNextPage As System.Windows.Forms.Button
+    Friend WithEvents tbInputGlyphFoot As System.Windows.Forms.TextBox
+    Friend WithEvents tpShapes As System.Windows.Forms.TabPage
+    Friend WithEvents grpComplexShapes As System.Windows.Forms.GroupBox
+    Friend WithEvents btnShapesClosedCurve As System.Windows.Forms.Button
+    Friend WithEvents ToolTips As System.Windows.Forms.ToolTip
+    Friend WithEvents btnShapesPolygon As System.Windows.Forms.Button
+    Friend WithEvents btnShapesPie As System.Windows.Forms.Button
+    Friend WithEvents btnResetShapes As System.Windows.Forms.Button
+    Friend WithEvents btnShapesCircle As System.Windows.Forms.Button
+    Friend WithEvents btnShapesEllipse As System.Windows.Forms.Button
+    Friend WithEvents btnShapesStar As System.Windows.Forms.Button
+    Friend WithEvents btnShapesRectangle As System.Windows.Forms.Button
+    Friend WithEvents btnClipBoardBitmap As System.Windows.Forms.Button
+    Friend WithEvents pnlBottom As System.Windows.Forms.Panel
+    Friend WithEvents btnLastPage As System.Windows.Forms.Button
+    Friend WithEvents btnFirst As System.Windows.Forms.Button
+    Friend WithEvents btnPrevious As System.Windows.Forms.Button
+    Friend WithEvents btnNewGlyph As System.Windows.Forms.Button
+    Friend WithEvents btnZoomIn As System.Windows.Forms.Button
+    Friend WithEvents btnZoomOut As System.Windows.Forms.Button
+    Friend WithEvents btnRedo As System.Windows.Forms.Button
+    Friend WithEvents btnClipBoardToWord As System.Windows.Forms.Button
+    Friend WithEvents btnPageCount As System.Windows.Forms.Button
+    Friend WithEvents btnResetPageCounter As System.Windows.Forms.Button
+    Friend WithEvents btnResetDrawGlyph As System.Windows.Forms.Button
+    Friend WithEvents tpPageCount As System.Windows.Forms.TabPage
+    Friend WithEvents lblPageCounterInitialPN2 As System.Windows.Forms.Label
+    Friend WithEvents lblPageCounterInitialPN1 As System.Windows.Forms.Label
+    Friend WithEvents tbPagecountFormatLeft As System.Windows.Forms.TextBox
+    Friend WithEvents tbPagecountFormatRight As System.Windows.Forms.TextBox
+    Friend WithEvents lblPageCounterForamt1 As System.Windows.Forms.Label
+    Friend WithEvents lblPageCounterFormat As System.Windows.Forms.Label
+    Friend WithEvents lblPageCounterAlignment As System.Windows.Forms.Label
+    Friend WithEvents cbPagecountAlignment As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents cbPagecountFontStyle As System.Windows.Forms.ComboBox
+    Friend WithEvents lblPageCounterFontSize As System.Windows.Forms.Label
+    Friend WithEvents cbPagecountFontSize As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents cbPagecountFont As System.Windows.Forms.ComboBox
+    Friend WithEvents btnDrawImage As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmVisualGlyph
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tbRotationAngle As System.Windows.Forms.TrackBar
+    Friend WithEvents btnMirrorFalse As System.Windows.Forms.Button
+    Friend WithEvents btnMirrorTrue As System.Windows.Forms.Button
+    Friend WithEvents grbFontSize As System.Windows.Forms.GroupBox
+    Friend WithEvents tbGlyphs As System.Windows.Forms.TabPage
+    Friend WithEvents gbMirror As System.Windows.Forms.GroupBox
+    Friend WithEvents tpDestroyed As System.Windows.Forms.TabPage
+    Friend WithEvents tbObjects As System.Windows.Forms.TabPage
+    Friend WithEvents tcShapes As System.Windows.Forms.TabControl
+    Friend WithEvents tpLines As System.Windows.Forms.TabPage
+    Friend WithEvents grpLines As System.Windows.Forms.GroupBox
+    Friend WithEvents btnLinesProperties As System.Windows.Forms.Button
+    Friend WithEvents btnArrowHead As System.Windows.Forms.Button
+    Friend WithEvents grbLineColor As System.Windows.Forms.GroupBox
+    Friend WithEvents tpGuideLines As System.Windows.Forms.TabPage
+    Friend WithEvents grbGuidelines As System.Windows.Forms.GroupBox
+    Friend WithEvents tpCartouche As System.Windows.Forms.TabPage
+    Friend WithEvents lblCartoucheCorner As System.Windows.Forms.Label
+    Friend WithEvents grbCartouche As System.Windows.Forms.GroupBox
+    Friend WithEvents btnCartoucheReverseEnd As System.Windows.Forms.Button
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents tbCartoucheCornerRadius As System.Windows.Forms.TrackBar
+    Friend WithEvents tpImage As System.Windows.Forms.TabPage
+    Friend WithEvents tpGlyphEditorBmp As System.Windows.Forms.TabPage
+    Friend WithEvents pbDraw0 As System.Windows.Forms.PictureBox
+    Friend WithEvents sfd As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents ofd As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents tbInputText As System.Windows.Forms.TextBox
+    Friend WithEvents grbFonts As System.Windows.Forms.GroupBox
+    Friend WithEvents vsbText As System.Windows.Forms.VScrollBar
+    Friend WithEvents picFontSigns As System.Windows.Forms.PictureBox
+    Friend WithEvents cbFontNames As System.Windows.Forms.ComboBox
+    Friend WithEvents cbFontStyle As System.Windows.Forms.ComboBox
+    Friend WithEvents cbFontSizes As System.Windows.Forms.ComboBox
+    Friend WithEvents grbInputText As System.Windows.Forms.GroupBox
+    Friend WithEvents tbVaria As System.Windows.Forms.TabPage
+    Friend WithEvents grbText As System.Windows.Forms.GroupBox
+    Friend WithEvents pDoc As System.Drawing.Printing.PrintDocument
+    Friend WithEvents tcTools As System.Windows.Forms.TabControl
+    Friend WithEvents pbDraw1 As System.Windows.Forms.PictureBox
+    Friend WithEvents btnShapesLineProperties As System.Windows.Forms.Button
+    Friend WithEvents pbShapesPreview As System.Windows.Forms.PictureBox
+    Friend WithEvents lblShapesPreview As System.Windows.Forms.Label
+    Friend WithEvents lblLinesPreview As System.Windows.Forms.Label
+    Friend WithEvents pbLinesPreview As System.Windows.Forms.PictureBox
+    Friend WithEvents lblPreviewGlyph As System.Windows.Forms.Label
+    Friend WithEvents pbPreviewGlyph As System.Windows.Forms.PictureBox
+    Friend WithEvents lblPreviewCartouche As System.Windows.Forms.Label
+    Friend WithEvents pbCartouchePreview As System.Windows.Forms.PictureBox
+    Friend WithEvents btnGlyphColorBlack As System.Windows.Forms.Button
+    Friend WithEvents btnGlyphColorRed As System.Windows.Forms.Button
+    Friend WithEvents btnGlyphAnyColor As System.Windows.Forms.Button
+    Friend WithEvents btnHelpPDF As System.Windows.Forms.Button
+End Class
