@@ -3,7 +3,6 @@ Option Compare Text
 Partial Public Class frmVisualGlyph
     Inherits System.Windows.Forms.Form
 
-    Private MeActiveControl$ 'for use in HottKeys only
 
 #Region "Controls declaration"
 

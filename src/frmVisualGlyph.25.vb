@@ -40,15 +40,6 @@ Partial Class frmVisualGlyph
 #End Region
 
 #Region "Stack declarations"
-    Private Structure structStackVisualGlyph
-        Dim Action As Integer
-        Dim pbDrawIndex As Integer
-        Dim iObjects As Integer
-        Dim iStackGroup As Integer
-        Dim ObjectsBeforeEdit As modObjects.structObjects
-        Dim ObjectsAfterEdit As modObjects.structObjects
-        Dim CursorLocation() As System.Drawing.RectangleF
-    End Structure
 
 
 #End Region

@@ -13,7 +13,6 @@ Module modVisualGlyph
 
 #Region "Variables"
 
-    Public pbDraw() As PictureBox
     Public pbDrawIndex As Integer
 
     Public bmpDraw As Bitmap
