@@ -100,7 +100,7 @@ Partial Public Class frmVisualGlyph
                         If iStackGroup <> StackVisualGlyph(VisualGlypStackPointer).iStackGroup Then Exit Do
                         With StackVisualGlyph(VisualGlypStackPointer)
                             Select Case .ObjectsBeforeEdit.Type
-                                Case vgDestroyed
+                                Case 10002
                                     Destroyed.Number = .ObjectsBeforeEdit.Text1
                                     btnSelectDestroyed.Tag = Destroyed.Number.ToString
                                 Case vgDestroyedRedBorder
@@ -217,7 +217,7 @@ Partial Public Class frmVisualGlyph
                         If iStackGroup <> StackVisualGlyph(VisualGlypStackPointer).iStackGroup Then VisualGlypStackPointer -= 1 : Exit Do
                         With StackVisualGlyph(VisualGlypStackPointer)
                             Select Case .ObjectsAfterEdit.Type
-                                Case vgDestroyed
+                                Case 10002
                                     Destroyed.Number = .ObjectsAfterEdit.Text1
                                 Case vgDestroyedRedBorder
                                     Destroyed.Number = .ObjectsAfterEdit.Text1

@@ -51,8 +51,8 @@ Public Module modObjects
         Dim Type As Integer
         Dim State As Integer
         Dim Rectangle As RectangleF
-        Dim BackColor As Color
-        Dim BorderColor As Color
+        Dim BackColor As Integer
+        Dim BorderColor As Integer
         Dim DashStyle As Integer
     End Structure
 
@@ -97,6 +97,294 @@ Public Module modObjects
         Dim BoundingRectangle As RectangleF
     End Structure
 
+    ''' <summary>Settings of the next text object (frmText).</summary>
+    Public Structure structTextProperties
+        Dim Color As Color
+        Dim FontName As String
+        Dim FontSize As Single
+        Dim FontStyle As FontStyle
+        Dim Mirror As Boolean
+        Dim RotationAngle As Integer
+        Dim SubFontPosition As Integer
+        Dim SubFontLength As Integer
+    End Structure
+
+    ''' <summary>Settings of the next line; HeadVisible is "None", "L", "R" or "LR".</summary>
+    Public Structure structLineProperties
+        Dim BorderColor As Color
+        Dim BorderWidth As Single
+        Dim BorderDashStyle As Integer
+        Dim HeadVisible As String
+        Dim HeadWidth As Single
+        Dim HeadHeight As Single
+    End Structure
+
+    ''' <summary>Border and brush of the next shape; with Radius and the ends, of the next cartouche.</summary>
+    Public Structure structShapeProperties
+        Dim TypeOfBrush As Integer
+        Dim BorderColor As Color
+        Dim BorderWidth As Single
+        Dim BorderDashStyle As Integer
+        Dim BackColor As Color
+        Dim ForeColor As Color
+        Dim ShowPattern As Boolean
+        Dim PatternNumber As Short
+        Dim StartColor As Color
+        Dim EndColor As Color
+        Dim Direction As Integer
+        Dim Repeat As Integer
+        Dim Tile As Integer
+        Dim CenterColor As Color
+        Dim Colors() As Color
+        Dim bmpFileName As String
+        Dim Radius As Integer
+        Dim NoEnd As Boolean
+        Dim ReverseEnd As Boolean
+    End Structure
+
+    ''' <summary>The strings of a text-effects object as frmTextEffects reads and writes them.</summary>
+    Public Structure structTextEffectsStrings
+        Dim Text As String
+        Dim FontString As String
+        Dim ShadowAndBrushesString As String
+        Dim LineWidth As Single
+        Dim FontSize As Single
+    End Structure
+
+    ''' <summary>Object type codes by their use: x00 creates, x01 is in progress, x02 is finished.</summary>
+    Public Enum ObjectTypes
+        Obj_Line = 1
+        Obj_Bezier = 2
+        Obj_Squiggle = 3
+        Obj_Polygon = 4
+        GlyphText = 100
+        Obj_ArrowMeasureLine = 200
+        Obj_StretchedArrow = 201
+        Obj_BendedArrow = 202
+        Obj_MeasureLine = 203
+        Obj_DimensionLine = 204
+        Obj_Rectangle = 300
+        Obj_RoundRectangle = 301
+        Obj_Pie = 302
+        Obj_Oval = 303
+        Obj_TypeWheel01 = 304
+        Obj_TypeWheel08 = 311
+        Obj_ComplexGlyph = 312
+        Obj_CustomShape = 400
+        Obj_Pool = 401
+        Obj_Eraser = 402
+        Obj_Text = 500
+        Obj_FormattedText = 501
+        Obj_Chart = 502
+        Obj_GlyphImage = 601
+        Obj_EdgeRadius = 900
+        Obj_MeasureAngle = 901
+        Obj_CustomLine = 902
+        Obj_LineArrow = 903
+        Obj_SharpEdgesCircle = 904
+        Obj_SharpEdgesRectangle = 905
+        Obj_RoundEdgesCorner = 906
+        Obj_FreeLineCreate = 1000
+        Obj_FreeLineInProgress = 1001
+        Obj_FreeLine = 1002
+        Obj_ComplexLineCreate = 1100
+        Obj_ComplexLineInProgress = 1101
+        Obj_ComplexLine = 1102
+        Obj_BezierLineCreate = 1200
+        Obj_BezierLineInProgress = 1201
+        Obj_BezierLine = 1202
+        Obj_Square3PointsCreate = 1300
+        Obj_Square3PointsInProgress = 1301
+        Obj_Square3Points = 1302
+        Obj_FreeShapeCreate = 1400
+        Obj_FreeShapeInProgress = 1401
+        Obj_FreeShape = 1402
+        Obj_BezierCurve3PointsCreate = 1500
+        Obj_BezierCurve3PointsInProgress = 1501
+        Obj_BezierCurve3Points = 1502
+    End Enum
+
+    ' The same codes under the names of frmVisualGlyph.7.vb (in progress: Simple*, finished: Obj*).
+    Public Const ObjText As Integer = 100
+    Public Const ObjTextWithEffects As Integer = 500
+    Public Const ObjFormattedText As Integer = 501
+    Public Const ObjObjectImage As Integer = 601
+    Public Const ObjBitmap As Integer = 602
+    Public Const SimplePolyline As Integer = 1001
+    Public Const ObjFreeformLine As Integer = 1002
+    Public Const SimpleBezier As Integer = 1101
+    Public Const ObjBezier As Integer = 1102
+    Public Const SimpleSimplepolybezier As Integer = 1201
+    Public Const ObjPolySimplebezier As Integer = 1202
+    Public Const SimplePolygon As Integer = 1301
+    Public Const ObjFreeformFigure As Integer = 1302
+    Public Const SimpleSimplebezier As Integer = 1401
+    Public Const ObjSimplebezier As Integer = 1402
+    Public Const SimplePolybezier As Integer = 1501
+    Public Const ObjPolyBezier As Integer = 1502
+    Public Const ObjDefault As Integer = 0
+    Public Const LyrDefault As Integer = 0
+
+    Public Class Enums
+        ''' <summary>Object type codes by the shape that bounds them (modCurveBounds).</summary>
+        Public Enum DrawingObject
+            FreeHandDot = 1
+            FreeHandLine = 2
+            Point = 3
+            RotatedGlyph = 4
+            FrameText = 100
+            Rectangle = 200
+            Circle = 201
+            Line = 202
+            EllipseArc = 203
+            ConnectionCurve = 204
+            Rectangle_ = 300
+            Ellipse = 301
+            EllipseFilled = 302
+            EllipseSector = 303
+            EllipseSectorFilled = 304
+            EllipseSegment = 305
+            EllipseSegmentFilled = 306
+            EllipseArcSector = 307
+            EllipseArcSectorFilled = 308
+            EllipseArcOwn = 309
+            CircleDoubleLine = 310
+            CircleDoubleLineFilled = 311
+            EllipseArcFilled = 312
+            Formbox = 400
+            EllipseArcBows = 401
+            EllipseArcBowsFilled = 402
+            RotatedText = 500
+            TextBox = 501
+            RelatedGlyphs = 502
+            Picture = 601
+            VectorGlyph = 602
+            ResizedGlyph = 603
+            FrameLine = 900
+            VectorGlyphWithinEllipse = 901
+            CircleTripleLine = 902
+            CircleTripleLineFilled = 903
+            BoundingRectangle = 904
+            PolylineDrawing = 1001
+            Polyline = 1002
+            CurveDrawing = 1101
+            Curve = 1102
+            BeziersDrawing = 1201
+            Beziers = 1202
+            PolylineFilledDrawing = 1301
+            PolylineFilled = 1302
+            CurveFilledDrawing = 1401
+            CurveFilled = 1402
+            BeziersFilledDrawing = 1501
+            BeziersFilled = 1502
+            FilledRectangle = -200
+            FilledCircle = -201
+        End Enum
+        ''' <summary>Slots of DragObjects().Objects.</summary>
+        Public Enum DragObjects
+            SelectionFrame = 1
+            SizeGrip_Rotated = 2
+            SizeGrip_FontSize = 3
+        End Enum
+        Public Enum DrawObjects
+            None = 0
+        End Enum
+    End Class
+
+    ''' <summary>Slots of DragObjects().Objects: 1 selection frame, 6 anchor points, 7 Bezier anchor points.</summary>
+    Public Enum eObj
+        BoundingFrame = 1
+        Circle = 6
+        TwoBeziersFrame = 7
+    End Enum
+    Public Enum eDragObj
+        Circle = 6
+    End Enum
+
+    Public Const vgCursorLocationObject As Integer = 0
+    Public Const CursorFrame As Integer = 1
+    Public Const vgRotationPoint As Integer = 2
+    Public Const vgStartAnchorPoint As Integer = 6
+    Public Const vgEndAnchorPoint As Integer = 7
+
+    ' States: only 0 is drawn.
+    Public Const vgSet As Integer = 0
+    Public Const EditOff As Integer = 0
+    Public Const vgNotSelected As Integer = -1
+    Public Const NOT_DRAWN As Integer = -1
+    Public Const NO_POINTER As Integer = -1
+    Public Enum vgEditState
+        IsSelected = 0
+    End Enum
+
+    ' Undo actions, and the undo entries of the settings that are not objects.
+    Public Const vgNewObject As Integer = 1
+    Public Const vgEditObject As Integer = 2
+    Public Const vgDeleteObject As Integer = 3
+    Public Enum StackActions
+        CreateComplexObject = vgNewObject
+    End Enum
+    Public Enum ActionTypeEnum
+        CreateObject = vgNewObject
+        AddDragPoint = vgEditObject
+    End Enum
+    Public Const vgRubric As Integer = 10000
+    Public Const vgDestroyedRedBorder As Integer = 10003
+    Public Const vgPageCounter As Integer = 10004
+    ''' <summary>Pattern numbers of destroyed areas; 99 is the empty surface.</summary>
+    Public Enum vgDestroyed
+        EmptySurface = 99
+    End Enum
+
+    ''' <summary>The property a frmEditProperties call edits.</summary>
+    Public Enum Objects
+        ObjectGlyph = 2
+        ObjectAll = 5
+        ObjectLine = 6
+        ObjectGlyphSize = 9
+    End Enum
+
+    ''' <summary>Writing directions, equal to vgLeftToRight .. vgVertikalRotate90Mirror.</summary>
+    Public Enum eWritingDirection
+        LeftToRight = 10
+        RightToLeft = 11
+        TopDownLR = 12
+        TopDown = 13
+        TopDown90Left = 14
+        TopDown90Right = 15
+    End Enum
+
+    ''' <summary>Print ranges, equal to vgPrintAll .. vgPrintSelection.</summary>
+    Public Enum vgPrintRange
+        All = 0
+        Current = 1
+        Pages = 2
+        Selected = 3
+    End Enum
+
+    ''' <summary>frmBrushes.TypeOfBrush and structObjects.ActiveBrush.</summary>
+    Public Enum BrushType
+        bSolidBrush = 0
+        bHatchBrush = 1
+        bLinearGradientBrush = 2
+        bPathGradientBrush = 3
+        bUserDefinedBrush = 4
+    End Enum
+    Public Enum vgBrushes
+        NoBrush = -1
+        Solid = 0
+        Hatch = 1
+        Gradient = 2
+        Path = 3
+        Designed = 4
+    End Enum
+    ''' <summary>Index into vgLinearGradientMode.</summary>
+    Public Enum LinearGradientOption
+        loHorizontal = 0
+        loVertical = 1
+        loDiagonal = 2
+    End Enum
+
     Public Const FIRST As Integer = 0
     Public Const SECOND As Integer = 1
 
@@ -111,5 +399,17 @@ Public Module modObjects
     Public MarginString(1) As String
     Public FileSaved As Boolean = True
     Public PrintInProgress As Boolean
+    Public SaveLoadObjects() As structObjects
+    Public ClipboardBoundingRectF As RectangleF
+    Public SizeGripWidth As Single = 8
+    Public DragObjectsPenWidth As Single = 1
+    Public penWidthScreen As Single = 1
+    Public TextProperties As structTextProperties
+    Public LineProperties As structLineProperties
+    Public ShapeProperties As structShapeProperties
+    Public CartoucheProperties As structShapeProperties
+    Public HatchBrushProperties As frmBrushes.structHatchBrushProperties
+    Public TextEffects As structTextEffectsStrings
+    Public TextEffectsPreview As structTextEffectsStrings
 
 End Module
