@@ -50,8 +50,7 @@ Partial Public Class frmDrawBitmap
                 ' The clone gives picDraw its own copy, so later drawing through gBackGroundImage
                 ' does not show until the image is copied to picDraw again.
                 picDraw.BackgroundImage = CType(CurrentBitmap.BackGroundImage.Clone, Bitmap)
-                ' "New" starts the pointer at -1 and calls ToStackDrawBitmap; "Edit" sets it to 0
-                ' and makes no such call.
+                ' Both modes start the pointer at -1 and push the opening picture as undo slot 0.
                 BitmapStackPointer = -1
                 ReDim BitmapStack(0 To 0)
                 Call ToStackDrawBitmap()
@@ -73,8 +72,9 @@ Partial Public Class frmDrawBitmap
 
                 picDraw.BackgroundImage = CType(CurrentBitmap.BackGroundImage.Clone, Bitmap)
 
-                BitmapStackPointer = 0
+                BitmapStackPointer = -1
                 ReDim BitmapStack(0 To 0)
+                Call ToStackDrawBitmap()
 
         End Select
 

@@ -187,10 +187,14 @@ Partial Public Class frmDrawBitmap
     End Sub
 
     Private Sub btnSelectionFrameRectangle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectionFrameRectangle.Click
+        SimulateMouseDownUp()
+        ResetAction()
         DragPoints.SelectionFrameShape = "Rectangle"
     End Sub
 
     Private Sub btnSelectionFrameFree_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectionFrameFree.Click
+        SimulateMouseDownUp()
+        ResetAction()
         DragPoints.SelectionFrameShape = "PolygonInProgress"
     End Sub
 
@@ -268,6 +272,7 @@ Partial Public Class frmDrawBitmap
                 ' Two clones: the working bitmap is kept apart from the stack slot, so drawing on
                 ' it leaves the undo state intact, and the picture box gets its own copy.
                 CurrentBitmap.BackGroundImage = CType(BitmapStack(BitmapStackPointer).CurrentBitmap.BackGroundImage.Clone, Bitmap)
+                gBackGroundImage = Graphics.FromImage(CurrentBitmap.BackGroundImage)
                 picDraw.BackgroundImage = CType(CurrentBitmap.BackGroundImage.Clone, Bitmap)
             End If
         End With

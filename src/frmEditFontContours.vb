@@ -227,6 +227,8 @@ Public Class frmEditFontContours
             ' shift is 268.5 - 100 - 30 = 138.5, so the box's left edge lands at 168.5.
             Contours = TranslateContours(Contours, pbDraw.Width / 2 - BlackBox.Width / 2 - BlackBox.X, _
                                                    pbDraw.Height / 2 - BlackBox.Height / 2 - BlackBox.Y)
+            ' The glyph is centred in pbDraw, so a mirrored view flips it within pbDraw in place.
+            ContourProperties.OriginalBoundingRect = New RectangleF(0, 0, pbDraw.Width, pbDraw.Height)
 
         End With
     End Sub

@@ -31,7 +31,7 @@ Public Class frmEditVectorGlyph
 
     Private Sub btnApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApply.Click
 
-        LineWidth = LineWidth
+        LineWidth = tbVectorGlyphLineWidth.Value
 
         Cancel = False
         Me.Visible = False

@@ -124,7 +124,7 @@ Partial Class frmHieroGlyphs
         Me.tsbPrint.Name = "tsbPrint"
         Me.tsbPrint.Size = New System.Drawing.Size(23, 22)
         Me.tsbPrint.ToolTipText = "Print Group"
-        Me.tsbPrint.Visible = False
+        Me.tsbPrint.Visible = True
         '
         'tsbWord
         '

@@ -834,6 +834,18 @@ next1Char:  ' next Character
     ' --------------------------------------------------------------------------
     ' Printing Part
     ' -----------------------------------------------------------------------
+    Private Sub tsbPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbPrint.Click
+        If IsNothing(SelectedGlyphArray) Then Exit Sub
+        frmSelectPrinter.GroupText = lblGroupText.Text
+        frmSelectPrinter.ShowDialog()
+        If frmSelectPrinter.Cancel Then frmSelectPrinter.Dispose() : Exit Sub
+        ' "font,title,first glyph,last glyph,font size" for pDoc_PrintPage
+        tv.Tag = getFontName(SelectedGlyphArray(0).FontNumber) & "," & frmSelectPrinter.txtGroupText.Text & ",0," & UBound(SelectedGlyphArray) & "," & GlyphFontSize
+        pDoc.PrinterSettings.PrinterName = frmSelectPrinter.SelectedPrinter
+        frmSelectPrinter.Dispose()
+        pDoc.Print()
+    End Sub
+
     Private Sub pDoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pDoc.PrintPage
         Dim g As Graphics = e.Graphics
         Dim pd1 As New PrintDocument
@@ -858,9 +870,21 @@ next1Char:  ' next Character
         ' Draw Title---------------------------------------------------
         ActualX = 13
         ActualY = 35
+        Me.PrintString(g, SelectedFontName, ArialBig, ActualX, ActualY)
+        Me.PrintString(g, PrintString, ArialSmall, ActualX, ActualY + 6)
+        ActualY = ActualY + 15
 
         Dim iRL As Integer = 0
         Dim iNumRows As Integer = 0
+        ' Rows of 12 signs, each with its sigle below it.
+        For i As Integer = CInt(ttt(2)) To CInt(ttt(3))
+            With SelectedGlyphArray(i)
+                Me.PrintString(g, ChrW(.FontPosition), vgFont, ActualX + iRL * 15, ActualY + iNumRows * 20)
+                Me.PrintString(g, .Sigle & .SubRangeFrom + i, ArialSmall, ActualX + iRL * 15, ActualY + iNumRows * 20 + 13)
+            End With
+            iRL = iRL + 1
+            If iRL = 12 Then iRL = 0 : iNumRows = iNumRows + 1
+        Next
         e.HasMorePages = False
 
     End Sub

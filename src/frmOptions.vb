@@ -13,7 +13,6 @@ Public Class frmOptions
     End Structure
     Public Cancel As Boolean = True
     Private SupressEvent As Boolean = True
-    Private Options As structOptions
     Private Reed As structReed
     Private Owl As structOwl
     Dim GlyphFont As Font
@@ -54,6 +53,7 @@ Public Class frmOptions
         txtEMFZoomFactor.Text = modObjects.Options.emfZoomFactor
         cbUseEMFZoomFactor.Checked = modObjects.Options.useEmfZoomFactor
         cbBackup.Checked = modObjects.Options.CreateBackupFiles
+        nudTimer.Value = modObjects.Options.SaveInterval
 
         ' SupressEvent stays True while the stored options are copied into the controls, so the
         ' change handlers do not react to those assignments. It is only cleared once every control

@@ -130,6 +130,7 @@ Partial Public Class frmVisualGlyph
                     If ObjInd = NoSelectedObject Then
                         DeactivateAllDragObjects()
                         ReDim SelectedObjects.Pointer(0)
+                        SelectedObjects.Pointer(0) = NoSelectedObject
                         ObjInd = NoSelectedObject
 
                     Else

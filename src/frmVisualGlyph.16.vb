@@ -121,10 +121,10 @@ Partial Public Class frmVisualGlyph
             tbInputGlyphFoot.Focus()
         Else
             With ScreenObjects(pbDrawIndex).Objects(SelectedObjects.Pointer(0))
-                ' The trackbar works in quarter steps, and the caption shows twice the stored
-                ' width. A trackbar value of 8 stores 2 and shows "Edit Line Width: 4".
-                .LineWidth = tbEditStyleLineWidth.Value / 4
-                grbEditBold.Text = "Edit Line Width: " & CStr(.LineWidth * 2)
+                ' The trackbar works in half steps, as setTabProperties writes it: a trackbar
+                ' value of 8 stores 4 and shows "Edit Line Width: 4".
+                .LineWidth = tbEditStyleLineWidth.Value / 2
+                grbEditBold.Text = "Edit Line Width: " & CStr(.LineWidth)
             End With
             tbInputGlyphFoot.Focus()
             pbDraw(pbDrawIndex).Invalidate()

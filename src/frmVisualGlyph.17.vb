@@ -503,13 +503,13 @@ Partial Public Class frmVisualGlyph
     ''' 10003 and 402 are the red counterparts of 10002 and 401 in the black section.
     ''' </summary>
     Private Sub btnSelectDestroyedRed_Click(sender As Object, e As EventArgs) Handles btnSelectDestroyedRed.Click
-        DestroyedOrRubricToStackBeforeEdit(10003, Destroyed.Number, -1)
+        DestroyedOrRubricToStackBeforeEdit(10003, Destroyed.NumberRed, -1)
         Destroyed.NumberRed = CShort(btnSelectDestroyedRed.Tag)
         Destroyed.LineWidthRed = cbLineWidthDestroyedRed.Text
         Destroyed.GapWidthRed = cbGapDestroyedRed.Text
         SelectedObjects.newObjectType = 402
         DeactivateAllDragObjects()
-        DestroyedOrRubricToStackAfterEdit(10003, Destroyed.Number, -1)
+        DestroyedOrRubricToStackAfterEdit(10003, Destroyed.NumberRed, -1)
         tbInputGlyphFoot.Focus()
         pbDraw(pbDrawIndex).Invalidate()
     End Sub
@@ -557,7 +557,7 @@ Partial Public Class frmVisualGlyph
 
     Private Sub btnDetroyed99Red_Click(sender As Object, e As EventArgs) Handles btnDetroyed99Red.Click
         Destroyed.NumberRed = vgDestroyed.EmptySurface
-        DestroyedOrRubricToStackBeforeEdit(10002, Destroyed.NumberRed, -1)
+        DestroyedOrRubricToStackBeforeEdit(10003, Destroyed.NumberRed, -1)
         btnSelectDestroyedRed.Tag = Destroyed.NumberRed
         Destroyed.NumberRed = Destroyed.NumberRed
         Destroyed.LineWidthRed = cbLineWidthDestroyedRed.Text

@@ -162,7 +162,7 @@ Partial Public Class frmVisualGlyph
         pbDraw(1).Invalidate()
     End Sub
 
-    Private Sub nudSetCursor_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub nudSetCursor_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudSetCursor.Enter
         tbInputGlyphFoot.Focus()
     End Sub
 

@@ -320,7 +320,7 @@ Partial Public Class frmVisualGlyph
         tmpArr = ScreenObjects(pbDrawIndex).Objects(Index).Text1.Split(";")
 
         'first check if it the last point of the openbezier object -> this object is special
-        If ScreenObjects(pbDrawIndex).Objects(Index).Type = 1202 Then
+        If ScreenObjects(pbDrawIndex).Objects(Index).Type = 1202 Or ScreenObjects(pbDrawIndex).Objects(Index).Type = 204 Then
             tmpArr2 = tmpArr(tmpArr.Length - 1).Split(",")
             tmpRectF.X = CSng(tmpArr2(6)) - (SizeGripWidth / 2)
             tmpRectF.Y = CSng(tmpArr2(7)) - (SizeGripWidth / 2)
@@ -539,7 +539,7 @@ Partial Public Class frmVisualGlyph
         If (CurrentPageNoOneMode = 0) OrElse _
            (CurrentPageNoOneMode = vgSecondPage) Then
             'print objects of the first page from screen to the pages array
-            If (PrinterProperties.Range = 3) Then
+            If (PrinterProperties.Range = vgPrintRange.All) Then
                 'If the option print all pages is selected, the data page should be the current page
                 tbInputGlyphFoot.Focus()
                 Exit Sub
@@ -553,7 +553,7 @@ Partial Public Class frmVisualGlyph
                 Select Case PrinterProperties.Range
                     ' The data for all pages is already on the hidden first page, so nothing needs
                     ' to be copied here.
-                    Case 3
+                    Case vgPrintRange.All
                         'print all pages if the glyph data input page is visible
                         'data only existing on the hidden first page
                         '(already done when the fromat or margins where changed)

@@ -209,7 +209,7 @@ Partial Public Class frmVisualGlyph
         PrinterProperties.FromUserPage = CInt(tbCurrentPage.Text)
         PrinterProperties.ToUserPage = PrinterProperties.FromUserPage
 
-        PrinterProperties.FromPagePointer = modPageFormat.iArrPagesPointer(PrinterProperties.FromUserPage)
+        PrinterProperties.FromPagePointer = modPageFormat.get_iArrPagesPointer(PrinterProperties.FromUserPage)
         PrinterProperties.ToPagePointer = PrinterProperties.FromPagePointer
 
         PrinterProperties.iLeftRightPage = modPageFormat.Page.LeftRightPage

@@ -104,8 +104,8 @@ Partial Public Class frmVisualGlyph
                                     Destroyed.Number = .ObjectsBeforeEdit.Text1
                                     btnSelectDestroyed.Tag = Destroyed.Number.ToString
                                 Case vgDestroyedRedBorder
-                                    Destroyed.Number = .ObjectsBeforeEdit.Text1
-                                    btnSelectDestroyedRed.Tag = Destroyed.Number.ToString
+                                    Destroyed.NumberRed = .ObjectsBeforeEdit.Text1
+                                    btnSelectDestroyedRed.Tag = Destroyed.NumberRed.ToString
                                 Case vgRubric
                                     Rubric.Number = .ObjectsBeforeEdit.Text1
                                     Rubric.Color = .ObjectsBeforeEdit.BorderColor
@@ -220,7 +220,7 @@ Partial Public Class frmVisualGlyph
                                 Case 10002
                                     Destroyed.Number = .ObjectsAfterEdit.Text1
                                 Case vgDestroyedRedBorder
-                                    Destroyed.Number = .ObjectsAfterEdit.Text1
+                                    Destroyed.NumberRed = .ObjectsAfterEdit.Text1
                                 Case vgRubric
                                     Rubric.Number = .ObjectsAfterEdit.Text1
                                     Rubric.Color = .ObjectsAfterEdit.BorderColor
@@ -259,7 +259,11 @@ Partial Public Class frmVisualGlyph
                     Loop
                 Case vgDeleteObject
                     DragObjects(pbDrawIndex).Objects(vgCursorLocationObject).Rectangle = StackVisualGlyph(VisualGlypStackPointer).CursorLocation(1)
-                    ScreenObjects(pbDrawIndex).Objects(i).State = vgSet
+                    Do
+                        ScreenObjects(pbDrawIndex).Objects(StackVisualGlyph(VisualGlypStackPointer).iObjects).State = vgNotSelected
+                        VisualGlypStackPointer += 1
+                        If VisualGlypStackPointer > StackVisualGlyph.Length - 1 OrElse iStackGroup <> StackVisualGlyph(VisualGlypStackPointer).iStackGroup Then VisualGlypStackPointer -= 1 : Exit Do
+                    Loop
             End Select
             btnRedo.Enabled = True
             DragObjects(pbDrawIndex).Objects(vgStartAnchorPoint).State = vgNotSelected
@@ -310,20 +314,7 @@ Partial Public Class frmVisualGlyph
                     iObjects = SelectedObjects.Pointer(i)
                     With ScreenObjectsBeforeEdit(i)
                         If IsNothing(ScreenObjects(pbDrawIndex).Objects) = False Then
-                            .Angle = ScreenObjects(pbDrawIndex).Objects(iObjects).Angle
-                            .BkColor = ScreenObjects(pbDrawIndex).Objects(iObjects).BkColor
-                            .Border = ScreenObjects(pbDrawIndex).Objects(iObjects).Border
-                            .BorderColor = ScreenObjects(pbDrawIndex).Objects(iObjects).BorderColor
-                            .DrawString = ScreenObjects(pbDrawIndex).Objects(iObjects).DrawString
-                            .FontSize = ScreenObjects(pbDrawIndex).Objects(iObjects).FontSize
-                            .Line = ScreenObjects(pbDrawIndex).Objects(iObjects).Line
-                            .LineWidth = ScreenObjects(pbDrawIndex).Objects(iObjects).LineWidth
-                            .Rectangle = ScreenObjects(pbDrawIndex).Objects(iObjects).Rectangle
-                            .State = ScreenObjects(pbDrawIndex).Objects(iObjects).State
-                            .Text1 = ScreenObjects(pbDrawIndex).Objects(iObjects).Text1
-                            .Text2 = ScreenObjects(pbDrawIndex).Objects(iObjects).Text2
-                            .Text3 = ScreenObjects(pbDrawIndex).Objects(iObjects).Text3
-                            .Type = ScreenObjects(pbDrawIndex).Objects(iObjects).Type
+                            ScreenObjectsBeforeEdit(i) = ScreenObjects(pbDrawIndex).Objects(iObjects)
                         ElseIf IsNothing(ScreenObjects(pbDrawIndex).Objects) = True Then
                             ScreenObjectsBeforeEdit(i) = Nothing
                         End If

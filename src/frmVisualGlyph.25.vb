@@ -220,7 +220,7 @@ Partial Class frmVisualGlyph
     ''' Focusing the panel takes focus away from the glyph input boxes. The focused box is recorded
     ''' first and given focus again at the end.
     ''' </summary>
-    Private Sub frmVisualGlyph_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub frmVisualGlyph_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseWheel
         Dim sv As System.Windows.Forms.VScrollProperties
         Dim iScroll As Integer
         Dim myControl As Boolean

@@ -6,7 +6,7 @@ Imports System.Runtime.InteropServices
 Partial Public Class frmVisualGlyph
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmVisualGlyph_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmVisualGlyph_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         frmActivate.Dispose()
 
         Me.SetStyle(ControlStyles.OptimizedDoubleBuffer, True)
@@ -162,7 +162,7 @@ Partial Public Class frmVisualGlyph
     End Sub
 
 
-    Private Sub frmVisualGlyph_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub frmVisualGlyph_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragEnter
         ' Only file drops get the Copy effect. Other data is left with no effect, so the drop is
         ' refused.
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
@@ -171,7 +171,7 @@ Partial Public Class frmVisualGlyph
 
     End Sub
 
-    Private Sub frmVisualGlyph_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub frmVisualGlyph_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragDrop
         Dim sFile() As String = e.Data.GetData(DataFormats.FileDrop)
         ' Only the first of several dropped files is read.
         Dim infile As String = sFile(0)
@@ -190,7 +190,7 @@ Partial Public Class frmVisualGlyph
         End If
     End Function
 
-    Private Sub frmVisualGlyph_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub frmVisualGlyph_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         If e.KeyChar = "c" Then
             If ControlPressed Then
             End If
@@ -198,7 +198,7 @@ Partial Public Class frmVisualGlyph
         ControlPressed = False
     End Sub
 
-    Private Sub frmVisualGlyph_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmVisualGlyph_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' Counts every KeyDown, including auto-repeat while a key is held. Only the press that
         ' brings the count to 1 stores the undo state below.
         iKeyPressed = iKeyPressed + 1

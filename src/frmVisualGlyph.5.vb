@@ -3,7 +3,7 @@ Option Compare Text
 Partial Public Class frmVisualGlyph
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmVisualGlyph_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmVisualGlyph_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
 
         Const MOVE_SIZE = 1
 
@@ -244,7 +244,7 @@ Partial Public Class frmVisualGlyph
 
     End Sub
 
-    Private Sub frmVisualGlyph_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmVisualGlyph_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         Dim v As Boolean = True
 

@@ -1307,4 +1307,45 @@ Partial Module modCurveBounds
         Return RectangleFF
 
     End Function
+
+    ''' <summary>
+    ''' The three corners of a right angled triangle whose Text1 holds the two points of its drag,
+    ''' "x0,y0;x1,y1": the right angle lies at (x0, y1), below or above the first point.
+    ''' </summary>
+    Public Function Text1ToThreeTrianglePoints(ByVal Text1 As String) As PointF()
+        Dim P() As PointF = getPointsFromText1(Text1)
+        Return New PointF() {P(0), New PointF(P(0).X, P(1).Y), P(1)}
+    End Function
+
+    ''' <summary>
+    ''' The points a line of type 202 covers: its two ends from Text1 ("x,y;x,y") and, as Text2
+    ''' ("ends,length,width") asks, the two wing ends of each arrow head, placed as DrawOneObject
+    ''' draws them ("L" at the second point, "R" at the first, "LR" at both).
+    ''' </summary>
+    Public Function getLinePoints(ByVal Text1 As String, ByVal Text2 As String) As Point()
+        Dim Ends() As PointF = getPointsFromText1(Text1)
+        Dim Head() As String = Text2.Split(CChar(","))
+        Dim LinePoints As New List(Of Point) From {Point.Round(Ends(0)), Point.Round(Ends(1))}
+        If Head(0) <> "None" Then
+            Dim HeadLength As Single = CInt(Math.Sqrt(CSng(Head(1)) ^ 2 + CSng(Head(2)) ^ 2))
+            Dim HeadAngle As Double = Math.Atan(CSng(Head(2)) / CSng(Head(1)))
+            For Each Tip As Integer In New Integer() {1, 0}
+                If (Tip = 1 And (Head(0) = "L" Or Head(0) = "LR")) Or (Tip = 0 And (Head(0) = "R" Or Head(0) = "LR")) Then
+                    Dim Back As Double = Math.Atan2(Ends(1 - Tip).Y - Ends(Tip).Y, Ends(1 - Tip).X - Ends(Tip).X)
+                    For Each Side As Integer In New Integer() {-1, 1}
+                        LinePoints.Add(Point.Round(New PointF(CSng(Ends(Tip).X + HeadLength * Math.Cos(Back + Side * HeadAngle)), CSng(Ends(Tip).Y + HeadLength * Math.Sin(Back + Side * HeadAngle)))))
+                    Next
+                End If
+            Next
+        End If
+        Return LinePoints.ToArray
+    End Function
+
+    ''' <summary>
+    ''' The frame around a black box: the box made positive and moved 1 px outward on each side.
+    ''' </summary>
+    Public Function getBoundingRectFromBlackBox(ByVal BlackBox As RectangleF) As RectangleF
+        BlackBox = getPositiveRectangle(BlackBox)
+        Return New RectangleF(BlackBox.X - 1, BlackBox.Y - 1, BlackBox.Width + 2, BlackBox.Height + 2)
+    End Function
 End Module

@@ -288,14 +288,14 @@ Partial Module modDrawVectorGlyph
                     pn1 = Contours2(PointPointer).LineBezier(LineBezierPointer + 1).P1
                 End If
 
-                With Contours(PointPointer).LineBezier
-                    Select Case .Item(Pointer).Type
+                With Contours(PointPointer).LineBezier(Pointer)
+                    Select Case .Type
 
                         Case vgOneLineOfContour
                             gp.AddLine(Contours(PointPointer).LineBezier(Pointer).P1, pn1)
                         Case vgOneBezierOfContour
-                            With Contours2(PointPointer).LineBezier
-                                gp.AddBezier(.Item(Pointer).P1, .Item(Pointer).P2, .Item(Pointer).P3, pn1)
+                            With Contours2(PointPointer).LineBezier(Pointer)
+                                gp.AddBezier(.P1, .P2, .P3, pn1)
                             End With
 
                     End Select
@@ -483,11 +483,11 @@ Partial Module modDrawVectorGlyph
 
                     ReDim Preserve Contours(ContourIndex).LineBezier(LineBezierIndex)
 
-                    With Contours(ContourIndex).LineBezier
+                    With Contours(ContourIndex).LineBezier(LineBezierIndex)
 
-                        .Item(LineBezierIndex).Type = vgOneLineOfContour
-                        .Item(LineBezierIndex).P1 = P2
-                        .Item(LineBezierIndex).P2 = P3
+                        .Type = vgOneLineOfContour
+                        .P1 = P2
+                        .P2 = P3
 
                     End With
 
@@ -508,12 +508,12 @@ Partial Module modDrawVectorGlyph
 
                     ReDim Preserve Contours(ContourIndex).LineBezier(LineBezierIndex)
 
-                    With Contours(ContourIndex).LineBezier
+                    With Contours(ContourIndex).LineBezier(LineBezierIndex)
 
-                        .Item(LineBezierIndex).Type = vgOneBezierOfContour
-                        .Item(LineBezierIndex).P1 = P2
-                        .Item(LineBezierIndex).P2 = P1
-                        .Item(LineBezierIndex).P3 = P4
+                        .Type = vgOneBezierOfContour
+                        .P1 = P2
+                        .P2 = P1
+                        .P3 = P4
 
                     End With
 
@@ -562,11 +562,11 @@ Partial Module modDrawVectorGlyph
 
                         ReDim Preserve Contours(ContourIndex).LineBezier(LineBezierIndex)
 
-                        With Contours(ContourIndex).LineBezier
+                        With Contours(ContourIndex).LineBezier(LineBezierIndex)
 
-                            .Item(LineBezierIndex).Type = vgOneLineOfContour
-                            .Item(LineBezierIndex).P1 = P2
-                            .Item(LineBezierIndex).P2 = P3
+                            .Type = vgOneLineOfContour
+                            .P1 = P2
+                            .P2 = P3
 
                         End With
 
@@ -578,11 +578,11 @@ Partial Module modDrawVectorGlyph
 
                             ReDim Preserve Contours(ContourIndex).LineBezier(LineBezierIndex)
 
-                            With Contours(ContourIndex).LineBezier
+                            With Contours(ContourIndex).LineBezier(LineBezierIndex)
 
-                                .Item(LineBezierIndex).Type = vgOneLineOfContour
-                                .Item(LineBezierIndex).P1 = P3
-                                .Item(LineBezierIndex).P2 = P5
+                                .Type = vgOneLineOfContour
+                                .P1 = P3
+                                .P2 = P5
 
                             End With
 
@@ -596,11 +596,11 @@ Partial Module modDrawVectorGlyph
 
                             ReDim Preserve Contours(ContourIndex).LineBezier(LineBezierIndex)
 
-                            With Contours(ContourIndex).LineBezier
+                            With Contours(ContourIndex).LineBezier(LineBezierIndex)
 
-                                .Item(LineBezierIndex).Type = vgOneLineOfContour
-                                .Item(LineBezierIndex).P1 = P3
-                                .Item(LineBezierIndex).P2 = P5
+                                .Type = vgOneLineOfContour
+                                .P1 = P3
+                                .P2 = P5
 
                             End With
 
@@ -912,7 +912,8 @@ Partial Module modDrawVectorGlyph
         sbTotal.Clear()
         ContoursToString(sbTotal, fontContours, myRectF)
 
-        d_ElementsString = sbTotal.ToString
+        ' The text is read like a .vgGlyph string, whose contours follow the "¬".
+        If sbTotal.Length > 0 Then d_ElementsString = "¬" & sbTotal.ToString
         Return d_ElementsString
 
     End Function
@@ -968,25 +969,25 @@ Partial Module modDrawVectorGlyph
         For ContourIndex = 0 To fontContours.Length - 1
             For LineBezierIndex = 0 To fontContours(ContourIndex).LineBezier.Length - 1
 
-                With fontContours(ContourIndex).LineBezier
+                With fontContours(ContourIndex).LineBezier(LineBezierIndex)
 
-                    If .Item(LineBezierIndex).P1.X < BottomMost Then BottomMost = .Item(LineBezierIndex).P1.X
-                    If .Item(LineBezierIndex).P1.X > LeftMost Then LeftMost = .Item(LineBezierIndex).P1.X
-                    If .Item(LineBezierIndex).P1.Y < RightMost Then RightMost = .Item(LineBezierIndex).P1.Y
+                    If .P1.X < BottomMost Then BottomMost = .P1.X
+                    If .P1.X > LeftMost Then LeftMost = .P1.X
+                    If .P1.Y < RightMost Then RightMost = .P1.Y
 
-                    If .Item(LineBezierIndex).P1.Y > TopMost Then TopMost = .Item(LineBezierIndex).P1.Y
+                    If .P1.Y > TopMost Then TopMost = .P1.Y
 
-                    If .Item(LineBezierIndex).Type = vgOneBezierOfContour Then
+                    If .Type = vgOneBezierOfContour Then
 
-                        If .Item(LineBezierIndex).P2.X < BottomMost Then BottomMost = .Item(LineBezierIndex).P2.X
-                        If .Item(LineBezierIndex).P2.X > LeftMost Then LeftMost = .Item(LineBezierIndex).P2.X
-                        If .Item(LineBezierIndex).P2.Y < RightMost Then RightMost = .Item(LineBezierIndex).P2.Y
-                        If .Item(LineBezierIndex).P2.Y > TopMost Then TopMost = .Item(LineBezierIndex).P2.Y
+                        If .P2.X < BottomMost Then BottomMost = .P2.X
+                        If .P2.X > LeftMost Then LeftMost = .P2.X
+                        If .P2.Y < RightMost Then RightMost = .P2.Y
+                        If .P2.Y > TopMost Then TopMost = .P2.Y
 
-                        If .Item(LineBezierIndex).P3.X < BottomMost Then BottomMost = .Item(LineBezierIndex).P3.X
-                        If .Item(LineBezierIndex).P3.X > LeftMost Then LeftMost = .Item(LineBezierIndex).P3.X
-                        If .Item(LineBezierIndex).P3.Y < RightMost Then RightMost = .Item(LineBezierIndex).P3.Y
-                        If .Item(LineBezierIndex).P3.Y > TopMost Then TopMost = .Item(LineBezierIndex).P3.Y
+                        If .P3.X < BottomMost Then BottomMost = .P3.X
+                        If .P3.X > LeftMost Then LeftMost = .P3.X
+                        If .P3.Y < RightMost Then RightMost = .P3.Y
+                        If .P3.Y > TopMost Then TopMost = .P3.Y
 
                     End If
 
@@ -1034,27 +1035,27 @@ Partial Module modDrawVectorGlyph
             sb.Append(sTemp2)
             For LineBezierIndex = 0 To fontContours(ContourIndex).LineBezier.Length - 1
                 sb.Append(sTemp1)
-                With fontContours(ContourIndex).LineBezier
+                With fontContours(ContourIndex).LineBezier(LineBezierIndex)
 
-                    Select Case (.Item(LineBezierIndex).Type)
+                    Select Case (.Type)
                         Case vgOneLineOfContour
 
-                            sb.Append(.Item(LineBezierIndex).Type & ",")
-                            sTemp1 = CStr(.Item(LineBezierIndex).P1.X - rectF.X) & "," & _
-                                     CStr(.Item(LineBezierIndex).P1.Y - rectF.Y)
+                            sb.Append(.Type & ",")
+                            sTemp1 = CStr(.P1.X - rectF.X) & "," & _
+                                     CStr(.P1.Y - rectF.Y)
                             sb.Append(sTemp1)
 
                         Case vgOneBezierOfContour
 
-                            sb.Append(.Item(LineBezierIndex).Type & ",")
-                            sTemp1 = CStr(.Item(LineBezierIndex).P1.X - rectF.X) & "," & _
-                                     CStr(.Item(LineBezierIndex).P1.Y - rectF.Y) & ","
+                            sb.Append(.Type & ",")
+                            sTemp1 = CStr(.P1.X - rectF.X) & "," & _
+                                     CStr(.P1.Y - rectF.Y) & ","
                             sb.Append(sTemp1)
-                            sTemp1 = CStr(.Item(LineBezierIndex).P2.X - rectF.X) & "," & _
-                                     CStr(.Item(LineBezierIndex).P2.Y - rectF.Y) & ","
+                            sTemp1 = CStr(.P2.X - rectF.X) & "," & _
+                                     CStr(.P2.Y - rectF.Y) & ","
                             sb.Append(sTemp1)
-                            sTemp1 = CStr(.Item(LineBezierIndex).P3.X - rectF.X) & "," & _
-                                     CStr(.Item(LineBezierIndex).P3.Y - rectF.Y)
+                            sTemp1 = CStr(.P3.X - rectF.X) & "," & _
+                                     CStr(.P3.Y - rectF.Y)
                             sb.Append(sTemp1)
 
                     End Select
@@ -1892,19 +1893,19 @@ Partial Module modDrawVectorGlyph
 
             For b = 0 To Contours(p).LineBezier.Length - 1
 
-                With Contours(p).LineBezier
+                With Contours(p).LineBezier(b)
 
                     ContourString = "Name: " & _
                                     Contours(p).LineBezier(b).Type & _
                                     " Points: "
 
                     ContourString = ContourString & _
-                                    CStr(.Item(b).P1.X) & "/" & _
-                                    CStr(.Item(b).P1.Y) & "  " & _
-                                    CStr(.Item(b).P2.X) & "/" & _
-                                    CStr(.Item(b).P2.Y) & "  " & _
-                                    CStr(.Item(b).P3.X) & "/" & _
-                                    CStr(.Item(b).P3.Y)
+                                    CStr(.P1.X) & "/" & _
+                                    CStr(.P1.Y) & "  " & _
+                                    CStr(.P2.X) & "/" & _
+                                    CStr(.P2.Y) & "  " & _
+                                    CStr(.P3.X) & "/" & _
+                                    CStr(.P3.Y)
 
                 End With
 

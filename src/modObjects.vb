@@ -149,6 +149,7 @@ Public Module modObjects
         Dim ShadowAndBrushesString As String
         Dim LineWidth As Single
         Dim FontSize As Single
+        Dim TextBoundingRectangle As RectangleF
     End Structure
 
     ''' <summary>Object type codes by their use: x00 creates, x01 is in progress, x02 is finished.</summary>
@@ -184,12 +185,12 @@ Public Module modObjects
         Obj_SharpEdgesCircle = 904
         Obj_SharpEdgesRectangle = 905
         Obj_RoundEdgesCorner = 906
-        Obj_FreeLineCreate = 1000
-        Obj_FreeLineInProgress = 1001
-        Obj_FreeLine = 1002
-        Obj_ComplexLineCreate = 1100
-        Obj_ComplexLineInProgress = 1101
-        Obj_ComplexLine = 1102
+        Obj_ComplexLineCreate = 1000
+        Obj_ComplexLineInProgress = 1001
+        Obj_ComplexLine = 1002
+        Obj_FreeLineCreate = 1100
+        Obj_FreeLineInProgress = 1101
+        Obj_FreeLine = 1102
         Obj_BezierLineCreate = 1200
         Obj_BezierLineInProgress = 1201
         Obj_BezierLine = 1202
@@ -311,7 +312,7 @@ Public Module modObjects
     Public Const vgSet As Integer = 0
     Public Const EditOff As Integer = 0
     Public Const vgNotSelected As Integer = -1
-    Public Const NOT_DRAWN As Integer = -1
+    Public Const NOT_DRAWN As Integer = 0
     Public Const NO_POINTER As Integer = -1
     Public Enum vgEditState
         IsSelected = 0
@@ -384,6 +385,90 @@ Public Module modObjects
         loVertical = 1
         loDiagonal = 2
     End Enum
+
+    ' What the mouse is doing on the page (MouseAction). The names of frmVisualGlyph.9.vb
+    ' (ent_MouseAction) and of frmVisualGlyph.11.vb (mode*) that mean the same share one value.
+    Public Enum ent_MouseAction
+        Mouse_None = 1
+        Mouse_Up = 2
+        Mouse_ReSizeObject = 3
+        Mouse_MoveObject = 4
+        Mouse_DrawingNewObject = 6
+        Mouse_DragGrip = 7
+        Mouse_DrawingNewLine = 8
+        Mouse_DragObjectLineObject = 9
+        Mouse_DragObjectText1 = 10
+        Mouse_DragObjectMain = 11
+        Mouse_DragPoint = 12
+        Mouse_ReSizeSelectionFrame = 13
+    End Enum
+    Public Const modeDeleteDrawingArea As Integer = ent_MouseAction.Mouse_Up
+    Public Const modeShift As Integer = ent_MouseAction.Mouse_ReSizeObject
+    Public Const modeEditObjects As Integer = ent_MouseAction.Mouse_MoveObject
+    Public Const modeResize As Integer = 5
+    Public Const modeDragObject As Integer = ent_MouseAction.Mouse_DrawingNewObject
+    Public Const modeEditHorizontal As Integer = ent_MouseAction.Mouse_DragGrip
+    Public Const modeHeightenObject As Integer = ent_MouseAction.Mouse_DragObjectLineObject
+    Public Const modeWidenObject As Integer = ent_MouseAction.Mouse_DragObjectText1
+    Public Const modeEditDesignDeselected As Integer = 14
+    Public Const modeAddVariables As Integer = 15
+    Public Const modeCurveBounds As Integer = 16
+    Public MouseAction As Integer = ent_MouseAction.Mouse_None
+    Public MouseUpDown As String = "Up"
+    Public Const ClickWidth As Integer = 2
+
+    ' Object types under the names of frmVisualGlyph.9.vb; names no type uses get values of their own.
+    Public Enum ent_Objects
+        Object_Undefined = -1
+        Line = 200
+        Bezier_Line = 204
+        Circle = 304
+        Rounded_Rectangle = 308
+        Arrow_Line = 900
+        Square = 903
+        New_MultiLine = 1000
+        MultiLine = 1002
+        New_MultiLineHorizontal = 1100
+        MultiLine_with_Arrow_at_End = 1102
+        New_Bezier_Area_with_Lines = 1200
+        Bezier_Area_with_Lines = 1202
+        New_MultiArea = 1300
+        New_MultiLine_with_Arrow_at_End = 1400
+        MultiLineHorizontal = 1402
+        New_AreaOfComplexObject = 1500
+        vgAreaOfComplexObjectWidthObjects = 1502
+        Image = -1001
+        Circle_and_Text = -1002
+        Text_Effect = -1003
+        Drawing = -1004
+        Clock = -1005
+        Bezier_Area = -1006
+    End Enum
+    Public Const vgMultiAreaObject As Integer = 1302
+    ''' <summary>Writing directions under the names of frmVisualGlyph.9.vb.</summary>
+    Public Enum ent_Direction
+        Direction_from_Left_to_Right = eWritingDirection.LeftToRight
+        Direction_from_Right_to_Left = eWritingDirection.RightToLeft
+        Direction_from_Top_to_Bottom = eWritingDirection.TopDownLR
+        Direction_from_Bottom_to_Top = eWritingDirection.TopDown
+        Direction_from_TopLeft_to_BottomRight = eWritingDirection.TopDown90Left
+        Direction_from_BottomRight_to_TopLeft = eWritingDirection.TopDown90Right
+    End Enum
+    ' The two ruler slots of DragObjects: the horizontal ruler moves up and down, the vertical one sideways.
+    Public Const iMoveObject As Integer = 4
+    Public Const iMoveSpacing As Integer = 5
+    Public Enum ubGraphicObjects
+        obj_Graphics_GraphicObject_Image = -1101
+        obj_Background_Draw_Rectangle = -1102
+        obj_Background_Draw_Interior = -1103
+        obj_Background_Draw_Frame = -1104
+    End Enum
+    Public Const objImage As Integer = 601
+    Public Const NoSelectedObject As Integer = -1
+    Public Const iDrawSelectionFrame As Integer = 1
+    Public Const iDraggingObject As Integer = 0
+    Public Const ObjectVisible As Integer = 0
+    Public Const Deleted As Integer = -1
 
     Public Const FIRST As Integer = 0
     Public Const SECOND As Integer = 1

@@ -597,5 +597,20 @@ Partial Module modSVG
         ContourLeft = MinWidth
         ContourWidth = MaxWidth - MinWidth
     End Sub
+    ''' <summary>
+    ''' Mirrors the current glyph's svgContours within ContourLeft .. ContourLeft + ContourWidth.
+    ''' </summary>
+    Private Sub MirrorContours()
+        If IsNothing(svgContours) Then Exit Sub
+        For i As Integer = 0 To svgContours.Length - 1
+            For j As Integer = 0 To svgContours(i).LineBezier.Length - 1
+                With svgContours(i).LineBezier(j)
+                    .P1.X = 2 * ContourLeft + ContourWidth - .P1.X
+                    .P2.X = 2 * ContourLeft + ContourWidth - .P2.X
+                    .P3.X = 2 * ContourLeft + ContourWidth - .P3.X
+                End With
+            Next j
+        Next i
+    End Sub
 
 End Module

@@ -1,6 +1,6 @@
 Option Compare Text
 
-Module modUserFile
+Partial Module modUserFile
 
     ''' <summary>
     ''' Location of the open document and its four asset folders, filled by CreateSubfolders and

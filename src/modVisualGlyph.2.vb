@@ -335,7 +335,7 @@ Partial Module modVisualGlyph
         If ReadBitmapFromFile(OneObject.Text2) = False Then
           DrawErrorRectangle(g, OneObject.BoundingRectangle)
         Else
-          If IsNothing(BitmapGlyph) = False Then
+          If IsNothing(BitmapGlyph.Bitmap) = False Then
             ' A Bitmap created from a file keeps that file open until it is disposed, which is why
             ' it is disposed right after drawing.
             newBitmap = New Bitmap(FileName)

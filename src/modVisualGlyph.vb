@@ -22,7 +22,7 @@ Partial Module modVisualGlyph
     Public Glyph As structGlyph
     Public PageCounter As structPageCounter
     Public Signs As structSigns
-    Public pbFontSigns As structPbFontSigns
+    Public pbFontSigns As structPbFontSigns = New structPbFontSigns With {.Columns = picFontSignsColMax}
     Public FontProperties As structFontProperties
     Public VectorGlyph() As structVectorGlyph
     Public BitmapGlyph As structBitmapGlyph
@@ -37,9 +37,9 @@ Partial Module modVisualGlyph
     '   ---------- reg keys
     Public regKeyLastFile As String = "LastFile"
     Public regKeyPageColor As String = "PageColor"
-    Public regKeyUseZoomFactor As String = Options.useEmfZoomFactor.ToString
-    Public regKeyZoomFactor As String = Options.emfZoomFactor
-    Public regKeySignSpace As String = Options.SignSpace.ToString
+    Public regKeyUseZoomFactor As String = "UseZoomFactor"
+    Public regKeyZoomFactor As String = "ZoomFactor"
+    Public regKeySignSpace As String = "SignSpace"
     Public regKeyUserName As String = "UserName"
     Public GotFocusFromExternalProg As Boolean = False
     Public regKeyIdentification As String = "Identification"

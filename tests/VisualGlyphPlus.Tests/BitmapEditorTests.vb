@@ -1,0 +1,85 @@
+Imports System.IO
+Imports System.Reflection
+
+' The bitmap glyph editor (job 17). It needs a saved document, which sits behind the activation
+' check, so the document is written by SaveFile and the editor is opened by btnNewGlyph_Click.
+Public Class BitmapEditorTests
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function MainForm() As frmVisualGlyph
+        ' The program works on the default instance (My.Forms.frmVisualGlyph).
+        Dim MyProject As Type = GetType(frmVisualGlyph).Assembly.GetType("VisualGlyphPlus.My.MyProject")
+        Dim Forms As Object = MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        Dim f As frmVisualGlyph = CType(Forms.GetType().GetProperty("frmVisualGlyph").GetValue(Forms), frmVisualGlyph)
+        If Not f.Visible Then f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Sub Invoke(f As Form, Handler As String, Optional e As EventArgs = Nothing)
+        f.GetType().GetMethod(Handler, Flags).Invoke(f, {Nothing, If(e, EventArgs.Empty)})
+    End Sub
+
+    Private Shared Sub Drag(f As Form, Prefix As String, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer)
+        Invoke(f, Prefix & "_MouseDown", New MouseEventArgs(MouseButtons.Left, 1, x1, y1, 0))
+        Invoke(f, Prefix & "_MouseMove", New MouseEventArgs(MouseButtons.Left, 0, (x1 + x2) \ 2, (y1 + y2) \ 2, 0))
+        Invoke(f, Prefix & "_MouseMove", New MouseEventArgs(MouseButtons.Left, 0, x2, y2, 0))
+        Invoke(f, Prefix & "_MouseUp", New MouseEventArgs(MouseButtons.Left, 1, x2, y2, 0))
+    End Sub
+
+    ''' <summary>Runs btnNewGlyph_Click; the modal editor it opens gets a rectangle drawn with the
+    ''' rectangle tool and is then closed with Button.</summary>
+    Private Shared Sub DrawNewGlyph(main As frmVisualGlyph, Button As String)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each ed As frmDrawBitmap In Application.OpenForms.OfType(Of frmDrawBitmap).ToArray()
+                                   If Not ed.Visible Then Continue For
+                                   t.Stop()
+                                   Invoke(ed, "btnRectangle_Click")
+                                   Drag(ed, "picDraw", 100, 100, 160, 140)
+                                   Invoke(ed, Button)
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            Invoke(main, "btnNewGlyph_Click")
+        Finally
+            t.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_glyph_drawn_in_the_editor_is_saved_on_Apply_and_placed_as_a_602_object_and_Cancel_changes_nothing()
+        Dim f As frmVisualGlyph = MainForm()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "vgBitmapTests_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim file As String = Path.Combine(dir, "Page.vgPlus")
+        UserFilePathes.Name = "Page.vgPlus" : UserFilePathes.Path = dir : UserFilePathes.PathAndFileName = file
+        CreateSubfolders(dir)
+        ScreenObjects(0).Objects = Nothing
+        SaveFile(file)
+
+        DrawNewGlyph(f, "btnCancel_Click")
+        Assert.Empty(Directory.GetFiles(UserFilePathes.PathBitmaps))
+        Assert.Null(ScreenObjects(0).Objects)
+
+        DrawNewGlyph(f, "btnApply_Click")
+        ' The rectangle (border width 8) is cut out of the white canvas.
+        Dim saved As String = Path.Combine(UserFilePathes.PathBitmaps, "Bitmap1.png")
+        Using bmp As New Bitmap(saved)
+            Assert.InRange(bmp.Width, 66, 72) : Assert.InRange(bmp.Height, 44, 54)
+            Assert.Equal(Color.Black.ToArgb, bmp.GetPixel(bmp.Width \ 2, 2).ToArgb)
+            Assert.Equal(Color.White.ToArgb, bmp.GetPixel(bmp.Width \ 2, bmp.Height \ 2).ToArgb)
+        End Using
+        Assert.Equal("Bitmap1.png", BitmapGlyph.FileName)
+        Assert.Equal("Bitmap1.png", f.txtGlyphEditorFileName.Text)
+
+        Invoke(f, "btnDrawGlyph_Click")
+        Drag(f, "pbDraw", 200, 200, 260, 250)
+        Assert.Equal(1, ScreenObjects(0).Objects.Length)
+        Assert.Equal(602, ScreenObjects(0).Objects(0).Type)
+        Assert.Equal("Bitmap1.png", ScreenObjects(0).Objects(0).Text2)
+    End Sub
+
+End Class

@@ -1,0 +1,146 @@
+Imports System.Reflection
+
+' The page canvas (issue 5; jobs 6, 8-12 and placing 13-16): the tools' buttons, then presses,
+' moves and releases on pbDraw0 through the form's own handlers.
+Public Class CanvasTests
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function MainForm() As frmVisualGlyph
+        Dim MyProject As Type = GetType(frmVisualGlyph).Assembly.GetType("VisualGlyphPlus.My.MyProject")
+        Dim Forms As Object = MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        Dim f As frmVisualGlyph = CType(Forms.GetType().GetProperty("frmVisualGlyph").GetValue(Forms), frmVisualGlyph)
+        If Not f.Visible Then f.Show()
+        Application.DoEvents()
+        ' an empty first page, no tool, nothing selected
+        f.pbDraw0.Focus()
+        pbDrawIndex = FIRST
+        ScreenObjects(FIRST).Objects = Nothing
+        ScreenObjects(FIRST).iCurrentObject = -1
+        SelectedObjects.newObjectType = -1
+        SelectedObjects.RotatePointer = -1
+        ReDim SelectedObjects.Pointer(0)
+        SelectedObjects.Pointer(0) = -1
+        f.DeactivateAllDragObjects()
+        Return f
+    End Function
+
+    Private Shared Sub Click(f As Form, Handler As String)
+        f.GetType().GetMethod(Handler, Flags).Invoke(f, {Nothing, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Press, move and release on pbDraw0 at page points (drawing units).</summary>
+    Private Shared Sub Mouse(f As Form, x1 As Single, y1 As Single, x2 As Single, y2 As Single, Optional Button As MouseButtons = MouseButtons.Left)
+        Dim z As Single = modVisualGlyph.ZoomFactor
+        f.GetType().GetMethod("pbDraw0_MouseDown", Flags).Invoke(f, {Nothing, New MouseEventArgs(Button, 1, CInt(x1 * z), CInt(y1 * z), 0)})
+        f.GetType().GetMethod("pbDraw0_MouseMove", Flags).Invoke(f, {Nothing, New MouseEventArgs(Button, 0, CInt((x1 + x2) / 2 * z), CInt((y1 + y2) / 2 * z), 0)})
+        f.GetType().GetMethod("pbDraw0_MouseMove", Flags).Invoke(f, {Nothing, New MouseEventArgs(Button, 0, CInt(x2 * z), CInt(y2 * z), 0)})
+        f.GetType().GetMethod("pbDraw0_MouseUp", Flags).Invoke(f, {Nothing, New MouseEventArgs(Button, 1, CInt(x2 * z), CInt(y2 * z), 0)})
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function LastObject() As structObjects
+        Return ScreenObjects(FIRST).Objects(ScreenObjects(FIRST).Objects.Length - 1)
+    End Function
+
+    <Fact>
+    Public Sub ShapeToolDrawsRectangleWithFrameAndGrip()
+        Dim f = MainForm()
+        Click(f, "btnShapesRectangle_Click")
+        Mouse(f, 100, 100, 220, 170)
+
+        Dim o = LastObject()
+        Assert.Equal(305, o.Type)
+        Assert.Equal(0, o.State)
+        Assert.Equal(New RectangleF(100, 100, 120, 70), o.BlackBox)
+        Assert.Equal(ScreenObjects(FIRST).Objects.Length - 1, SelectedObjects.Pointer(0))
+        Assert.Equal(0, DragObjects(FIRST).Objects(CursorFrame).State)
+        Assert.Equal(0, DragObjects(FIRST).Objects(2).State)
+    End Sub
+
+    <Fact>
+    Public Sub PolylineGetsPointsByClicksAndEndsOnItsLastPoint()
+        Dim f = MainForm()
+        Click(f, "btnLinesLines_Click")
+        Mouse(f, 100, 100, 100, 100)
+        Mouse(f, 200, 100, 200, 100)
+        Mouse(f, 200, 200, 200, 200)
+        Assert.Equal(1001, LastObject().Type)
+        Mouse(f, 200, 200, 200, 200)
+
+        Assert.Equal(1002, LastObject().Type)
+        Assert.Equal(3, LastObject().Text1.Split(";"c).Length)
+        Assert.Equal(-1, SelectedObjects.newObjectType)
+    End Sub
+
+    <Theory>
+    <InlineData("btnGuidelinesHorizontal_Click", 900)>
+    <InlineData("btnObjectsCartouche_Click", 312)>
+    <InlineData("btnSelectedRubric_Click", 400)>
+    <InlineData("btnSelectDestroyed_Click", 401)>
+    <InlineData("btnText_Click", 100)>
+    Public Sub ToolPlacesObjectOfItsType(Handler As String, Type As Integer)
+        Dim f = MainForm()
+        f.tbInputText.Text = "Text"
+        Click(f, Handler)
+        Mouse(f, 150, 150, 300, 260)
+
+        Assert.Equal(Type, LastObject().Type)
+        Assert.Equal(0, LastObject().State)
+    End Sub
+
+    <Fact>
+    Public Sub ClickSelectsAndDragMovesTheObject()
+        Dim f = MainForm()
+        Click(f, "btnShapesEllipse_Click")
+        Mouse(f, 100, 100, 200, 160)
+        Click(f, "btnResetShapes_Click")
+        Mouse(f, 150, 130, 150, 130)
+        Assert.Equal(0, SelectedObjects.Pointer(0))
+
+        Mouse(f, 150, 130, 180, 150)
+
+        Assert.Equal(New RectangleF(130, 120, 100, 60), ScreenObjects(FIRST).Objects(0).BlackBox)
+    End Sub
+
+    <Fact>
+    Public Sub RubberBandSelectsSeveralAndDeleteRemovesThem()
+        Dim f = MainForm()
+        Click(f, "btnShapesRectangle_Click")
+        Mouse(f, 100, 100, 150, 150)
+        Mouse(f, 200, 200, 260, 250)
+        Click(f, "btnResetShapes_Click")
+
+        Mouse(f, 50, 50, 400, 400)
+        Assert.Equal({0, 1}, SelectedObjects.Pointer)
+        Assert.Equal(0, DragObjects(FIRST).Objects(CursorFrame).State)
+
+        ' Ctrl+Delete (frmVisualGlyph_KeyUp) deletes through DeleteObject after "Delete object(s)"
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each dlg As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If dlg IsNot f AndAlso dlg.Visible AndAlso dlg.Modal Then dlg.DialogResult = DialogResult.Yes
+                               Next
+                           End Sub
+        t.Start()
+        f.GetType().GetMethod("DeleteObject", Flags).Invoke(f, Nothing)
+        t.Stop()
+
+        Assert.Equal(-1, ScreenObjects(FIRST).Objects(0).State)
+        Assert.Equal(-1, ScreenObjects(FIRST).Objects(1).State)
+    End Sub
+
+    <Fact>
+    Public Sub RightClickOpensTheMenuOfTheSelectedType()
+        Dim f = MainForm()
+        Click(f, "btnShapeTable_Click")
+        Mouse(f, 100, 100, 200, 200)
+
+        Mouse(f, 150, 150, 150, 150, MouseButtons.Right)
+
+        Assert.True(f.cmsEditObjects.Visible)
+        Assert.Equal("Rows / Cols", f.mnuObjects04.Text)
+        f.cmsEditObjects.Close()
+    End Sub
+
+End Class

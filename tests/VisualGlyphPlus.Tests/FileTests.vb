@@ -1,0 +1,177 @@
+Imports System.IO
+Imports System.Reflection
+
+' Documents (job 27) and object export/import (job 25). The gated buttons stay disabled in the
+' test version, so the tests call the handlers' own code: SaveFile, ReadFile and the export and
+' import handlers of the main window.
+Public Class FileTests
+
+    Private Shared Function MainForm() As frmVisualGlyph
+        ' The program works on the default instance (My.Forms.frmVisualGlyph).
+        Dim MyProject As Type = GetType(frmVisualGlyph).Assembly.GetType("VisualGlyphPlus.My.MyProject")
+        Dim Forms As Object = MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        Dim f As frmVisualGlyph = CType(Forms.GetType().GetProperty("frmVisualGlyph").GetValue(Forms), frmVisualGlyph)
+        If Not f.Visible Then f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Sub Invoke(f As Form, Handler As String)
+        f.GetType().GetMethod(Handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, {Nothing, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Runs action; every modal window it opens is answered: file dialogs get FileName
+    ''' and OK, other windows (message boxes) are closed and their texts collected.</summary>
+    Private Shared Function AnswerDialogs(action As Action, FileName As String) As List(Of String)
+        Dim Texts As New List(Of String)
+        Dim main As Form = MainForm()
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each dlg As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If dlg Is main OrElse Not dlg.Visible OrElse Not dlg.Modal Then Continue For
+                                   Dim fileBox As Control = FindControl(dlg, Function(c) TypeOf c Is ComboBox)
+                                   If fileBox IsNot Nothing Then
+                                       fileBox.Text = FileName
+                                       CType(FindControl(dlg, Function(c) TypeOf c Is Button AndAlso (c.Text.Contains("Save") OrElse c.Text.Contains("Open"))), Button).PerformClick()
+                                   Else
+                                       Dim fi As FieldInfo = dlg.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                       Texts.Add(If(fi Is Nothing, dlg.Text, CStr(fi.GetValue(dlg))))
+                                       dlg.DialogResult = DialogResult.Cancel
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+        End Try
+        Return Texts
+    End Function
+
+    Private Shared Function FindControl(parent As Control, match As Func(Of Control, Boolean)) As Control
+        For Each c As Control In parent.Controls
+            If match(c) Then Return c
+            Dim inner As Control = FindControl(c, match)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function NewObject(Type As Integer, x As Single, y As Single, w As Single, h As Single) As structObjects
+        Dim o As New structObjects With {.Type = Type, .Text1 = "", .Text2 = "", .Text3 = "", .FontStyle = "",
+            .BorderColor = Color.Black.ToArgb, .BackColor = Color.Yellow.ToArgb, .LineWidth = 2, .ActiveBrush = -1, .iFontName = 1}
+        o.BlackBox = New RectangleF(x, y, w, h) : o.BoundingRectangle = o.BlackBox : o.GlyphPosition = New PointF(x, y)
+        Return o
+    End Function
+
+    ''' <summary>A sign, a line with arrow heads, a filled rectangle and a two-line text.</summary>
+    Private Shared Function SamplePage() As structObjects()
+        Dim sign As structObjects = NewObject(1, 100, 120, 30, 40)
+        sign.Glyph = &HE000 : sign.FontSize = 22 : sign.Angle = 90 : sign.Mirror = True : sign.BlackBox = New RectangleF(3, 5, 30, 40)
+        Dim line As structObjects = NewObject(202, 50, 300, 200, 10)
+        line.Text1 = "50,300;250,310" : line.Text2 = "LR,8,6" : line.DashStyle = 1
+        Dim shape As structObjects = NewObject(300, 60, 400, 150, 80)
+        shape.ActiveBrush = 0 : shape.Layer = 1
+        Dim text As structObjects = NewObject(100, 300, 500, 200, 60)
+        text.Text1 = "VisualGlyph" & vbCrLf & "Text" : text.Text2 = "Arial" : text.Text3 = "True" : text.FontSize = 11 : text.FontStyle = "Bold"
+        Return {sign, line, shape, text}
+    End Function
+
+    Private Shared Sub AssertSameObject(expected As structObjects, actual As structObjects, Optional dx As Single = 0, Optional dy As Single = 0)
+        Assert.Equal(expected.Type, actual.Type)
+        Assert.Equal(expected.State, actual.State)
+        For Each pair In {({expected.Text1, actual.Text1}), ({expected.Text2, actual.Text2}), ({expected.Text3, actual.Text3})}
+            Dim e() As String = pair(0).Split(","c, ";"c), a() As String = pair(1).Split(","c, ";"c)
+            Assert.Equal(e.Length, a.Length)
+            For i As Integer = 0 To e.Length - 1
+                If IsNumeric(e(i)) Then Assert.InRange(CSng(a(i)), CSng(e(i)) - 0.01F, CSng(e(i)) + 0.01F) Else Assert.Equal(e(i), a(i))
+            Next
+        Next
+        Assert.Equal(expected.BorderColor, actual.BorderColor) : Assert.Equal(expected.BackColor, actual.BackColor)
+        Assert.Equal(expected.FontSize, actual.FontSize) : Assert.Equal(expected.FontStyle, actual.FontStyle)
+        Assert.Equal(expected.DashStyle, actual.DashStyle) : Assert.Equal(expected.iFontName, actual.iFontName)
+        Assert.Equal(expected.Glyph, actual.Glyph) : Assert.Equal(expected.Angle, actual.Angle)
+        Assert.Equal(expected.Mirror, actual.Mirror) : Assert.Equal(expected.ActiveBrush, actual.ActiveBrush) : Assert.Equal(expected.Layer, actual.Layer)
+        Assert.InRange(actual.LineWidth, expected.LineWidth - 0.01F, expected.LineWidth + 0.01F)
+        Dim ev() As Single = {expected.GlyphPosition.X - dx, expected.GlyphPosition.Y - dy, expected.BoundingRectangle.X - dx, expected.BoundingRectangle.Y - dy, expected.BoundingRectangle.Width, expected.BoundingRectangle.Height,
+                              expected.BlackBox.X - dx, expected.BlackBox.Y - dy, expected.BlackBox.Width, expected.BlackBox.Height}
+        Dim av() As Single = {actual.GlyphPosition.X, actual.GlyphPosition.Y, actual.BoundingRectangle.X, actual.BoundingRectangle.Y, actual.BoundingRectangle.Width, actual.BoundingRectangle.Height,
+                              actual.BlackBox.X, actual.BlackBox.Y, actual.BlackBox.Width, actual.BlackBox.Height}
+        For i As Integer = 0 To ev.Length - 1
+            Assert.InRange(av(i), ev(i) - 0.01F, ev(i) + 0.01F)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SaveFile_then_ReadFile_in_a_fresh_document_gives_the_same_objects()
+        Dim f As frmVisualGlyph = MainForm()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "vgFileTests_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim file As String = Path.Combine(dir, "Page.vgPlus")
+        Dim expected() As structObjects = SamplePage()
+        ScreenObjects(0).Objects = CType(expected.Clone(), structObjects())
+
+        ' The part of Save As after its dialog.
+        UserFilePathes.Name = "Page.vgPlus" : UserFilePathes.Path = dir : UserFilePathes.PathAndFileName = file
+        CreateSubfolders(dir)
+        SaveFile(file)
+        Assert.True(FileSaved)
+        Assert.True(Directory.Exists(Path.Combine(dir, DirName_Bitmaps)) AndAlso Directory.Exists(Path.Combine(dir, DirName_VectorGlyphs)))
+        Assert.StartsWith("*", IO.File.ReadAllText(file))
+
+        Invoke(f, "btnNew_Click")
+        Assert.Null(ScreenObjects(0).Objects)
+
+        f.ReadFile(file)
+        Assert.Equal(file, UserFilePathes.PathAndFileName)
+        Assert.Equal(expected.Length, ScreenObjects(0).Objects.Length)
+        For i As Integer = 0 To expected.Length - 1
+            AssertSameObject(expected(i), ScreenObjects(0).Objects(i))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Selected_objects_go_to_a_vgObjects_file_and_the_clipboard_and_come_back_by_import()
+        Dim f As frmVisualGlyph = MainForm()
+        Dim page() As structObjects = SamplePage()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "vgFileTests_" & Guid.NewGuid().ToString("N") & ".vgObjects")
+        Dim frame As New RectangleF(40, 290, 300, 200)
+        For Each route In {({"btnExportImportSave_Click", "btnFileImport_Click"}), ({"btnClipboardExport_Click", "btnClipboardImport_Click"})}
+            ScreenObjects(0).Objects = CType(page.Clone(), structObjects())
+            SelectedObjects.Pointer = {1, 2}
+            DragObjects(0).Objects(1).State = 0 : DragObjects(0).Objects(1).Rectangle = frame
+            AnswerDialogs(Sub() Invoke(f, route(0)), file)
+            ScreenObjects(0).Objects = Nothing
+
+            AnswerDialogs(Sub() Invoke(f, route(1)), file)
+            ' The export keeps positions relative to the selection frame; import adds them as
+            ' they are and selects them.
+            Assert.Equal(2, ScreenObjects(0).Objects.Length)
+            Assert.Equal({0, 1}, SelectedObjects.Pointer)
+            Assert.False(FileSaved)
+            Dim line As structObjects = page(1)
+            line.Text1 = "10,10;210,20"
+            AssertSameObject(line, ScreenObjects(0).Objects(0), frame.X, frame.Y)
+            AssertSameObject(page(2), ScreenObjects(0).Objects(1), frame.X, frame.Y)
+        Next
+        Assert.StartsWith("#VisualGlyph=", Clipboard.GetText())
+    End Sub
+
+    <Fact>
+    Public Sub A_file_that_is_no_document_is_refused_and_leaves_a_new_document()
+        Dim f As frmVisualGlyph = MainForm()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "vgFileTests_" & Guid.NewGuid().ToString("N") & ".txt")
+        IO.File.WriteAllText(file, "Not a VisualGlyph+ document")
+        FileSaved = True
+
+        Dim messages As List(Of String) = AnswerDialogs(Sub() f.ReadFile(file), "")
+
+        Assert.Contains(messages, Function(m) m.Contains("E01.01.01") AndAlso m.Contains("Header not found"))
+        Assert.Contains(messages, Function(m) m.Contains("E02.28.01") AndAlso m.Contains("Invalid or no pages"))
+        Assert.Equal("", UserFilePathes.PathAndFileName)
+        Assert.Null(ScreenObjects(0).Objects)
+        Assert.Equal("VisualGlyph+", f.Text)
+    End Sub
+
+End Class

@@ -1,0 +1,91 @@
+Imports System.Drawing.Printing
+Imports System.Reflection
+
+' Print preview and print (28), printing a sign group (5). The printed pages are caught with a
+' PreviewPrintController on the program's PrintDocument, so they can be looked at.
+Public Class PrintTests
+
+    ''' <summary>True when the page image has dark pixels inside the rectangle given in screen pixels
+    ''' of the page (96 per inch; the page image is in hundredths of an inch).</summary>
+    Private Shared Function HasInk(page As Image, r As RectangleF) As Boolean
+        Dim bmp As New Bitmap(page)
+        Dim k As Single = bmp.Width / (page.PhysicalDimension.Width / 100.0F * 96.0F)
+        For x As Integer = CInt(r.Left * k) To CInt(r.Right * k)
+            For y As Integer = CInt(r.Top * k) To CInt(r.Bottom * k)
+                If x < bmp.Width AndAlso y < bmp.Height AndAlso bmp.GetPixel(x, y).GetBrightness() < 0.5 Then Return True
+            Next
+        Next
+        Return False
+    End Function
+
+    Private Shared Function PreviewPages(ppd As PrintPreviewDialog) As PreviewPageInfo()
+        For Each fi As FieldInfo In GetType(PrintPreviewControl).GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
+            If fi.FieldType Is GetType(PreviewPageInfo()) Then Return CType(fi.GetValue(ppd.PrintPreviewControl), PreviewPageInfo())
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub Preview_draws_the_objects_of_the_page_where_they_stand()
+        Dim f As frmVisualGlyph = MainForm()
+        SignAndRectangleWithSignSelected()
+        Dim pages() As PreviewPageInfo = Nothing
+        AnswerDialogs(Sub() Invoke(f, "btnPrintPreview_Click"), Sub(dlg)
+                                                                    pages = PreviewPages(CType(dlg, PrintPreviewDialog))
+                                                                    dlg.Close()
+                                                                End Sub)
+        Assert.Single(pages)
+        Assert.True(HasInk(pages(0).Image, New RectangleF(100, 600, 150, 80)))
+        Assert.False(HasInk(pages(0).Image, New RectangleF(300, 300, 100, 100)))
+    End Sub
+
+    <Fact>
+    Public Sub Print_range_selected_prints_only_the_selected_sign()
+        Dim f As frmVisualGlyph = MainForm()
+        SignAndRectangleWithSignSelected()
+        Dim pc As New PreviewPrintController
+        f.pDoc.PrintController = pc
+        Try
+            AnswerDialogs(Sub() Invoke(f, "btnPrint_Click"), Sub(dlg)
+                                                                 Dim p As frmPrint = CType(dlg, frmPrint)
+                                                                 p.rbSelected.Checked = True
+                                                                 ' Print is disabled in the test version; what its Print
+                                                                 ' button stores for a selection, then it hides the form.
+                                                                 With PrinterProperties
+                                                                     .PrinterName = p.cmbPrinter.Text : .Zoom = 100 : .Center = False
+                                                                     .PrintPreview = False : .NumberOfCopies = 1 : .DocumentName = "vgPrintTests"
+                                                                 End With
+                                                                 p.Cancel = False : p.Visible = False
+                                                             End Sub)
+        Finally
+            f.pDoc.PrintController = New StandardPrintController
+        End Try
+        Dim pages() As PreviewPageInfo = pc.GetPreviewPageInfo()
+        Assert.Single(pages)
+        Assert.True(HasInk(pages(0).Image, New RectangleF(90, 110, 70, 80)))
+        Assert.False(HasInk(pages(0).Image, New RectangleF(100, 600, 150, 80)))
+    End Sub
+
+    <Fact>
+    Public Sub Print_group_in_the_sign_list_prints_the_signs_of_the_group()
+        MainForm()
+        Dim h As frmHieroGlyphs = frmHieroGlyphsInstance()
+        h.Show()
+        ' The sign list swallows its first selection.
+        h.tv.SelectedNode = h.tv.Nodes(0).Nodes(0) : h.tv.SelectedNode = h.tv.Nodes(0) : h.tv.SelectedNode = h.tv.Nodes(0).Nodes(0)
+        Dim pc As New PreviewPrintController
+        h.pDoc.PrintController = pc
+        AnswerDialogs(Sub() Invoke(h, "tsbPrint_Click"), Sub(dlg) CType(dlg, frmSelectPrinter).btnPrint.PerformClick())
+        Dim pages() As PreviewPageInfo = pc.GetPreviewPageInfo()
+        Assert.Single(pages)
+        ' Title and the first row of signs.
+        Assert.True(HasInk(pages(0).Image, New RectangleF(40, 120, 700, 100)))
+    End Sub
+
+    Private Shared Function frmHieroGlyphsInstance() As frmHieroGlyphs
+        Dim MyProject As Type = GetType(frmVisualGlyph).Assembly.GetType("VisualGlyphPlus.My.MyProject")
+        Dim Forms As Object = MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        Return CType(Forms.GetType().GetProperty("frmHieroGlyphs").GetValue(Forms), frmHieroGlyphs)
+    End Function
+
+End Class

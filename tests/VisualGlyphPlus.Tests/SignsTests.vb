@@ -1,0 +1,138 @@
+Imports System.Reflection
+
+' Sign entry, writing directions, new-sign settings and editing a placed sign (issue 7), through
+' the main window's own handlers on a new document.
+Public Class SignsTests
+
+    Friend Shared Function NewDocument() As frmVisualGlyph
+        Dim MyProject As Type = GetType(frmVisualGlyph).Assembly.GetType("VisualGlyphPlus.My.MyProject")
+        Dim Forms As Object = MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        Dim f As frmVisualGlyph = CType(Forms.GetType().GetProperty("frmVisualGlyph").GetValue(Forms), frmVisualGlyph)
+        If Not f.Visible Then f.Show()
+        Application.DoEvents()
+        FileSaved = True
+        Handler(f, "btnNew_Click")
+        Return f
+    End Function
+
+    Friend Shared Sub Handler(f As Form, Name As String, Optional Sender As Object = Nothing, Optional e As EventArgs = Nothing)
+        f.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, {Sender, If(e, EventArgs.Empty)})
+    End Sub
+
+    ''' <summary>Types the codes into the input box and presses Enter; returns the selected (placed) signs.</summary>
+    Friend Shared Function TypeCodes(f As frmVisualGlyph, Codes As String) As structObjects()
+        f.tbInputGlyphFoot.Text = Codes
+        f.tbInputGlyphFoot_KeyPress(f.tbInputGlyphFoot, New KeyPressEventArgs(ChrW(13)))
+        Return SelectedObjects.Pointer.Select(Function(i) ScreenObjects(0).Objects(i)).ToArray()
+    End Function
+
+    ''' <summary>Runs action and closes each message box it opens; returns their texts.</summary>
+    Friend Shared Function Messages(action As Action) As List(Of String)
+        Dim Texts As New List(Of String)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each dlg As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If Not dlg.Visible OrElse Not dlg.Modal Then Continue For
+                                   Dim fi As FieldInfo = dlg.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                   Texts.Add(If(fi Is Nothing, dlg.Text, CStr(fi.GetValue(dlg))))
+                                   dlg.DialogResult = DialogResult.Cancel
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+        End Try
+        Return Texts
+    End Function
+
+    <Fact>
+    Public Sub A1_and_Enter_places_the_sign_at_the_cursor()
+        Dim f As frmVisualGlyph = NewDocument()
+        Dim Cursor As RectangleF = DragObjects(0).Objects(0).Rectangle
+        Dim Placed() As structObjects = TypeCodes(f, "A1")
+        Assert.Single(Placed)
+        Assert.Equal(&HE000, Placed(0).Glyph)
+        Assert.Equal(1, Placed(0).Type)
+        Assert.Equal(0, Placed(0).State)
+        Assert.Equal(22, Placed(0).FontSize)
+        Assert.Equal(Color.Black.ToArgb, Placed(0).BorderColor)
+        Assert.InRange(Placed(0).BoundingRectangle.X, Cursor.X - 0.5F, Cursor.X + 0.5F)
+        Assert.True(DragObjects(0).Objects(0).Rectangle.X > Placed(0).BoundingRectangle.Right - 1)
+        Assert.Equal("", f.tbInputGlyphFoot.Text)
+    End Sub
+
+    <Fact>
+    Public Sub A_group_places_its_signs_one_above_the_other()
+        Dim f As frmVisualGlyph = NewDocument()
+        Dim Placed() As structObjects = TypeCodes(f, "G17:N35")
+        Assert.Equal({&HE0EE, &HE187}, Placed.Select(Function(o) o.Glyph).ToArray())
+        Assert.True(Placed(0).BoundingRectangle.Bottom <= Placed(1).BoundingRectangle.Top + 1)
+    End Sub
+
+    <Fact>
+    Public Sub A_phonetic_value_places_its_sign()
+        Dim f As frmVisualGlyph = NewDocument()
+        Assert.Equal(&HE0CC, TypeCodes(f, "nfr").Single().Glyph)
+    End Sub
+
+    <Fact>
+    Public Sub An_unknown_code_is_refused_and_stays_in_the_input_box()
+        Dim f As frmVisualGlyph = NewDocument()
+        Dim Said As List(Of String) = Messages(Sub() TypeCodes(f, "Q99"))
+        Assert.Contains(Said, Function(m) m.Contains("Sign <Q99> not found"))
+        Assert.Null(ScreenObjects(0).Objects)
+        Assert.Equal("Q99", f.tbInputGlyphFoot.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Right_to_left_mirrors_the_next_sign_and_moves_the_cursor_left()
+        Dim f As frmVisualGlyph = NewDocument()
+        f.btnRightToLeft_Click(Nothing, Nothing)
+        Assert.Equal(11, Glyph.CurrentWritingDirection)
+        Assert.Equal(Color.Black, f.btnRightToLeft.ForeColor)
+        Dim CursorX As Single = DragObjects(0).Objects(0).Rectangle.X
+        Dim Placed As structObjects = TypeCodes(f, "A1").Single()
+        Assert.True(Placed.Mirror)
+        Assert.True(DragObjects(0).Objects(0).Rectangle.X < CursorX)
+        f.btnLeftToRight_Click(Nothing, Nothing)
+    End Sub
+
+    <Fact>
+    Public Sub Size_design_colour_rotation_and_line_width_change_the_next_sign()
+        Dim f As frmVisualGlyph = NewDocument()
+        f.nudFontSize.Value = 44
+        f.rbDesignOutline.Checked = True
+        f.tbStyleLineWidth.Value = 4
+        f.btnGlyphColorBlack_Click(f.btnGlyphColorRed, EventArgs.Empty)
+        Handler(f, "btnRotate0_Click", f.btnRotate90)
+        Handler(f, "btnMirrorFalse_Click", f.btnMirrorTrue)
+        Dim Placed As structObjects = TypeCodes(f, "A1").Single()
+        Assert.Equal(44, Placed.FontSize)
+        Assert.Equal(3, Placed.Type)
+        Assert.Equal(2, Placed.LineWidth)
+        Assert.Equal(Color.Red.ToArgb, Placed.BorderColor)
+        Assert.Equal(90, Placed.Angle)
+        Assert.True(Placed.Mirror)
+        Assert.Equal("Rotation Angle: 90", f.grbRotationAngle.Text)
+    End Sub
+
+    <Fact>
+    Public Sub A_placed_sign_is_edited_from_the_edit_tab()
+        Dim f As frmVisualGlyph = NewDocument()
+        TypeCodes(f, "A1")
+        f.tbEditGlyph.Text = "G17"
+        f.tbEditGlyph_KeyPress(f.tbEditGlyph, New KeyPressEventArgs(ChrW(13)))
+        Handler(f, "btnEditRotate90_Click")
+        Handler(f, "btnEditGlyphColorRed_Click")
+        Handler(f, "btnEditMirrorTrue_Click")
+        With ScreenObjects(0).Objects(0)
+            Assert.Equal(&HE0EE, .Glyph)
+            Assert.Equal(90, .Angle)
+            Assert.Equal(Color.Red.ToArgb, .BorderColor)
+            Assert.True(.Mirror)
+        End With
+    End Sub
+
+End Class

@@ -1,0 +1,76 @@
+Imports System.IO
+Imports System.Reflection
+
+' The start (job 1) and help (job 32): the main window as My.MyApplication opens it, the sign
+' definitions Load reads, and the help file F1 opens.
+Public Class StartTests
+
+    Private Shared Function MainForm() As frmVisualGlyph
+        ' The program works on the default instance (My.Forms.frmVisualGlyph), the form OnCreateMainForm names.
+        Dim MyProject As Type = GetType(frmVisualGlyph).Assembly.GetType("VisualGlyphPlus.My.MyProject")
+        Dim Forms As Object = MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        Dim f As frmVisualGlyph = CType(Forms.GetType().GetProperty("frmVisualGlyph").GetValue(Forms), frmVisualGlyph)
+        If Not f.Visible Then f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Start_opens_the_test_version_on_an_empty_A4_page_with_the_red_cursor()
+        Dim f As frmVisualGlyph = MainForm()
+
+        Assert.Equal("VisualGlyph+ (Test Version)", f.Text)
+        Assert.False(f.btnSave.Enabled)
+        Assert.Equal(New SizeF(210, 297), PageSizeMM)
+        Assert.Equal(1, arrPages.Length)
+        With DragObjects(pbDrawIndex).Objects(0)
+            Assert.Equal(vgSet, .State)
+            Assert.Equal(Color.Red.ToArgb, .BackColor)
+            Assert.Equal(CSng(Options.CursorWidth), .Rectangle.Width)
+        End With
+        Assert.Equal(8, DragObjects(1).Objects.Length)
+        Assert.Equal("vgPlus01", getFontName(1))
+    End Sub
+
+    <Fact>
+    Public Sub Sign_codes_and_phonetic_values_resolve_to_the_vgPlus01_signs()
+        MainForm()
+
+        Signs.GGSignOrValue(0) = "G17"
+        Assert.True(getFontAndFontPosition(0))
+        Assert.Equal("vgPlus01", Signs.FontNames(0))
+        Assert.Equal(&HE0DE + 16, Signs.FontPosition(0))
+
+        Signs.GGSignOrValue(1) = "n"
+        Assert.True(getFontAndFontPosition(1))
+        Assert.Equal(&HE165 + 34, Signs.FontPosition(1))
+
+        Signs.GGSignOrValue(2) = "A99"
+        Assert.False(getFontAndFontPosition(2))
+    End Sub
+
+    <Fact>
+    Public Sub Without_vgGlyphDefinitions_the_reader_returns_the_message_instead_of_OK()
+        MainForm()
+        Dim KeepPath As String = AppPath
+        Try
+            AppPath = Path.Combine(Path.GetTempPath(), "vgStartTests_" & Guid.NewGuid().ToString("N"))
+            Directory.CreateDirectory(AppPath)
+            Dim sMessage As String = ReadGlyphDefinitions()
+            Assert.NotEqual("OK", sMessage)
+            Assert.Contains("vgGlyphDefinitions.txt> not found", sMessage)
+        Finally
+            AppPath = KeepPath
+            Assert.Equal("OK", ReadGlyphDefinitions())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Help_file_beside_the_program_has_every_HelpTOC_topic()
+        Dim sHelp As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(GetType(frmVisualGlyph).Assembly.Location), frmVisualGlyph.HelpFileName))
+        For Each Topic As String In [Enum].GetNames(GetType(HelpTOC))
+            Assert.Contains("id=""" & Topic & """", sHelp)
+        Next
+    End Sub
+
+End Class
