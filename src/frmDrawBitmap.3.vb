@@ -165,6 +165,10 @@ Partial Public Class frmDrawBitmap
     ''' </summary>
     Private Sub DrawOnBackgroundImage(ByVal Action As Integer)
         Call DrawVectorGraphicsOnBitmap(gBackGroundImage)
+        ' libgdiplus (Mono) crashes turning the 24bpp bitmap made empty in Load and drawn on; its
+        ' clone turns safely.
+        CurrentBitmap.BackGroundImage = CType(CurrentBitmap.BackGroundImage.Clone, Bitmap)
+        gBackGroundImage = Graphics.FromImage(CurrentBitmap.BackGroundImage)
         currentObject.Action = Action
 
         Select Case Action

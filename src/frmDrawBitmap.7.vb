@@ -105,7 +105,8 @@ Partial Public Class frmDrawBitmap
             End If
         End If
         If DragPoints.BezierPointsVisible Then DrawBezierPoints(g)
-        If DragPoints.RotatePointVisible Then DrawRotationRoundDragPoint(g)
+        ' The rotation handle needs a frame with a size (its arm is half the diagonal).
+        If DragPoints.RotatePointVisible And (DragPoints.SelectionFrame.Width <> 0 Or DragPoints.SelectionFrame.Height <> 0) Then DrawRotationRoundDragPoint(g)
     End Sub
 
     ''' <summary>

@@ -304,7 +304,7 @@ Public Class frmThumbnail
 
         For Each File As String In datFiles
 
-            Dim myarray() As String = File.Split("\"c)
+            Dim myarray() As String = File.Split("\"c, "/"c)
             Item = myarray(myarray.Length - 1)
 
             'copy only good files to an array:

@@ -606,7 +606,8 @@ Partial Public Class frmVisualGlyph
         For Each SelectedPaperSize In pDoc.PrinterSettings.PaperSizes
             ' Option Compare Text makes this comparison ignore case. The loop does not stop at a
             ' match, so the last entry of that PaperKind in the printer's list is the one kept.
-            If (SelectedPaperSize.Kind.ToString = PaperSizeName) Then
+            ' Under Mono (CUPS) A4 comes as Kind Custom with the name "A4".
+            If (SelectedPaperSize.Kind.ToString = PaperSizeName) OrElse (SelectedPaperSize.PaperName = PaperSizeName) Then
                 pDoc.DefaultPageSettings.PaperSize = SelectedPaperSize
                 PaperSizeFound = True
             End If

@@ -185,7 +185,7 @@ Partial Public Class frmVisualGlyph
         ' Option Compare Text makes this match case-insensitive. The loop has no exit, so the last
         ' matching paper size wins.
         For Each Papersize As System.Drawing.Printing.PaperSize In pDoc.PrinterSettings.PaperSizes
-            If Papersize.Kind.ToString = FindPapertype Then
+            If Papersize.Kind.ToString = FindPapertype OrElse Papersize.PaperName = FindPapertype Then
                 pDoc.DefaultPageSettings.PaperSize = Papersize
                 PapertypeOK = True
             End If
@@ -222,6 +222,7 @@ Partial Public Class frmVisualGlyph
         PrinterProperties.PrintPreview = True
         ' These indices follow the order of the standard preview toolbar. If that order changes,
         ' the wrong buttons are hidden.
+        If TypeOf ppd.Controls.Item(1) Is ToolStrip Then
         CType(ppd.Controls.Item(1), ToolStrip).Items(0).Visible = False     'Button print
         CType(ppd.Controls.Item(1), ToolStrip).Items(2).Visible = False
         CType(ppd.Controls.Item(1), ToolStrip).Items(3).Visible = False
@@ -232,6 +233,10 @@ Partial Public Class frmVisualGlyph
         CType(ppd.Controls.Item(1), ToolStrip).Items(9).Text = "Close"
         CType(ppd.Controls.Item(1), ToolStrip).Items(vgMarginObject).Visible = False    'margins
         CType(ppd.Controls.Item(1), ToolStrip).Items(vgPageObject).Visible = False      'page
+        Else
+            ' Mono's preview has a ToolBar first; its first button prints, and printing is gated.
+            CType(ppd.Controls.Item(0), ToolBar).Buttons(0).Visible = False
+        End If
         ppd.FindForm.Text = "Preview"
 
         Dim r As Rectangle

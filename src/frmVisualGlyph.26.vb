@@ -127,6 +127,8 @@ Partial Public Class frmVisualGlyph
                     CreateImageObject(CreateBitmapImage.FileName, MouseXY.xDown, MouseXY.yDown)
                 Case 602
                     CreateBitmapGlyph(MouseXY.xDown, MouseXY.yDown)
+                Case 603
+                    CreateVectorGlyphObject(MouseXY.xDown, MouseXY.yDown)
                 Case 200 To 204, 900, 901
                     CreateScreenObject(iType, LineProperties, MouseXY.xDown, MouseXY.yDown)
                 Case 312

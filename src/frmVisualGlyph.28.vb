@@ -197,4 +197,23 @@ Partial Public Class frmVisualGlyph
     End Sub
 #End Region
 
+#Region "Windows enabled again after a dialog hides itself (Mono)"
+    ' Under Mono a modal dialog that ends with Visible = False, as most dialogs here do, leaves the
+    ' windows below it disabled. When the program is idle, the topmost shown dialog, or with no
+    ' dialog shown every window, is enabled again.
+    Private Sub frmVisualGlyph_Load_EnableWindows(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        AddHandler Application.Idle, AddressOf EnableWindowsAfterDialogs
+    End Sub
+
+    Private Sub EnableWindowsAfterDialogs(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim TopDialog As Form = Nothing
+        For Each frm As Form In Application.OpenForms
+            If frm.Visible AndAlso frm.Modal Then TopDialog = frm
+        Next
+        For Each frm As Form In Application.OpenForms
+            If frm.Visible AndAlso Not frm.Enabled AndAlso (TopDialog Is Nothing OrElse frm Is TopDialog) Then frm.Enabled = True
+        Next
+    End Sub
+#End Region
+
 End Class

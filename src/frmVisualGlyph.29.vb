@@ -99,14 +99,13 @@ Partial Public Class frmVisualGlyph
     End Sub
 
     ''' <summary>
-    ''' The first group of the StartParameters header key: margin distance, line break mode, the
-    ''' current page surface and the cursor rows of both surfaces.
+    ''' The first group of the StartParameters header key: line break mode, the current page
+    ''' surface and the cursor rows of both surfaces (the margin distance comes with the
+    ''' DistanceToMargin key). ResetFrmVisualGlyph has already checked the automatic line break.
     ''' </summary>
     Public Sub setStartParameters()
         With StartParameters
-            nudSetCursorMargin.Value = .nudSetCursorMargin
-            rbNewlineAutomatic.Checked = .rbNewlineAutomatic
-            rbNewlineManuel.Checked = .rbNewlineManuel
+            If .rbNewlineManuel Then rbNewlineManuel.Checked = True
             pbDrawIndex = .pbDrawIndex
             RowColIndex01(0) = .RowColIndex01(0)
             RowColIndex01(1) = .RowColIndex01(1)

@@ -97,9 +97,31 @@ Partial Module modDrawVectorGlyph
                 .Type = vgOneBezierOfContour
                 .P1 = New PointF(cx + ux(i) * rx, cy + uy(i) * ry)
                 .P2 = New PointF(.P1.X + ux(n) * k * rx, .P1.Y + uy(n) * k * ry)
-                .P3 = New PointF(cx + ux(n) * rx - ux(i) * k * rx, cy + uy(n) * ry - uy(i) * k * ry)
+                .P3 = New PointF(cx + ux(n) * rx + ux(i) * k * rx, cy + uy(n) * ry + uy(i) * k * ry)
             End With
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Fills the current object (from addEmptyObject) as the vector glyph chosen in the main window
+    ''' (type 603) at x, y: Text2 its file, Text1 its own "width,height", Text3 the colour, FontStyle
+    ''' the fill, and mirror and line width as set there. Its size is dragged like a bitmap glyph's.
+    ''' </summary>
+    Public Sub CreateVectorGlyphObject(ByVal x As Single, ByVal y As Single)
+        Dim FileName As String = frmVisualGlyph.txtVectorGlyphFileName.Text
+        Dim Bounds As RectangleF = VectorGlyph(getVectorGlyphPointer(FileName)).BoundingRectangle
+        With ScreenObjects(pbDrawIndex).Objects(ScreenObjects(pbDrawIndex).iCurrentObject)
+            .State = 0
+            .Type = 603
+            .BlackBox = New RectangleF(x, y, SizeGripWidth, SizeGripWidth)
+            .BoundingRectangle = .BlackBox
+            .Text1 = Bounds.Width & "," & Bounds.Height
+            .Text2 = FileName
+            .Text3 = frmVisualGlyph.grbVectorGlyphColor.Tag.ToString
+            .LineWidth = frmVisualGlyph.tbVectorGlyphLineWidth.Value
+            .FontStyle = CBool(frmVisualGlyph.grbVectorGlyphStyle.Tag).ToString
+            .Mirror = CBool(frmVisualGlyph.grbMirrorVectorGlyph.Tag.ToString)
+        End With
     End Sub
 
     Private Function AppendContour(ByVal SegmentCount As Integer) As Integer

@@ -619,6 +619,8 @@ Partial Module modDrawVectorGlyph
 
                     Case Else
 
+                        ' Mono writes no PathMarker on the glyph's last point: the path's end ends it.
+                        If PointTypeCounter = PointType.Length - 1 Then Exit Do
                         ContourIndex += 1
                         LineBezierIndex = -1
                         ReDim Preserve Contours(ContourIndex)

@@ -165,6 +165,12 @@ Module modPageFormat
         Page.DistanceToMargin = 15.0F
         Page.StandardFontHeight = frmVisualGlyph.getStandardFontHeight()
         Page.OftenUsedSigns = ""
+        'Page counter: hidden, Arial 22 regular in the top margin, numbering from 1
+        With modVisualGlyph.PageCounter
+            .State = -1 : .FontName = "Arial" : .FontSize = 22 : .FontStyle = "Regular" : .Alignment = "Left"
+            .FormatLeft = "" : .FormatRight = "" : .InitialPageNumber = 1
+            .rectPageCounterLeft.Y = Page.MarginTopMM * SizeMMToPixel.Height / 2
+        End With
         'Set Standard service direction parameter for writing direction
         'from left to right, first line down, second line up
         Glyph.DefinedWritingDirection = 10

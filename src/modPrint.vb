@@ -41,7 +41,8 @@ Module modPrint
         Public Resolution As Integer
 
     End Structure
-    Public PrinterProperties As structPrinterProperties
+    ' frmPrint starts on the default printer at 100 % (its zoom box accepts 50 to 200).
+    Public PrinterProperties As structPrinterProperties = New structPrinterProperties With {.Zoom = 100, .PrinterName = New PrintDocument().PrinterSettings.PrinterName}
 
     ''' <summary>
     ''' Values for PrinterProperties.Range.

@@ -459,6 +459,8 @@ Partial Module modSVG
                          PathPointType.Bezier Or PathPointType.PathMarker Or PathPointType.CloseSubpath
                         Exit Sub
                 End Select
+                ' libgdiplus (Mono) sets no PathMarker, so the glyph also ends at the last point.
+                If i = byteTypes.Length - 1 Then Exit Sub
 
                 currContour += 1
                 LineNumber = -1

@@ -45,7 +45,7 @@ Module modStart
                 .Objects(6).Type = structDragObjects.enumObjectType.Framework
                 .Objects(7).Type = structDragObjects.enumObjectType.Framework
                 For j As Integer = 0 To 7
-                    .Objects(j).State = NOT_DRAWN
+                    .Objects(j).State = vgNotSelected
                     .Objects(j).DashStyle = DashStyleSolid
                     .Objects(j).BorderColor = Color.Black.ToArgb
                 Next
@@ -118,6 +118,18 @@ Module modStart
         ShapeProperties = NewShapeProperties()
         CartoucheProperties = NewShapeProperties()
         CartoucheProperties.Radius = 75
+
+        ' No page counter until btnPageCount sets one; the font, size, style and alignment the footer tab starts with.
+        With PageCounter
+            .State = -1
+            .FontName = DefaultFontName
+            .FontSize = 22
+            .FontStyle = DefaultFontStyle
+            .Alignment = "Left"
+            .FormatLeft = ""
+            .FormatRight = ""
+            .InitialPageNumber = 1
+        End With
     End Sub
 
     ''' <summary>A black outline without filling; the brush fields hold the brushes' first colours.</summary>

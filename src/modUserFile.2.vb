@@ -29,7 +29,7 @@ Partial Module modUserFile
         Try
             With obj
                 .Type = CInt(Items(0)) : .State = CInt(Items(1))
-                .Text1 = Replace(Items(2), vbVerticalTab, vbCrLf) : .Text2 = Replace(Items(3), vbVerticalTab, vbCrLf) : .Text3 = Replace(Items(4), vbVerticalTab, vbCrLf)
+                .Text1 = Items(2).Replace(vbVerticalTab, vbCrLf) : .Text2 = Items(3).Replace(vbVerticalTab, vbCrLf) : .Text3 = Items(4).Replace(vbVerticalTab, vbCrLf)
                 .BorderColor = CInt(Items(5)) : .BackColor = CInt(Items(6))
                 .LineWidth = CSng(Items(7)) : .FontSize = CSng(Items(8)) : .FontStyle = Items(9)
                 .DashStyle = CInt(Items(10)) : .iFontName = CInt(Items(11)) : .Glyph = CInt(Items(12))

@@ -338,7 +338,7 @@ Partial Module modVisualGlyph
           If IsNothing(BitmapGlyph.Bitmap) = False Then
             ' A Bitmap created from a file keeps that file open until it is disposed, which is why
             ' it is disposed right after drawing.
-            newBitmap = New Bitmap(FileName)
+            newBitmap = New Bitmap(BitmapGlyph.Bitmap)
             ' Text3 holds "True" to make the bitmap transparent; the comparison ignores case.
             If OneObject.Text3 = "True" Then
               newBitmap.MakeTransparent()
@@ -900,7 +900,7 @@ Partial Module modVisualGlyph
               myTextureBrush = Nothing
               DrawShapeObject(g, OneObject, MyPen, myTextureBrush)
             Else
-              BrushImage = Image.FromFile(FileName)
+              BrushImage = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(FileName)))
               myTextureBrush = New TextureBrush(BrushImage)
               BrushImage.Dispose()
               DrawShapeObject(g, OneObject, MyPen, myTextureBrush)

@@ -66,7 +66,7 @@ Public Class BitmapEditorTests
 
         DrawNewGlyph(f, "btnApply_Click")
         ' The rectangle (border width 8) is cut out of the white canvas.
-        Dim saved As String = Path.Combine(UserFilePathes.PathBitmaps, "Bitmap1.png")
+        Dim saved As String = Path.Combine(dir, DirName_Bitmaps, "Bitmap1.png")
         Using bmp As New Bitmap(saved)
             Assert.InRange(bmp.Width, 66, 72) : Assert.InRange(bmp.Height, 44, 54)
             Assert.Equal(Color.Black.ToArgb, bmp.GetPixel(bmp.Width \ 2, 2).ToArgb)
@@ -76,7 +76,7 @@ Public Class BitmapEditorTests
         Assert.Equal("Bitmap1.png", f.txtGlyphEditorFileName.Text)
 
         Invoke(f, "btnDrawGlyph_Click")
-        Drag(f, "pbDraw", 200, 200, 260, 250)
+        Drag(f, "pbDraw0", 200, 200, 260, 250)
         Assert.Equal(1, ScreenObjects(0).Objects.Length)
         Assert.Equal(602, ScreenObjects(0).Objects(0).Type)
         Assert.Equal("Bitmap1.png", ScreenObjects(0).Objects(0).Text2)

@@ -22,7 +22,7 @@ Friend Module DialogTestHelpers
     ''' loop, so the answer may open further windows); file dialogs get FileName and OK; message
     ''' boxes are closed and their texts returned.</summary>
     Friend Function AnswerDialogs(action As Action, answer As Action(Of Form), Optional FileName As String = "") As List(Of String)
-        Dim Texts As New List(Of String), Seen As New HashSet(Of Form)
+        Dim Texts As New List(Of String), Seen As New HashSet(Of Form), Failure As Exception = Nothing
         Dim main As Form = MainForm()
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
@@ -32,12 +32,18 @@ Friend Module DialogTestHelpers
                                    If fi IsNot Nothing Then
                                        Texts.Add(CStr(fi.GetValue(dlg)))
                                        dlg.DialogResult = DialogResult.Cancel
-                                   ElseIf dlg.GetType().FullName.StartsWith("System.Windows.Forms.FileDialog") Then
-                                       FindControl(dlg, Function(c) TypeOf c Is ComboBox).Text = FileName
+                                   ElseIf dlg.GetType().Namespace = "System.Windows.Forms" AndAlso TypeOf dlg IsNot PrintPreviewDialog Then
+                                       FindControl(dlg, Function(c) TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
                                        CType(FindControl(dlg, Function(c) TypeOf c Is Button AndAlso (c.Text.Contains("Save") OrElse c.Text.Contains("Open"))), Button).PerformClick()
                                    ElseIf Seen.Add(dlg) Then
                                        Dim d As Form = dlg
-                                       d.BeginInvoke(Sub() answer(d))
+                                       d.BeginInvoke(Sub()
+                                                         Try
+                                                             answer(d)
+                                                         Catch ex As Exception
+                                                             Failure = ex : d.Close()
+                                                         End Try
+                                                     End Sub)
                                    End If
                                Next
                            End Sub
@@ -47,6 +53,7 @@ Friend Module DialogTestHelpers
         Finally
             t.Stop()
         End Try
+        If Failure IsNot Nothing Then Throw New Exception("Answering a dialog failed", Failure)
         Return Texts
     End Function
 
@@ -66,12 +73,15 @@ Friend Module DialogTestHelpers
         Return o
     End Function
 
-    ''' <summary>A sign at 100,120 and a filled rectangle at 100,600 on the first page; the sign is
-    ''' selected with its frame.</summary>
-    Friend Sub SignAndRectangleWithSignSelected()
-        Dim sign As structObjects = NewObject(1, 100, 120, 30, 40)
-        sign.Glyph = &HE000 : sign.FontSize = 40 : sign.BlackBox = New RectangleF(100, 120, 40, 50)
-        ScreenObjects(0).Objects = {sign, NewObject(300, 100, 600, 150, 80)}
+    ''' <summary>Two signs (type 1 font sign, type 2 drawn as contours) on the first page, at 100,120
+    ''' and at 100,600; the first is selected with its frame.</summary>
+    Friend Sub TwoSignsWithTheFirstSelected(Optional SignType As Integer = 1)
+        Dim signs(1) As structObjects
+        For i As Integer = 0 To 1
+            signs(i) = NewObject(SignType, 100, 120 + 480 * i, 40, 50)
+            signs(i).Glyph = &HE000 : signs(i).FontSize = 40
+        Next
+        ScreenObjects(0).Objects = signs
         ScreenObjects(0).iCurrentObject = 1
         pbDrawIndex = 0
         SelectedObjects.Pointer = {0}
@@ -107,13 +117,13 @@ Public Class DialogTests
     <Fact>
     Public Sub Page_format_landscape_turns_the_page()
         Dim f As frmVisualGlyph = MainForm()
-        For Each format In {"rectA4Landscape_Click", "rectA4_Click"}
+        For Each pageFormat In {"rectA4Landscape_Click", "rectA4_Click"}
             AnswerDialogs(Sub() Invoke(f, "btnPageFormat_Click"), Sub(dlg)
-                                                                       Invoke(dlg, format)
+                                                                       Invoke(dlg, pageFormat)
                                                                        CType(dlg, frmPageFormat).btnApplyPageFormat.PerformClick()
                                                                        CType(dlg, frmPageFormat).btnCancelPageFormat.PerformClick()
                                                                    End Sub)
-            If format = "rectA4Landscape_Click" Then
+            If pageFormat = "rectA4Landscape_Click" Then
                 Assert.Equal("A4Landscape", modPageFormat.Page.Format)
                 Assert.True(pbDraw(0).Width > pbDraw(0).Height)
             End If
@@ -124,7 +134,7 @@ Public Class DialogTests
     <Fact>
     Public Sub SVG_export_writes_the_selected_sign_as_a_path()
         Dim f As frmVisualGlyph = MainForm()
-        SignAndRectangleWithSignSelected()
+        TwoSignsWithTheFirstSelected()
         Dim file As String = Path.Combine(Path.GetTempPath(), "vgDialogTests_" & Guid.NewGuid().ToString("N") & ".svg")
         AnswerDialogs(Sub() Invoke(f, "btnExportSVG_Click"), Sub(dlg) CType(dlg, frmExportSVG).btnFilled.PerformClick(), file)
         Dim svg As String = IO.File.ReadAllText(file)
@@ -135,7 +145,7 @@ Public Class DialogTests
     <Fact>
     Public Sub Clipboard_buttons_put_a_bitmap_and_the_emf_file_of_the_selection_on_the_clipboard()
         Dim f As frmVisualGlyph = MainForm()
-        SignAndRectangleWithSignSelected()
+        TwoSignsWithTheFirstSelected()
         Invoke(f, "btnClipBoardBitmap_Click")
         Assert.True(Clipboard.ContainsImage())
         Invoke(f, "btnClipBoardToWord_Click")
@@ -148,10 +158,14 @@ Public Class DialogTests
     Public Sub Ctrl_Home_asks_the_password_and_a_wrong_one_opens_no_admin_form()
         Dim f As frmVisualGlyph = MainForm()
         Dim asked As New List(Of String)
+        ' The keys go through the X server (xdotool), so the program sees Ctrl held down.
+        Dim XKey = Sub(args As String)
+                       Process.Start("xdotool", args.Replace("@", "--window " & f.Handle.ToInt64())).WaitForExit()
+                       For i As Integer = 1 To 10 : Application.DoEvents() : Threading.Thread.Sleep(30) : Next
+                   End Sub
         AnswerDialogs(Sub()
                           f.Activate() : f.tbInputGlyphFoot.Focus()
-                          SendKeys.SendWait("^{HOME}")
-                          Application.DoEvents()
+                          XKey("keydown @ ctrl") : XKey("key @ Home") : XKey("keyup @ ctrl")
                       End Sub,
                       Sub(dlg)
                           asked.Add(dlg.GetType().Name)

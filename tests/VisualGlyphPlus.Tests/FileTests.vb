@@ -124,7 +124,8 @@ Public Class FileTests
         Assert.Null(ScreenObjects(0).Objects)
 
         f.ReadFile(file)
-        Assert.Equal(file, UserFilePathes.PathAndFileName)
+        ' ReadNewFile keeps the path in the form Path\Name.
+        Assert.Equal(dir & "\Page.vgPlus", UserFilePathes.PathAndFileName)
         Assert.Equal(expected.Length, ScreenObjects(0).Objects.Length)
         For i As Integer = 0 To expected.Length - 1
             AssertSameObject(expected(i), ScreenObjects(0).Objects(i))

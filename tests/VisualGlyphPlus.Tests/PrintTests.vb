@@ -28,25 +28,33 @@ Public Class PrintTests
     <Fact>
     Public Sub Preview_draws_the_objects_of_the_page_where_they_stand()
         Dim f As frmVisualGlyph = MainForm()
-        SignAndRectangleWithSignSelected()
-        Dim pages() As PreviewPageInfo = Nothing
-        AnswerDialogs(Sub() Invoke(f, "btnPrintPreview_Click"), Sub(dlg)
-                                                                    pages = PreviewPages(CType(dlg, PrintPreviewDialog))
+        TwoSignsWithTheFirstSelected(2)
+        Dim pages() As PreviewPageInfo = Nothing, page As Bitmap = Nothing
+        Dim messages As List(Of String) = AnswerDialogs(Sub() Invoke(f, "btnPrintPreview_Click"), Sub(dlg)
+                                                                    ' The preview makes its pages when it first paints.
+                                                                    For i As Integer = 1 To 50
+                                                                        pages = PreviewPages(CType(dlg, PrintPreviewDialog))
+                                                                        If pages IsNot Nothing Then Exit For
+                                                                        Application.DoEvents() : Threading.Thread.Sleep(50)
+                                                                    Next
+                                                                    page = New Bitmap(pages(0).Image)
                                                                     dlg.Close()
                                                                 End Sub)
+        Assert.Empty(messages)
         Assert.Single(pages)
-        Assert.True(HasInk(pages(0).Image, New RectangleF(100, 600, 150, 80)))
-        Assert.False(HasInk(pages(0).Image, New RectangleF(300, 300, 100, 100)))
+        Assert.True(HasInk(page, New RectangleF(105, 125, 20, 30)))
+        Assert.True(HasInk(page, New RectangleF(105, 605, 20, 30)))
+        Assert.False(HasInk(page, New RectangleF(300, 300, 100, 100)))
     End Sub
 
     <Fact>
     Public Sub Print_range_selected_prints_only_the_selected_sign()
         Dim f As frmVisualGlyph = MainForm()
-        SignAndRectangleWithSignSelected()
-        Dim pc As New PreviewPrintController
+        TwoSignsWithTheFirstSelected(2)
+        Dim pc As New PreviewPrintController, messages As List(Of String)
         f.pDoc.PrintController = pc
         Try
-            AnswerDialogs(Sub() Invoke(f, "btnPrint_Click"), Sub(dlg)
+            messages = AnswerDialogs(Sub() Invoke(f, "btnPrint_Click"), Sub(dlg)
                                                                  Dim p As frmPrint = CType(dlg, frmPrint)
                                                                  p.rbSelected.Checked = True
                                                                  ' Print is disabled in the test version; what its Print
@@ -60,10 +68,11 @@ Public Class PrintTests
         Finally
             f.pDoc.PrintController = New StandardPrintController
         End Try
+        Assert.Empty(messages)
         Dim pages() As PreviewPageInfo = pc.GetPreviewPageInfo()
         Assert.Single(pages)
-        Assert.True(HasInk(pages(0).Image, New RectangleF(90, 110, 70, 80)))
-        Assert.False(HasInk(pages(0).Image, New RectangleF(100, 600, 150, 80)))
+        Assert.True(HasInk(pages(0).Image, New RectangleF(105, 125, 20, 30)))
+        Assert.False(HasInk(pages(0).Image, New RectangleF(105, 605, 20, 30)))
     End Sub
 
     <Fact>
@@ -76,6 +85,7 @@ Public Class PrintTests
         Dim pc As New PreviewPrintController
         h.pDoc.PrintController = pc
         AnswerDialogs(Sub() Invoke(h, "tsbPrint_Click"), Sub(dlg) CType(dlg, frmSelectPrinter).btnPrint.PerformClick())
+        h.Close()
         Dim pages() As PreviewPageInfo = pc.GetPreviewPageInfo()
         Assert.Single(pages)
         ' Title and the first row of signs.

@@ -23,6 +23,7 @@ Public Class SignsTests
     Friend Shared Function TypeCodes(f As frmVisualGlyph, Codes As String) As structObjects()
         f.tbInputGlyphFoot.Text = Codes
         f.tbInputGlyphFoot_KeyPress(f.tbInputGlyphFoot, New KeyPressEventArgs(ChrW(13)))
+        If ScreenObjects(0).Objects Is Nothing Then Return {}
         Return SelectedObjects.Pointer.Select(Function(i) ScreenObjects(0).Objects(i)).ToArray()
     End Function
 
@@ -90,6 +91,7 @@ Public Class SignsTests
     Public Sub Right_to_left_mirrors_the_next_sign_and_moves_the_cursor_left()
         Dim f As frmVisualGlyph = NewDocument()
         f.btnRightToLeft_Click(Nothing, Nothing)
+        f.btnSetCursorToLineBegin_Click(Nothing, Nothing)
         Assert.Equal(11, Glyph.CurrentWritingDirection)
         Assert.Equal(Color.Black, f.btnRightToLeft.ForeColor)
         Dim CursorX As Single = DragObjects(0).Objects(0).Rectangle.X

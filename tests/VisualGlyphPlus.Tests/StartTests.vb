@@ -67,7 +67,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub Help_file_beside_the_program_has_every_HelpTOC_topic()
-        Dim sHelp As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(GetType(frmVisualGlyph).Assembly.Location), frmVisualGlyph.HelpFileName))
+        Dim sHelp As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(New Uri(GetType(frmVisualGlyph).Assembly.CodeBase).LocalPath), frmVisualGlyph.HelpFileName))
         For Each Topic As String In [Enum].GetNames(GetType(HelpTOC))
             Assert.Contains("id=""" & Topic & """", sHelp)
         Next

@@ -72,7 +72,7 @@ Public Class VectorEditorTests
     End Sub
 
     <Fact>
-    Public Sub ApplyWritesTheVgGlyphWhichTheEditorReadsBack()
+    Public Sub ApplyWritesTheVgGlyphWhichTheEditorReadsBackAndTheMainWindowPlaces()
         ' The editor needs a saved document's folders (behind the activation check): set them here.
         Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "vgTest" & Guid.NewGuid.ToString("N"))
         UserFilePathes.PathVectorGlyphs = dir
@@ -91,6 +91,24 @@ Public Class VectorEditorTests
         Assert.Equal(1, Contours.Length)
         Assert.InRange(Contours(0).LineBezier(0).P1.X, 99, 101)
         f2.Dispose()
+
+        ' The main window places it as a type-603 object with a drag on the page.
+        Dim MyProject As Type = GetType(frmVisualGlyph).Assembly.GetType("VisualGlyphPlus.My.MyProject")
+        Dim Forms As Object = MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Dim m As frmVisualGlyph = CType(Forms.GetType().GetProperty("frmVisualGlyph").GetValue(Forms), frmVisualGlyph)
+        If Not m.Visible Then m.Show()
+        pbDrawIndex = FIRST
+        ScreenObjects(FIRST).Objects = Nothing
+        ReDim SelectedObjects.Pointer(0) : SelectedObjects.Pointer(0) = -1
+        m.txtVectorGlyphFileName.Text = "Test.vgGlyph"
+        Click(m, "btnVectorGlyphDrawGlyph_Click")
+        MouseAt(m, "pbDraw0_MouseDown", 100, 100)
+        MouseAt(m, "pbDraw0_MouseMove", 160, 172)
+        MouseAt(m, "pbDraw0_MouseUp", 160, 172)
+        Dim o As structObjects = ScreenObjects(FIRST).Objects(ScreenObjects(FIRST).Objects.Length - 1)
+        Assert.Equal(603, o.Type)
+        Assert.Equal("Test.vgGlyph", o.Text2)
+        Assert.Equal(VectorGlyph(glyph).BoundingRectangle.Width & "," & VectorGlyph(glyph).BoundingRectangle.Height, o.Text1)
     End Sub
 
     <Fact>
