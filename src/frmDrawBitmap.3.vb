@@ -165,10 +165,9 @@ Partial Public Class frmDrawBitmap
     ''' </summary>
     Private Sub DrawOnBackgroundImage(ByVal Action As Integer)
         Call DrawVectorGraphicsOnBitmap(gBackGroundImage)
-        ' libgdiplus (Mono) crashes turning the 24bpp bitmap made empty in Load and drawn on; its
-        ' clone turns safely.
+        ' libgdiplus (Mono) crashes turning a 24bpp bitmap by 90 degrees once a Graphics was made
+        ' on it, so the turn is done on a fresh clone and the Graphics is made afterwards.
         CurrentBitmap.BackGroundImage = CType(CurrentBitmap.BackGroundImage.Clone, Bitmap)
-        gBackGroundImage = Graphics.FromImage(CurrentBitmap.BackGroundImage)
         currentObject.Action = Action
 
         Select Case Action
@@ -182,9 +181,11 @@ Partial Public Class frmDrawBitmap
                 CurrentBitmap.BackGroundImage.RotateFlip(RotateFlipType.Rotate180FlipX)
             Case vgObjectType.vgDeleteBitmap
                 ' The delete case paints white over the object's rectangle.
+                gBackGroundImage = Graphics.FromImage(CurrentBitmap.BackGroundImage)
                 gBackGroundImage.FillRectangle(Brushes.White, currentObject.rect)
             Case vgObjectType.vgPaste
         End Select
+        gBackGroundImage = Graphics.FromImage(CurrentBitmap.BackGroundImage)
         ' The picture box gets a copy, so drawing on the background bitmap shows only after the
         ' next assignment like this one.
         picDraw.BackgroundImage = CType(CurrentBitmap.BackGroundImage.Clone, Bitmap)

@@ -19,7 +19,7 @@ Partial Public Class frmVisualGlyph
     Dim SuppressEventInitialize As Boolean = False '[To change controls and prevent unwanted change events]
     Dim SuppressDelete As Boolean = False '[To prevent a Delete Key being trapped as a result of a control change]
     Dim ControlPressed As Boolean = False '[To check whether control is pressed]
-    Dim Me_rbEditDesignDeselected_Checked As Boolean = False '(To re-enable if rbEditDesignDeselected.CheckedChanged)
+    Friend Me_rbEditDesignDeselected_Checked As Boolean = False '(To re-enable if rbEditDesignDeselected.CheckedChanged)
     Dim iKeyPressed As Integer = 0 '[To remember the last key pressed on frmVisualGlyph]
 #End Region
 

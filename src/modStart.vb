@@ -101,8 +101,9 @@ Module modStart
         TextEffects.FontSize = 11
         With TextEffectsPreview
             .Text = ""
-            .FontString = ""
-            .ShadowAndBrushesString = ""
+            .FontString = DefaultFontName & ",48," & DefaultFontStyle
+            ' effect; shadow (effect, shown, depth, darkness); outline brush; filling brush; line width
+            .ShadowAndBrushesString = "0;0,False,3,1;0," & Color.Black.ToArgb & ";0," & Color.Black.ToArgb & ";1"
             .LineWidth = 1
         End With
 

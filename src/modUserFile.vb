@@ -1224,7 +1224,8 @@ Partial Module modUserFile
         End With
 
         With frmVisualGlyph
-
+            ' A new page has no multi-selection whose design the radio buttons could set.
+            .Me_rbEditDesignDeselected_Checked = False
 
             .nudFontSize.Value = CInt(.nudFontSize.Tag)
             .btnGlyphAnyColor.BackColor = .btnGlyphColorBlack.BackColor

@@ -26,7 +26,7 @@ Public Class EditTests
     <Fact>
     Public Sub Copy_paste_duplicates_at_the_cursor_and_cut_removes_until_undone()
         Dim f As frmVisualGlyph = SignsTests.NewDocument()
-        SignsTests.TypeCodes(f, "G17:N35")
+        SignsTests.TypeCodes(f, "G17/N35")
         Dim Frame As RectangleF = DragObjects(0).Objects(1).Rectangle
         Click(f, "btnCut_Click", f.btnCopy)
         DragObjects(0).Objects(0).Rectangle.Location = New PointF(300, 400)
@@ -50,7 +50,7 @@ Public Class EditTests
     <Fact>
     Public Sub Foreground_and_background_change_the_drawing_order_and_undo_restores_it()
         Dim f As frmVisualGlyph = SignsTests.NewDocument()
-        SignsTests.TypeCodes(f, "G17:N35")
+        SignsTests.TypeCodes(f, "G17/N35")
         SelectedObjects.Pointer = {0}
         Click(f, "btnForeground_Click", f.btnForeground)
         Assert.Equal({&HE187, &HE0EE}, ScreenObjects(0).Objects.Select(Function(o) o.Glyph).ToArray())

@@ -29,7 +29,7 @@ Public Class FileTests
         AddHandler t.Tick, Sub()
                                For Each dlg As Form In Application.OpenForms.Cast(Of Form).ToArray()
                                    If dlg Is main OrElse Not dlg.Visible OrElse Not dlg.Modal Then Continue For
-                                   Dim fileBox As Control = FindControl(dlg, Function(c) TypeOf c Is ComboBox)
+                                   Dim fileBox As Control = FindControl(dlg, Function(c) TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle <> ComboBoxStyle.DropDownList)
                                    If fileBox IsNot Nothing Then
                                        fileBox.Text = FileName
                                        CType(FindControl(dlg, Function(c) TypeOf c Is Button AndAlso (c.Text.Contains("Save") OrElse c.Text.Contains("Open"))), Button).PerformClick()

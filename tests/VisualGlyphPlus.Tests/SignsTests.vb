@@ -11,6 +11,8 @@ Public Class SignsTests
         If Not f.Visible Then f.Show()
         Application.DoEvents()
         FileSaved = True
+        ' A rubber-band selection left by an earlier test keeps the edit tab in multi-selection mode.
+        f.GetType().GetField("Me_rbEditDesignDeselected_Checked", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(f, False)
         Handler(f, "btnNew_Click")
         Return f
     End Function
@@ -67,9 +69,11 @@ Public Class SignsTests
     <Fact>
     Public Sub A_group_places_its_signs_one_above_the_other()
         Dim f As frmVisualGlyph = NewDocument()
-        Dim Placed() As structObjects = TypeCodes(f, "G17:N35")
+        Dim Placed() As structObjects = TypeCodes(f, "G17/N35")
         Assert.Equal({&HE0EE, &HE187}, Placed.Select(Function(o) o.Glyph).ToArray())
-        Assert.True(Placed(0).BoundingRectangle.Bottom <= Placed(1).BoundingRectangle.Top + 1)
+        ' "/" stacks: the first sign stands higher, both centred on the widest.
+        Assert.True(Placed(0).BoundingRectangle.Top < Placed(1).BoundingRectangle.Top)
+        Assert.Equal(Placed(0).BoundingRectangle.X + Placed(0).BoundingRectangle.Width / 2, Placed(1).BoundingRectangle.X + Placed(1).BoundingRectangle.Width / 2, 0)
     End Sub
 
     <Fact>
