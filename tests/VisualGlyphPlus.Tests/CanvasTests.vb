@@ -7,11 +7,7 @@ Public Class CanvasTests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
     Private Shared Function MainForm() As frmVisualGlyph
-        Dim MyProject As Type = GetType(frmVisualGlyph).Assembly.GetType("VisualGlyphPlus.My.MyProject")
-        Dim Forms As Object = MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
-        Dim f As frmVisualGlyph = CType(Forms.GetType().GetProperty("frmVisualGlyph").GetValue(Forms), frmVisualGlyph)
-        If Not f.Visible Then f.Show()
-        Application.DoEvents()
+        Dim f As frmVisualGlyph = TestProgram.MainForm()
         ' an empty first page, no tool, nothing selected
         f.pbDraw0.Focus()
         pbDrawIndex = FIRST

@@ -6,58 +6,6 @@ Imports System.Reflection
 ' import handlers of the main window.
 Public Class FileTests
 
-    Private Shared Function MainForm() As frmVisualGlyph
-        ' The program works on the default instance (My.Forms.frmVisualGlyph).
-        Dim MyProject As Type = GetType(frmVisualGlyph).Assembly.GetType("VisualGlyphPlus.My.MyProject")
-        Dim Forms As Object = MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
-        Dim f As frmVisualGlyph = CType(Forms.GetType().GetProperty("frmVisualGlyph").GetValue(Forms), frmVisualGlyph)
-        If Not f.Visible Then f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
-    Private Shared Sub Invoke(f As Form, Handler As String)
-        f.GetType().GetMethod(Handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, {Nothing, EventArgs.Empty})
-    End Sub
-
-    ''' <summary>Runs action; every modal window it opens is answered: file dialogs get FileName
-    ''' and OK, other windows (message boxes) are closed and their texts collected.</summary>
-    Private Shared Function AnswerDialogs(action As Action, FileName As String) As List(Of String)
-        Dim Texts As New List(Of String)
-        Dim main As Form = MainForm()
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each dlg As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If dlg Is main OrElse Not dlg.Visible OrElse Not dlg.Modal Then Continue For
-                                   Dim fileBox As Control = FindControl(dlg, Function(c) TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle <> ComboBoxStyle.DropDownList)
-                                   If fileBox IsNot Nothing Then
-                                       fileBox.Text = FileName
-                                       CType(FindControl(dlg, Function(c) TypeOf c Is Button AndAlso (c.Text.Contains("Save") OrElse c.Text.Contains("Open"))), Button).PerformClick()
-                                   Else
-                                       Dim fi As FieldInfo = dlg.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                                       Texts.Add(If(fi Is Nothing, dlg.Text, CStr(fi.GetValue(dlg))))
-                                       dlg.DialogResult = DialogResult.Cancel
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop()
-        End Try
-        Return Texts
-    End Function
-
-    Private Shared Function FindControl(parent As Control, match As Func(Of Control, Boolean)) As Control
-        For Each c As Control In parent.Controls
-            If match(c) Then Return c
-            Dim inner As Control = FindControl(c, match)
-            If inner IsNot Nothing Then Return inner
-        Next
-        Return Nothing
-    End Function
-
     Private Shared Function NewObject(Type As Integer, x As Single, y As Single, w As Single, h As Single) As structObjects
         Dim o As New structObjects With {.Type = Type, .Text1 = "", .Text2 = "", .Text3 = "", .FontStyle = "",
             .BorderColor = Color.Black.ToArgb, .BackColor = Color.Yellow.ToArgb, .LineWidth = 2, .ActiveBrush = -1, .iFontName = 1}
@@ -142,10 +90,10 @@ Public Class FileTests
             ScreenObjects(0).Objects = CType(page.Clone(), structObjects())
             SelectedObjects.Pointer = {1, 2}
             DragObjects(0).Objects(1).State = 0 : DragObjects(0).Objects(1).Rectangle = frame
-            AnswerDialogs(Sub() Invoke(f, route(0)), file)
+            AnswerDialogs(Sub() Invoke(f, route(0)), Nothing, file)
             ScreenObjects(0).Objects = Nothing
 
-            AnswerDialogs(Sub() Invoke(f, route(1)), file)
+            AnswerDialogs(Sub() Invoke(f, route(1)), Nothing, file)
             ' The export keeps positions relative to the selection frame; import adds them as
             ' they are and selects them.
             Assert.Equal(2, ScreenObjects(0).Objects.Length)
@@ -166,7 +114,7 @@ Public Class FileTests
         IO.File.WriteAllText(file, "Not a VisualGlyph+ document")
         FileSaved = True
 
-        Dim messages As List(Of String) = AnswerDialogs(Sub() f.ReadFile(file), "")
+        Dim messages As List(Of String) = AnswerDialogs(Sub() f.ReadFile(file), Nothing)
 
         Assert.Contains(messages, Function(m) m.Contains("E01.01.01") AndAlso m.Contains("Header not found"))
         Assert.Contains(messages, Function(m) m.Contains("E02.28.01") AndAlso m.Contains("Invalid or no pages"))

@@ -5,14 +5,8 @@ Imports System.Reflection
 Public Class SignsTests
 
     Friend Shared Function NewDocument() As frmVisualGlyph
-        Dim MyProject As Type = GetType(frmVisualGlyph).Assembly.GetType("VisualGlyphPlus.My.MyProject")
-        Dim Forms As Object = MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
-        Dim f As frmVisualGlyph = CType(Forms.GetType().GetProperty("frmVisualGlyph").GetValue(Forms), frmVisualGlyph)
-        If Not f.Visible Then f.Show()
-        Application.DoEvents()
+        Dim f As frmVisualGlyph = MainForm()
         FileSaved = True
-        ' A rubber-band selection left by an earlier test keeps the edit tab in multi-selection mode.
-        f.GetType().GetField("Me_rbEditDesignDeselected_Checked", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(f, False)
         Handler(f, "btnNew_Click")
         Return f
     End Function

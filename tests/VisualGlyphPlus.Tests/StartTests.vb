@@ -5,21 +5,11 @@ Imports System.Reflection
 ' definitions Load reads, and the help file F1 opens.
 Public Class StartTests
 
-    Private Shared Function MainForm() As frmVisualGlyph
-        ' The program works on the default instance (My.Forms.frmVisualGlyph), the form OnCreateMainForm names.
-        Dim MyProject As Type = GetType(frmVisualGlyph).Assembly.GetType("VisualGlyphPlus.My.MyProject")
-        Dim Forms As Object = MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
-        Dim f As frmVisualGlyph = CType(Forms.GetType().GetProperty("frmVisualGlyph").GetValue(Forms), frmVisualGlyph)
-        If Not f.Visible Then f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
     <Fact>
     Public Sub Start_opens_the_test_version_on_an_empty_A4_page_with_the_red_cursor()
         Dim f As frmVisualGlyph = MainForm()
 
-        Assert.Equal("VisualGlyph+ (Test Version)", f.Text)
+        Assert.Equal("VisualGlyph+ (Test Version)", TitleAtStart)
         Assert.False(f.btnSave.Enabled)
         Assert.Equal(New SizeF(210, 297), PageSizeMM)
         Assert.Equal(1, arrPages.Length)
@@ -41,12 +31,12 @@ Public Class StartTests
         Assert.Equal("vgPlus01", Signs.FontNames(0))
         Assert.Equal(&HE0DE + 16, Signs.FontPosition(0))
 
-        Signs.GGSignOrValue(1) = "n"
-        Assert.True(getFontAndFontPosition(1))
-        Assert.Equal(&HE165 + 34, Signs.FontPosition(1))
+        Signs.GGSignOrValue(0) = "n"
+        Assert.True(getFontAndFontPosition(0))
+        Assert.Equal(&HE165 + 34, Signs.FontPosition(0))
 
-        Signs.GGSignOrValue(2) = "A99"
-        Assert.False(getFontAndFontPosition(2))
+        Signs.GGSignOrValue(0) = "A99"
+        Assert.False(getFontAndFontPosition(0))
     End Sub
 
     <Fact>

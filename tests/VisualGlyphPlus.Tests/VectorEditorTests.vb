@@ -93,10 +93,7 @@ Public Class VectorEditorTests
         f2.Dispose()
 
         ' The main window places it as a type-603 object with a drag on the page.
-        Dim MyProject As Type = GetType(frmVisualGlyph).Assembly.GetType("VisualGlyphPlus.My.MyProject")
-        Dim Forms As Object = MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-        Dim m As frmVisualGlyph = CType(Forms.GetType().GetProperty("frmVisualGlyph").GetValue(Forms), frmVisualGlyph)
-        If Not m.Visible Then m.Show()
+        Dim m As frmVisualGlyph = MainForm()
         pbDrawIndex = FIRST
         ScreenObjects(FIRST).Objects = Nothing
         ReDim SelectedObjects.Pointer(0) : SelectedObjects.Pointer(0) = -1
