@@ -10,84 +10,11 @@ Partial Public Class frmVisualGlyph
     ''' sequence of btnOpen_Click after its dialog, with the same question about unsaved changes.
     ''' </summary>
     Public Sub ReadFile(ByVal PathAndFileName As String)
-        Dim bStart As Boolean = True
-        hideFrmHieroglyphs()
-        If FileSaved = False Then
-            Dim x As MsgBoxResult = MsgBox("Save file", MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, "Question")
-            showFrmHieroglyphs()
-            Select Case x
-                Case MsgBoxResult.Yes
-                    If UserFilePathes.PathAndFileName = "" Then
-                        CreateDirectoriesAndSaveFiles()
-                    Else
-                        SaveFile(UserFilePathes.PathAndFileName)
-                    End If
-                Case MsgBoxResult.Cancel
-                    Me.tbInputGlyphFoot.Focus()
-                    Exit Sub
-            End Select
-        End If
-        FileSaved = True
-        NewFile()
-        ResetFrmVisualGlyph()
-        Me.Text = ""
-        pbDrawIndex = 0
+        Dim bStart As Boolean
+        If Not SaveQuestionAndNewFile() Then Exit Sub
         UserFilePathes.PathAndFileName = PathAndFileName
         bStart = WriteToRegistry(regKeyLastFile, UserFilePathes.PathAndFileName)
-
-        Try
-            InitializeStartParameters()
-
-            bStart = ReadNewFile(UserFilePathes.PathAndFileName)
-            If Page.DoublePage Then
-                pbDrawIndex = 1
-                setNumericUpDownProperties()
-                pbDrawIndex = 0
-            End If
-            If bStart = False Then
-                MessageWithDirAndFile("E02.28.01", "Invalid or no pages")
-                NewFile()
-                ResetFrmVisualGlyph()
-                Me.Text = "VisualGlyph+"
-                FormatCursor()
-            End If
-
-            If bStart Then
-                SetRulerSizes()
-                setRotationAngle()
-                setButtonsWritingDirection()
-                setButtonMirror()
-                showFrmHieroglyphs()
-                ResetUserInterface()
-                DeactivateAllDragObjects()
-                pbDraw0.Enabled = False
-                pbDraw0.Enabled = True
-                Me.tbInputGlyphFoot.Focus()
-                Me.Text = "VisualGlyph+ (" & UserFilePathes.PathAndFileName & ")"
-                GotoPage(StartParameters.tbCurrentPage)
-            End If
-            Zoom100()
-
-            pbDraw0.Left = 0
-            pbDraw(1).Left = pbDraw(0).Left + pbDraw(0).Width
-            pbDrawIndex = StartParameters.pbDrawIndex
-        Catch ex As Exception
-            GeneralMessage("S02.02", ex.Message)
-            SuppressEvent = True
-            Application.DoEvents()
-            SuppressEvent = False
-            Exit Sub
-        End Try
-
-        ResetStackfrmVisualGlyph()
-        setCursorOnLoadFile()
-        setStartParameters()
-        setAdditionalStartParameters()
-
-        pbDraw(0).Invalidate()
-        If Page.DoublePage Then pbDraw(1).Invalidate()
-        ResetCurrentObject()
-        modObjects.FileSaved = True
+        OpenUserFile()
     End Sub
 
     ''' <summary>

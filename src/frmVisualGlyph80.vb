@@ -411,31 +411,7 @@ Partial Public Class frmVisualGlyph
     Private Sub btnOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen.Click
         Dim bStart As Boolean = True
         Dim DefaultDir As String = ""
-        hideFrmHieroglyphs()
-        If FileSaved = False Then
-            ' The same style sum as in btnNew: 1 + 2 = 3 shows Yes, No and Cancel buttons.
-            Dim x As MsgBoxResult = MsgBox("Save file", MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, "Question")
-            showFrmHieroglyphs()
-            Select Case x
-                Case MsgBoxResult.Yes
-                    Dim LastFile As String = UserFilePathes.PathAndFileName
-                    If LastFile = "" Then
-                        CreateDirectoriesAndSaveFiles()
-                    Else
-                        SaveFile(UserFilePathes.PathAndFileName)
-                    End If
-                Case MsgBoxResult.Cancel
-                    Me.tbInputGlyphFoot.Focus()
-                    Exit Sub
-            End Select
-        End If
-        FileSaved = True
-        ' The current document is cleared before the open dialog is shown. Cancelling that dialog
-        ' therefore leaves an empty document, not the previous one.
-        NewFile()
-        ResetFrmVisualGlyph()
-        Me.Text = ""
-        pbDrawIndex = 0
+        If Not SaveQuestionAndNewFile() Then Exit Sub
         With ofd
             .DefaultExt = "vgPlus"
             .FileName = ""
@@ -457,6 +433,47 @@ Partial Public Class frmVisualGlyph
             End If
         End With
 
+        OpenUserFile()
+    End Sub
+
+    ''' <summary>
+    ''' The question about unsaved changes before a document is opened, then a new empty document.
+    ''' False when the user cancels.
+    ''' </summary>
+    Private Function SaveQuestionAndNewFile() As Boolean
+        hideFrmHieroglyphs()
+        If FileSaved = False Then
+            ' The same style sum as in btnNew: 1 + 2 = 3 shows Yes, No and Cancel buttons.
+            Dim x As MsgBoxResult = MsgBox("Save file", MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, "Question")
+            showFrmHieroglyphs()
+            Select Case x
+                Case MsgBoxResult.Yes
+                    Dim LastFile As String = UserFilePathes.PathAndFileName
+                    If LastFile = "" Then
+                        CreateDirectoriesAndSaveFiles()
+                    Else
+                        SaveFile(UserFilePathes.PathAndFileName)
+                    End If
+                Case MsgBoxResult.Cancel
+                    Me.tbInputGlyphFoot.Focus()
+                    Return False
+            End Select
+        End If
+        FileSaved = True
+        ' The current document is cleared before the open dialog is shown. Cancelling that dialog
+        ' therefore leaves an empty document, not the previous one.
+        NewFile()
+        ResetFrmVisualGlyph()
+        Me.Text = ""
+        pbDrawIndex = 0
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Reads UserFilePathes.PathAndFileName into the cleared document and sets the window up for it.
+    ''' </summary>
+    Private Sub OpenUserFile()
+        Dim bStart As Boolean
         Try
             InitializeStartParameters()
 

@@ -23,27 +23,6 @@ Public Class SignsTests
         Return SelectedObjects.Pointer.Select(Function(i) ScreenObjects(0).Objects(i)).ToArray()
     End Function
 
-    ''' <summary>Runs action and closes each message box it opens; returns their texts.</summary>
-    Friend Shared Function Messages(action As Action) As List(Of String)
-        Dim Texts As New List(Of String)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each dlg As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If Not dlg.Visible OrElse Not dlg.Modal Then Continue For
-                                   Dim fi As FieldInfo = dlg.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                                   Texts.Add(If(fi Is Nothing, dlg.Text, CStr(fi.GetValue(dlg))))
-                                   dlg.DialogResult = DialogResult.Cancel
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop()
-        End Try
-        Return Texts
-    End Function
-
     <Fact>
     Public Sub A1_and_Enter_places_the_sign_at_the_cursor()
         Dim f As frmVisualGlyph = NewDocument()
@@ -79,7 +58,7 @@ Public Class SignsTests
     <Fact>
     Public Sub An_unknown_code_is_refused_and_stays_in_the_input_box()
         Dim f As frmVisualGlyph = NewDocument()
-        Dim Said As List(Of String) = Messages(Sub() TypeCodes(f, "Q99"))
+        Dim Said As List(Of String) = AnswerDialogs(Sub() TypeCodes(f, "Q99"), Nothing)
         Assert.Contains(Said, Function(m) m.Contains("Sign <Q99> not found"))
         Assert.Null(ScreenObjects(0).Objects)
         Assert.Equal("Q99", f.tbInputGlyphFoot.Text)
