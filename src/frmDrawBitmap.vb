@@ -169,10 +169,10 @@ Partial Public Class frmDrawBitmap
     Private gBackGroundImage As Graphics
     Private gBitmapPicDraw As Graphics
     ''' <summary>
-    ''' 24bppRgb stores 3 bytes per pixel and has no alpha channel, so anything drawn into these
-    ''' bitmaps ends up opaque.
+    ''' 32bppRgb has no alpha channel, so anything drawn into these bitmaps ends up opaque. (It was
+    ''' 24bppRgb, which libgdiplus under Mono does not show as a control's BackgroundImage.)
     ''' </summary>
-    Private bmpPixelFormat As System.Drawing.Imaging.PixelFormat = System.Drawing.Imaging.PixelFormat.Format24bppRgb
+    Private bmpPixelFormat As System.Drawing.Imaging.PixelFormat = System.Drawing.Imaging.PixelFormat.Format32bppRgb
     Private FreehandPixelDifference As Integer = 5
     Private yFillMin As Integer
     Private yFillMax As Integer

@@ -7,16 +7,6 @@ Public Class BitmapEditorTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    Private Shared Function MainForm() As frmVisualGlyph
-        ' The program works on the default instance (My.Forms.frmVisualGlyph).
-        Dim MyProject As Type = GetType(frmVisualGlyph).Assembly.GetType("VisualGlyphPlus.My.MyProject")
-        Dim Forms As Object = MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
-        Dim f As frmVisualGlyph = CType(Forms.GetType().GetProperty("frmVisualGlyph").GetValue(Forms), frmVisualGlyph)
-        If Not f.Visible Then f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
     Private Shared Sub Invoke(f As Form, Handler As String, Optional e As EventArgs = Nothing)
         f.GetType().GetMethod(Handler, Flags).Invoke(f, {Nothing, If(e, EventArgs.Empty)})
     End Sub
