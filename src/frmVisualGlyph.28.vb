@@ -30,6 +30,16 @@ Partial Public Class frmVisualGlyph
         showFrmHieroglyphs()
         tbInputGlyphFoot.Focus()
     End Sub
+
+    ''' <summary>
+    ''' The autosave timer that frmOptions starts: a changed document that has a file is saved the
+    ''' way the Save button saves it, and only while that button is enabled.
+    ''' </summary>
+    Private Sub vgTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles vgTimer.Tick
+        If btnSave.Enabled AndAlso UserFilePathes.PathAndFileName <> "" AndAlso FileSaved = False Then
+            btnSave_Click(Nothing, Nothing)
+        End If
+    End Sub
 #End Region
 
 #Region "Clipboard Bitmap / EMF"

@@ -26,6 +26,23 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub Autosave_timer_saves_nothing_in_the_test_version()
+        Dim f As frmVisualGlyph = MainForm()
+        Dim KeepPath As String = UserFilePathes.PathAndFileName
+        Dim file As String = Path.Combine(Path.GetTempPath(), "vgAutosave_" & Guid.NewGuid().ToString("N") & ".vgPlus")
+        Try
+            UserFilePathes.PathAndFileName = file
+            FileSaved = False
+            Invoke(f, "vgTimer_Tick")
+            Assert.False(IO.File.Exists(file))
+            Assert.False(FileSaved)
+        Finally
+            UserFilePathes.PathAndFileName = KeepPath
+            FileSaved = True
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Page_format_landscape_turns_the_page()
         Dim f As frmVisualGlyph = MainForm()
         For Each pageFormat In {"rectA4Landscape_Click", "rectA4_Click"}
