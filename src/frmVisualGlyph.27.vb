@@ -7,27 +7,27 @@ Partial Public Class frmVisualGlyph
     ' The six buttons set the direction of the next groups (10 to 15, as in frmPageFormat) with
     ' its mirror and angle. InitializeWritingDirection calls them with Nothing.
     Public Sub btnLeftToRight_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnLeftToRight.Click
-        setWritingDirection(10, False, 0)
+        setWritingDirection(vgLeftToRight, False, 0)
     End Sub
 
     Public Sub btnRightToLeft_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRightToLeft.Click
-        setWritingDirection(11, True, 0)
+        setWritingDirection(vgRightToLeft, True, 0)
     End Sub
 
     Public Sub btnDownLeftRight_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDownLeftRight.Click
-        setWritingDirection(12, False, 0)
+        setWritingDirection(vgDownLeftRight, False, 0)
     End Sub
 
     Public Sub btnDownRightLeft_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDownRightLeft.Click
-        setWritingDirection(13, True, 0)
+        setWritingDirection(vgDownRightLeft, True, 0)
     End Sub
 
     Public Sub btnVertikal90_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnVertikal90.Click
-        setWritingDirection(14, False, 90)
+        setWritingDirection(vgVertikalRotate90, False, 90)
     End Sub
 
     Public Sub btnVertikalRotate90Mirror_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnVertikalRotate90Mirror.Click
-        setWritingDirection(15, True, 90)
+        setWritingDirection(vgVertikalRotate90Mirror, True, 90)
     End Sub
 
     Private Sub setWritingDirection(ByVal Direction As Integer, ByVal Mirror As Boolean, ByVal Angle As Short)
