@@ -1,15 +1,9 @@
 Imports System.IO
-Imports System.Reflection
 
 ' The bitmap glyph editor (job 17). It needs a saved document, which sits behind the activation
 ' check, so the document is written by SaveFile and the editor is opened by btnNewGlyph_Click.
 Public Class BitmapEditorTests
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
-    Private Shared Sub Invoke(f As Form, Handler As String, Optional e As EventArgs = Nothing)
-        f.GetType().GetMethod(Handler, Flags).Invoke(f, {Nothing, If(e, EventArgs.Empty)})
-    End Sub
 
     Private Shared Sub Drag(f As Form, Prefix As String, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer)
         Invoke(f, Prefix & "_MouseDown", New MouseEventArgs(MouseButtons.Left, 1, x1, y1, 0))

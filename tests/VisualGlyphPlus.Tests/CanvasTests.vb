@@ -1,10 +1,8 @@
-Imports System.Reflection
 
 ' The page canvas (issue 5; jobs 6, 8-12 and placing 13-16): the tools' buttons, then presses,
 ' moves and releases on pbDraw0 through the form's own handlers.
 Public Class CanvasTests
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
     Private Shared Function MainForm() As frmVisualGlyph
         Dim f As frmVisualGlyph = TestProgram.MainForm()
@@ -21,17 +19,13 @@ Public Class CanvasTests
         Return f
     End Function
 
-    Private Shared Sub Click(f As Form, Handler As String)
-        f.GetType().GetMethod(Handler, Flags).Invoke(f, {Nothing, EventArgs.Empty})
-    End Sub
-
     ''' <summary>Press, move and release on pbDraw0 at page points (drawing units).</summary>
     Private Shared Sub Mouse(f As Form, x1 As Single, y1 As Single, x2 As Single, y2 As Single, Optional Button As MouseButtons = MouseButtons.Left)
         Dim z As Single = modVisualGlyph.ZoomFactor
-        f.GetType().GetMethod("pbDraw0_MouseDown", Flags).Invoke(f, {Nothing, New MouseEventArgs(Button, 1, CInt(x1 * z), CInt(y1 * z), 0)})
-        f.GetType().GetMethod("pbDraw0_MouseMove", Flags).Invoke(f, {Nothing, New MouseEventArgs(Button, 0, CInt((x1 + x2) / 2 * z), CInt((y1 + y2) / 2 * z), 0)})
-        f.GetType().GetMethod("pbDraw0_MouseMove", Flags).Invoke(f, {Nothing, New MouseEventArgs(Button, 0, CInt(x2 * z), CInt(y2 * z), 0)})
-        f.GetType().GetMethod("pbDraw0_MouseUp", Flags).Invoke(f, {Nothing, New MouseEventArgs(Button, 1, CInt(x2 * z), CInt(y2 * z), 0)})
+        Invoke(f, "pbDraw0_MouseDown", New MouseEventArgs(Button, 1, CInt(x1 * z), CInt(y1 * z), 0))
+        Invoke(f, "pbDraw0_MouseMove", New MouseEventArgs(Button, 0, CInt((x1 + x2) / 2 * z), CInt((y1 + y2) / 2 * z), 0))
+        Invoke(f, "pbDraw0_MouseMove", New MouseEventArgs(Button, 0, CInt(x2 * z), CInt(y2 * z), 0))
+        Invoke(f, "pbDraw0_MouseUp", New MouseEventArgs(Button, 1, CInt(x2 * z), CInt(y2 * z), 0))
         Application.DoEvents()
     End Sub
 
@@ -42,7 +36,7 @@ Public Class CanvasTests
     <Fact>
     Public Sub ShapeToolDrawsRectangleWithFrameAndGrip()
         Dim f = MainForm()
-        Click(f, "btnShapesRectangle_Click")
+        Invoke(f, "btnShapesRectangle_Click")
         Mouse(f, 100, 100, 220, 170)
 
         Dim o = LastObject()
@@ -57,7 +51,7 @@ Public Class CanvasTests
     <Fact>
     Public Sub PolylineGetsPointsByClicksAndEndsOnItsLastPoint()
         Dim f = MainForm()
-        Click(f, "btnLinesLines_Click")
+        Invoke(f, "btnLinesLines_Click")
         Mouse(f, 100, 100, 100, 100)
         Mouse(f, 200, 100, 200, 100)
         Mouse(f, 200, 200, 200, 200)
@@ -78,7 +72,7 @@ Public Class CanvasTests
     Public Sub ToolPlacesObjectOfItsType(Handler As String, Type As Integer)
         Dim f = MainForm()
         f.tbInputText.Text = "Text"
-        Click(f, Handler)
+        Invoke(f, Handler)
         Mouse(f, 150, 150, 300, 260)
 
         Assert.Equal(Type, LastObject().Type)
@@ -88,9 +82,9 @@ Public Class CanvasTests
     <Fact>
     Public Sub ClickSelectsAndDragMovesTheObject()
         Dim f = MainForm()
-        Click(f, "btnShapesEllipse_Click")
+        Invoke(f, "btnShapesEllipse_Click")
         Mouse(f, 100, 100, 200, 160)
-        Click(f, "btnResetShapes_Click")
+        Invoke(f, "btnResetShapes_Click")
         Mouse(f, 150, 130, 150, 130)
         Assert.Equal(0, SelectedObjects.Pointer(0))
 
@@ -102,10 +96,10 @@ Public Class CanvasTests
     <Fact>
     Public Sub RubberBandSelectsSeveralAndDeleteRemovesThem()
         Dim f = MainForm()
-        Click(f, "btnShapesRectangle_Click")
+        Invoke(f, "btnShapesRectangle_Click")
         Mouse(f, 100, 100, 150, 150)
         Mouse(f, 200, 200, 260, 250)
-        Click(f, "btnResetShapes_Click")
+        Invoke(f, "btnResetShapes_Click")
 
         Mouse(f, 50, 50, 400, 400)
         Assert.Equal({0, 1}, SelectedObjects.Pointer)
@@ -119,7 +113,7 @@ Public Class CanvasTests
                                Next
                            End Sub
         t.Start()
-        f.GetType().GetMethod("DeleteObject", Flags).Invoke(f, Nothing)
+        Invoke(f, "DeleteObject")
         t.Stop()
 
         Assert.Equal(-1, ScreenObjects(FIRST).Objects(0).State)
@@ -129,7 +123,7 @@ Public Class CanvasTests
     <Fact>
     Public Sub RightClickOpensTheMenuOfTheSelectedType()
         Dim f = MainForm()
-        Click(f, "btnShapeTable_Click")
+        Invoke(f, "btnShapeTable_Click")
         Mouse(f, 100, 100, 200, 200)
 
         Mouse(f, 150, 150, 150, 150, MouseButtons.Right)

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 
 ' Options (29), page format (21), SVG export (26), clipboard (24), activation and admin (31). The
 ' gated buttons stay disabled in the test version, so those tests call the handlers' own code.

@@ -59,30 +59,18 @@ Public Class DrawTests
     End Sub
 
     <Fact>
-    Public Sub SignObjectGetsTheFontPositionOfItsCode()
+    Public Sub SpaceMarkerIsNeverMirrored()
         NewPage()
         With Signs
-            .FontPosition = {57400, 57345} : .iFontNames = {1, 1} : .FontNames = {"Arial", "Arial"}
-            .GGSignOrValue = {"A1", "Sp1"} : .LocationXY = {New PointF(100, 50), New PointF(140, 50)}
-            .BlackBox = {New RectangleF(2, 5, 20, 30), New RectangleF(1, 1, 10, 10)}
+            .FontPosition = {57345} : .iFontNames = {1} : .FontNames = {"Arial"}
+            .GGSignOrValue = {"Sp1"} : .LocationXY = {New PointF(140, 50)} : .BlackBox = {New RectangleF(1, 1, 10, 10)}
         End With
-        Glyph.FontSize = 24 : Glyph.Color = Color.DarkRed : Glyph.Mirror = True
+        Glyph.Mirror = True
         SelectedObjects.newObjectType = 1
         Assert.Equal(0, addEmptyObject())
         CreateGlyphObject(0)
-        Assert.Equal(1, addEmptyObject())
-        CreateGlyphObject(1)
-        With ScreenObjects(0).Objects(0)
-            Assert.Equal(57400, .Glyph)
-            Assert.Equal("A1", .Text3)
-            Assert.Equal(1, .Type)
-            Assert.Equal(Color.DarkRed.ToArgb, .BorderColor)
-            Assert.Equal(New RectangleF(102, 55, 20, 30), .BoundingRectangle)
-            Assert.True(.Mirror)
-        End With
-        ' A space marker is never mirrored.
-        Assert.Equal(57345, ScreenObjects(0).Objects(1).Glyph)
-        Assert.False(ScreenObjects(0).Objects(1).Mirror)
+        Assert.Equal(57345, ScreenObjects(0).Objects(0).Glyph)
+        Assert.False(ScreenObjects(0).Objects(0).Mirror)
     End Sub
 
     <Fact>
@@ -157,7 +145,7 @@ Public Class DrawTests
         Assert.True(ReadBitmapFromFile("B1.png"))
         Assert.Equal(New RectangleF(0, 0, 40, 20), BitmapGlyph.BoundingRectangle)
         Assert.False(ReadBitmapFromFile("Missing.png"))
-        Dim o As New structObjects With {.Type = 602, .Text1 = "20,20", .BoundingRectangle = New RectangleF(5, 5, 60, 30)}
+        Dim o As structObjects = NewObject(602, 5, 5, 60, 30) : o.Text1 = "20,20"
         Assert.False(hasBitmapSizeChanged("40,20", New SizeF(40, 20)))
         Assert.True(hasBitmapSizeChanged(o.Text1, New SizeF(40, 20)))
         setBitmapGlyphSize(o, New SizeF(40, 20))

@@ -2,24 +2,20 @@
 ' window's own handlers on a new document.
 Public Class EditTests
 
-    Private Shared Sub Click(f As frmVisualGlyph, Name As String, Optional Sender As Object = Nothing)
-        SignsTests.Handler(f, Name, Sender)
-    End Sub
-
     <Fact>
     Public Sub Undo_and_redo_give_back_the_whole_object()
         Dim f As frmVisualGlyph = SignsTests.NewDocument()
         SignsTests.TypeCodes(f, "A1")
         Dim Before As structObjects = ScreenObjects(0).Objects(0)
-        Click(f, "btnEditRotate90_Click")
-        Click(f, "btnEditGlyphColorRed_Click")
+        Invoke(f, "btnEditRotate90_Click")
+        Invoke(f, "btnEditGlyphColorRed_Click")
         Dim After As structObjects = ScreenObjects(0).Objects(0)
         Assert.NotEqual(Before, After)
-        Click(f, "btnUndo_Click") : Click(f, "btnUndo_Click")
+        Invoke(f, "btnUndo_Click") : Invoke(f, "btnUndo_Click")
         Assert.Equal(Before, ScreenObjects(0).Objects(0))
-        Click(f, "btnUndo_Click")
+        Invoke(f, "btnUndo_Click")
         Assert.Equal(-1, ScreenObjects(0).Objects(0).State)
-        Click(f, "btnRedo_Click") : Click(f, "btnRedo_Click") : Click(f, "btnRedo_Click")
+        Invoke(f, "btnRedo_Click") : Invoke(f, "btnRedo_Click") : Invoke(f, "btnRedo_Click")
         Assert.Equal(After, ScreenObjects(0).Objects(0))
     End Sub
 
@@ -28,9 +24,9 @@ Public Class EditTests
         Dim f As frmVisualGlyph = SignsTests.NewDocument()
         SignsTests.TypeCodes(f, "G17/N35")
         Dim Frame As RectangleF = DragObjects(0).Objects(1).Rectangle
-        Click(f, "btnCut_Click", f.btnCopy)
+        Invoke(f, "btnCut_Click", Nothing, f.btnCopy)
         DragObjects(0).Objects(0).Rectangle.Location = New PointF(300, 400)
-        Click(f, "btnPaste_Click")
+        Invoke(f, "btnPaste_Click")
         Assert.Equal(4, ScreenObjects(0).Objects.Length)
         Assert.Equal({2, 3}, SelectedObjects.Pointer)
         For i As Integer = 0 To 1
@@ -39,11 +35,11 @@ Public Class EditTests
             Assert.Equal(Original.BoundingRectangle.X - Frame.X + 300, Copy.BoundingRectangle.X, 2)
             Assert.Equal(Original.BoundingRectangle.Y - Frame.Y + 400, Copy.BoundingRectangle.Y, 2)
         Next
-        Click(f, "btnCut_Click", f.btnCut)
+        Invoke(f, "btnCut_Click", Nothing, f.btnCut)
         Assert.Equal({-1, -1}, {ScreenObjects(0).Objects(2).State, ScreenObjects(0).Objects(3).State})
-        Click(f, "btnUndo_Click")
+        Invoke(f, "btnUndo_Click")
         Assert.Equal({0, 0}, {ScreenObjects(0).Objects(2).State, ScreenObjects(0).Objects(3).State})
-        Click(f, "btnRedo_Click")
+        Invoke(f, "btnRedo_Click")
         Assert.Equal({-1, -1}, {ScreenObjects(0).Objects(2).State, ScreenObjects(0).Objects(3).State})
     End Sub
 
@@ -52,34 +48,34 @@ Public Class EditTests
         Dim f As frmVisualGlyph = SignsTests.NewDocument()
         SignsTests.TypeCodes(f, "G17/N35")
         SelectedObjects.Pointer = {0}
-        Click(f, "btnForeground_Click", f.btnForeground)
+        Invoke(f, "btnForeground_Click", Nothing, f.btnForeground)
         Assert.Equal({&HE187, &HE0EE}, ScreenObjects(0).Objects.Select(Function(o) o.Glyph).ToArray())
         Assert.Equal({1}, SelectedObjects.Pointer)
-        Click(f, "btnForeground_Click", f.btnBackground)
+        Invoke(f, "btnForeground_Click", Nothing, f.btnBackground)
         Assert.Equal({&HE0EE, &HE187}, ScreenObjects(0).Objects.Select(Function(o) o.Glyph).ToArray())
         Assert.Equal({0}, SelectedObjects.Pointer)
-        Click(f, "btnUndo_Click")
+        Invoke(f, "btnUndo_Click")
         Assert.Equal({&HE187, &HE0EE}, ScreenObjects(0).Objects.Select(Function(o) o.Glyph).ToArray())
     End Sub
 
     <Fact>
     Public Sub Pages_are_appended_inserted_walked_and_deleted()
         Dim f As frmVisualGlyph = SignsTests.NewDocument()
-        Click(f, "btnAppendPage_Click")
+        Invoke(f, "btnAppendPage_Click")
         Assert.Equal(2, arrPagesPointer.Length)
         Assert.Equal("2", f.tbCurrentPage.Text)
         SignsTests.TypeCodes(f, "A1")
-        Click(f, "btnInsertPageBefore_Click")
+        Invoke(f, "btnInsertPageBefore_Click")
         Assert.Equal(3, arrPagesPointer.Length)
         Assert.Equal(1, iArrPagesPointer)
         Assert.Null(ScreenObjects(0).Objects)
-        Click(f, "btnLastPage_Click")
+        Invoke(f, "btnLastPage_Click")
         Assert.Equal("3", f.tbCurrentPage.Text)
         Assert.Equal(&HE000, ScreenObjects(0).Objects(0).Glyph)
         f.btnFirst_Click(Nothing, Nothing)
         f.GotoPage("3")
         Assert.Equal(&HE000, ScreenObjects(0).Objects(0).Glyph)
-        Click(f, "btnDeletePage_Click")
+        Invoke(f, "btnDeletePage_Click")
         Assert.Equal(2, arrPagesPointer.Length)
         Assert.Equal("2", f.tbCurrentPage.Text)
         Assert.Null(ScreenObjects(0).Objects)
@@ -92,12 +88,12 @@ Public Class EditTests
         Dim Place As RectangleF = ScreenObjects(0).Objects(0).BoundingRectangle
         Dim Width As Integer = f.pbDraw0.Width
         ' As in the vector editor, btnZoomOut enlarges.
-        SignsTests.Handler(f, "btnZoomOut_MouseDown", f.btnZoomOut, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Invoke(f, "btnZoomOut_MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0), f.btnZoomOut)
         Assert.Equal(1.1F, ZoomFactor, 3)
         Assert.InRange(f.pbDraw0.Width, Width * 1.1 - 2, Width * 1.1 + 2)
         Assert.Equal("110%", f.lblZoomFactor.Text)
         Assert.Equal(Place, ScreenObjects(0).Objects(0).BoundingRectangle)
-        Click(f, "btnZoom100_Click")
+        Invoke(f, "btnZoom100_Click")
         Assert.Equal(1.0F, ZoomFactor)
         Assert.Equal(Width, f.pbDraw0.Width)
     End Sub

@@ -1,17 +1,9 @@
 Imports System.IO
-Imports System.Reflection
 
 ' Documents (job 27) and object export/import (job 25). The gated buttons stay disabled in the
 ' test version, so the tests call the handlers' own code: SaveFile, ReadFile and the export and
 ' import handlers of the main window.
 Public Class FileTests
-
-    Private Shared Function NewObject(Type As Integer, x As Single, y As Single, w As Single, h As Single) As structObjects
-        Dim o As New structObjects With {.Type = Type, .Text1 = "", .Text2 = "", .Text3 = "", .FontStyle = "",
-            .BorderColor = Color.Black.ToArgb, .BackColor = Color.Yellow.ToArgb, .LineWidth = 2, .ActiveBrush = -1, .iFontName = 1}
-        o.BlackBox = New RectangleF(x, y, w, h) : o.BoundingRectangle = o.BlackBox : o.GlyphPosition = New PointF(x, y)
-        Return o
-    End Function
 
     ''' <summary>A sign, a line with arrow heads, a filled rectangle and a two-line text.</summary>
     Private Shared Function SamplePage() As structObjects()

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Sign entry, writing directions, new-sign settings and editing a placed sign (issue 7), through
 ' the main window's own handlers on a new document.
 Public Class SignsTests
@@ -7,13 +5,9 @@ Public Class SignsTests
     Friend Shared Function NewDocument() As frmVisualGlyph
         Dim f As frmVisualGlyph = MainForm()
         FileSaved = True
-        Handler(f, "btnNew_Click")
+        Invoke(f, "btnNew_Click")
         Return f
     End Function
-
-    Friend Shared Sub Handler(f As Form, Name As String, Optional Sender As Object = Nothing, Optional e As EventArgs = Nothing)
-        f.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, {Sender, If(e, EventArgs.Empty)})
-    End Sub
 
     ''' <summary>Types the codes into the input box and presses Enter; returns the selected (placed) signs.</summary>
     Friend Shared Function TypeCodes(f As frmVisualGlyph, Codes As String) As structObjects()
@@ -85,8 +79,8 @@ Public Class SignsTests
         f.rbDesignOutline.Checked = True
         f.tbStyleLineWidth.Value = 4
         f.btnGlyphColorBlack_Click(f.btnGlyphColorRed, EventArgs.Empty)
-        Handler(f, "btnRotate0_Click", f.btnRotate90)
-        Handler(f, "btnMirrorFalse_Click", f.btnMirrorTrue)
+        Invoke(f, "btnRotate0_Click", Nothing, f.btnRotate90)
+        Invoke(f, "btnMirrorFalse_Click", Nothing, f.btnMirrorTrue)
         Dim Placed As structObjects = TypeCodes(f, "A1").Single()
         Assert.Equal(44, Placed.FontSize)
         Assert.Equal(3, Placed.Type)
@@ -103,9 +97,9 @@ Public Class SignsTests
         TypeCodes(f, "A1")
         f.tbEditGlyph.Text = "G17"
         f.tbEditGlyph_KeyPress(f.tbEditGlyph, New KeyPressEventArgs(ChrW(13)))
-        Handler(f, "btnEditRotate90_Click")
-        Handler(f, "btnEditGlyphColorRed_Click")
-        Handler(f, "btnEditMirrorTrue_Click")
+        Invoke(f, "btnEditRotate90_Click")
+        Invoke(f, "btnEditGlyphColorRed_Click")
+        Invoke(f, "btnEditMirrorTrue_Click")
         With ScreenObjects(0).Objects(0)
             Assert.Equal(&HE0EE, .Glyph)
             Assert.Equal(90, .Angle)

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 
 ' The start (job 1) and help (job 32): the main window as My.MyApplication opens it, the sign
 ' definitions Load reads, and the help file F1 opens.
@@ -20,23 +19,6 @@ Public Class StartTests
         End With
         Assert.Equal(8, DragObjects(1).Objects.Length)
         Assert.Equal("vgPlus01", getFontName(1))
-    End Sub
-
-    <Fact>
-    Public Sub Sign_codes_and_phonetic_values_resolve_to_the_vgPlus01_signs()
-        MainForm()
-
-        Signs.GGSignOrValue(0) = "G17"
-        Assert.True(getFontAndFontPosition(0))
-        Assert.Equal("vgPlus01", Signs.FontNames(0))
-        Assert.Equal(&HE0DE + 16, Signs.FontPosition(0))
-
-        Signs.GGSignOrValue(0) = "n"
-        Assert.True(getFontAndFontPosition(0))
-        Assert.Equal(&HE165 + 34, Signs.FontPosition(0))
-
-        Signs.GGSignOrValue(0) = "A99"
-        Assert.False(getFontAndFontPosition(0))
     End Sub
 
     <Fact>

@@ -22,9 +22,12 @@ Friend Module TestProgram
         Return f
     End Function
 
-    Friend Sub Invoke(f As Object, Handler As String)
-        f.GetType().GetMethod(Handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, {Nothing, EventArgs.Empty})
-    End Sub
+    ''' <summary>Calls a form's own (private) method: a handler with Sender and e, or one without arguments.</summary>
+    Friend Function Invoke(f As Object, Name As String, Optional e As EventArgs = Nothing, Optional Sender As Object = Nothing) As Object
+        Dim m As MethodInfo = f.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        If m.GetParameters().Length = 0 Then Return m.Invoke(f, Nothing)
+        Return m.Invoke(f, {Sender, If(e, EventArgs.Empty)})
+    End Function
 
     ''' <summary>Runs action. Every modal window it opens is handed once to answer (from the message
     ''' loop, so the answer may open further windows); without answer it is closed and its title

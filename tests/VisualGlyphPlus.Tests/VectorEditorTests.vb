@@ -1,18 +1,9 @@
-Imports System.Reflection
 
 ' The vector glyph editor (frmDrawVectorGlyph) and its two dialogs, through their own handlers.
 Public Class VectorEditorTests
 
-    Private Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
-        Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
-    End Function
-
-    Private Shared Sub Click(ByVal target As Object, ByVal name As String)
-        CallPrivate(target, name, Nothing, EventArgs.Empty)
-    End Sub
-
     Private Shared Sub MouseAt(ByVal target As Object, ByVal name As String, ByVal x As Integer, ByVal y As Integer)
-        CallPrivate(target, name, Nothing, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+        Invoke(target, name, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
     End Sub
 
     Private Shared Function NewEditor(ByVal mode As String, Optional ByVal fileName As String = "") As frmDrawVectorGlyph
@@ -26,25 +17,25 @@ Public Class VectorEditorTests
     <Fact>
     Public Sub RectangleCircleAndClickedContourAreMadeAndUndone()
         Dim f As frmDrawVectorGlyph = NewEditor("New")
-        Click(f, "btnShapesRectangle_Click")
+        Invoke(f, "btnShapesRectangle_Click")
         MouseAt(f, "pbDraw_MouseDown", 100, 100) : MouseAt(f, "pbDraw_MouseUp", 200, 150)
-        Click(f, "btnShapesCircle_Click")
+        Invoke(f, "btnShapesCircle_Click")
         MouseAt(f, "pbDraw_MouseDown", 300, 300) : MouseAt(f, "pbDraw_MouseUp", 340, 330)
         Assert.Equal(New PointF(200, 150), Contours(0).LineBezier(2).P1)
         Assert.Equal("B", Contours(1).LineBezier(0).Type)
         Assert.Equal(New PointF(320, 300), Contours(1).LineBezier(0).P1) ' top of a 40 x 40 circle
 
         ' A contour by clicks: a click on the first point closes it.
-        Click(f, "btnContourLineBezier_Click")
+        Invoke(f, "btnContourLineBezier_Click")
         For Each p As Point In {New Point(10, 10), New Point(90, 10), New Point(90, 90), New Point(11, 11)}
             MouseAt(f, "pbDraw_MouseDown", p.X, p.Y) : MouseAt(f, "pbDraw_MouseUp", p.X, p.Y)
         Next
         Assert.Equal(3, Contours.Length)
         Assert.Equal(3, Contours(2).LineBezier.Length)
 
-        Click(f, "btnUndo_Click")
+        Invoke(f, "btnUndo_Click")
         Assert.Equal(2, Contours.Length)
-        Click(f, "btnRedo_Click")
+        Invoke(f, "btnRedo_Click")
         Assert.Equal(3, Contours.Length)
         f.Close()
     End Sub
@@ -56,7 +47,7 @@ Public Class VectorEditorTests
         CalculateRectangle(New RectangleF(10, 20, 30, 40))
         CalculateCircle(New RectangleF(50, 20, 40, 40))
         Dim file As String = IO.Path.GetTempFileName()
-        IO.File.WriteAllText(file, CStr(CallPrivate(f, "CreateSvgString")))
+        IO.File.WriteAllText(file, CStr(Invoke(f, "CreateSvgString")))
 
         Dim back() As structContour = getContoursFromVectorGlyphString(importSVG(file))
         Assert.Equal(2, back.Length)
@@ -80,7 +71,7 @@ Public Class VectorEditorTests
         CalculateRectangle(New RectangleF(100, 100, 50, 60))
         ' "Edit" writes to SelectedFileName without asking for a name.
         f.EditMode = "Edit" : f.SelectedFileName = "Test.vgGlyph"
-        Click(f, "btnApply_Click")
+        Invoke(f, "btnApply_Click")
         Assert.False(f.Cancel)
         Assert.True(IO.File.Exists(dir & "\Test.vgGlyph") Or IO.File.Exists(IO.Path.Combine(dir, "Test.vgGlyph")))
         Dim glyph As Integer = getVectorGlyphPointer("Test.vgGlyph")
@@ -98,7 +89,7 @@ Public Class VectorEditorTests
         ScreenObjects(FIRST).Objects = Nothing
         ReDim SelectedObjects.Pointer(0) : SelectedObjects.Pointer(0) = -1
         m.txtVectorGlyphFileName.Text = "Test.vgGlyph"
-        Click(m, "btnVectorGlyphDrawGlyph_Click")
+        Invoke(m, "btnVectorGlyphDrawGlyph_Click")
         MouseAt(m, "pbDraw0_MouseDown", 100, 100)
         MouseAt(m, "pbDraw0_MouseMove", 160, 172)
         MouseAt(m, "pbDraw0_MouseUp", 160, 172)
@@ -114,11 +105,11 @@ Public Class VectorEditorTests
         d.LineWidth = 2 : d.GlyphColor = "255,0,0,0"
         d.VectorGlyphString = ";0,0,0,0;0,0;False;128¬0,0,10,10¦L,1,1;L,11,1;L,11,11;L,1,11"
         d.Show()
-        Click(d, "btnMirrorVectorGlyphTrue_Click")
-        Click(d, "btnVectorGlyphColorRed_Click")
-        Click(d, "btnVectorGlyphFillOutline_Click")
+        Invoke(d, "btnMirrorVectorGlyphTrue_Click")
+        Invoke(d, "btnVectorGlyphColorRed_Click")
+        Invoke(d, "btnVectorGlyphFillOutline_Click")
         d.tbVectorGlyphLineWidth.Value = 5
-        Click(d, "btnApply_Click")
+        Invoke(d, "btnApply_Click")
         Assert.False(d.Cancel)
         Assert.True(d.Mirror)
         Assert.Equal("255,255,0,0", d.GlyphColor)
@@ -138,10 +129,10 @@ Public Class VectorEditorTests
         d.Show()
         Dim p As PointF = Contours(1).LineBezier(0).P1
         MouseAt(d, "pbDraw_MouseDown", CInt(p.X), CInt(p.Y))
-        Click(d, "btnApply_Click")
+        Invoke(d, "btnApply_Click")
         Assert.Equal("1", d.OuterContours)
         MouseAt(d, "pbDraw_MouseDown", CInt(p.X), CInt(p.Y))
-        Click(d, "btnApply_Click")
+        Invoke(d, "btnApply_Click")
         Assert.Equal("", d.OuterContours)
         d.Dispose()
     End Sub
