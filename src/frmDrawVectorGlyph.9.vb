@@ -24,7 +24,11 @@ Partial Public Class frmDrawVectorGlyph
         Grid.Width = CInt(nudGridWidth.Value)
         DrawingMode = vgDrawNothing
         newObjectType = vgNoObject
-        NewContourInProgress.LineBezierType = If(rbTypeBezier.Checked, vgBezier, vgLine)
+        If rbTypeBezier.Checked Then
+            NewContourInProgress.LineBezierType = vgBezier
+        Else
+            NewContourInProgress.LineBezierType = vgLine
+        End If
 
         If EditMode = "Edit" Then ReadVectorGlyphFile()
         setSrollbars()
@@ -132,7 +136,11 @@ Partial Public Class frmDrawVectorGlyph
             With Mouse
                 .xDown = x : .yDown = y : .xMove = x : .yMove = y : .PreviousX = x : .PreviousY = y
                 .OnDragPoint = False : .OnSelectedContour = False : .OnRectAllContours = False
-                .ButtonDown = If(e.Button = MouseButtons.Right, vgRightButtonDown, vgLeftButtonDown)
+                If e.Button = MouseButtons.Right Then
+                    .ButtonDown = vgRightButtonDown
+                Else
+                    .ButtonDown = vgLeftButtonDown
+                End If
             End With
             Selected.MouseDownPoint = New PointF(x, y)
 

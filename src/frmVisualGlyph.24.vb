@@ -20,6 +20,11 @@ Partial Public Class frmVisualGlyph
         Dim ObjectsAfterEdit As structObjects
         Dim CursorLocation() As RectangleF
     End Structure
+    ''' <summary>
+    ''' The undo code of the black destroyed areas (vgDestroyedRedBorder is the red one). Its type
+    ''' is the pattern enum of the same name, so vgDestroyed.EmptySurface still names pattern 99.
+    ''' </summary>
+    Private Const vgDestroyed As vgDestroyed = 10002
 #End Region
 #Region "Procedures Page Counter"
     Private Sub pbPreViewPagecount_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pbPreViewPagecount.Paint
@@ -100,7 +105,7 @@ Partial Public Class frmVisualGlyph
                         If iStackGroup <> StackVisualGlyph(VisualGlypStackPointer).iStackGroup Then Exit Do
                         With StackVisualGlyph(VisualGlypStackPointer)
                             Select Case .ObjectsBeforeEdit.Type
-                                Case 10002
+                                Case vgDestroyed
                                     Destroyed.Number = .ObjectsBeforeEdit.Text1
                                     btnSelectDestroyed.Tag = Destroyed.Number.ToString
                                 Case vgDestroyedRedBorder
@@ -217,7 +222,7 @@ Partial Public Class frmVisualGlyph
                         If iStackGroup <> StackVisualGlyph(VisualGlypStackPointer).iStackGroup Then VisualGlypStackPointer -= 1 : Exit Do
                         With StackVisualGlyph(VisualGlypStackPointer)
                             Select Case .ObjectsAfterEdit.Type
-                                Case 10002
+                                Case vgDestroyed
                                     Destroyed.Number = .ObjectsAfterEdit.Text1
                                 Case vgDestroyedRedBorder
                                     Destroyed.NumberRed = .ObjectsAfterEdit.Text1

@@ -68,11 +68,28 @@ Partial Public Class frmVisualGlyph
     End Sub
 
     ' Only the newly checked radio sets the design; bold and outline use the line width.
-    Public Sub rbDesignStandard_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles rbDesignStandard.CheckedChanged, rbDesignStandardBold.CheckedChanged, rbDesignOutline.CheckedChanged, rbDesignFilled.CheckedChanged
-        If rbDesignStandard.Checked Then Glyph.Design = vgDesignStandard
-        If rbDesignStandardBold.Checked Then Glyph.Design = vgDesignStandardBold
-        If rbDesignOutline.Checked Then Glyph.Design = vgDesignOutline
-        If rbDesignFilled.Checked Then Glyph.Design = vgDesignInsideBlack
+    Public Sub rbDesignStandard_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles rbDesignStandard.CheckedChanged
+        If Not rbDesignStandard.Checked Then Exit Sub
+        rbDesign(vgDesignStandard)
+    End Sub
+
+    Private Sub rbDesignStandardBold_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles rbDesignStandardBold.CheckedChanged
+        If Not rbDesignStandardBold.Checked Then Exit Sub
+        rbDesign(vgDesignStandardBold)
+    End Sub
+
+    Private Sub rbDesignOutline_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles rbDesignOutline.CheckedChanged
+        If Not rbDesignOutline.Checked Then Exit Sub
+        rbDesign(vgDesignOutline)
+    End Sub
+
+    Private Sub rbDesignFilled_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles rbDesignFilled.CheckedChanged
+        If Not rbDesignFilled.Checked Then Exit Sub
+        rbDesign(vgDesignInsideBlack)
+    End Sub
+
+    Private Sub rbDesign(ByVal Design As String)
+        Glyph.Design = Design
         tbStyleLineWidth.Enabled = rbDesignStandardBold.Checked Or rbDesignOutline.Checked
         pbPreviewGlyph.Invalidate()
         tbInputGlyphFoot.Focus()
@@ -89,14 +106,37 @@ Partial Public Class frmVisualGlyph
         setRotationAngle()
     End Sub
 
-    Private Sub btnRotate0_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRotate0.Click, btnRotate90.Click, btnRotate180.Click, btnRotate270.Click
-        Glyph.RotationAngle = CShort(CType(sender, Button).Text)
+    Private Sub btnRotate0_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRotate0.Click
+        btnRotate0_90_180_270_Click(0)
+    End Sub
+
+    Private Sub btnRotate90_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRotate90.Click
+        btnRotate0_90_180_270_Click(90)
+    End Sub
+
+    Private Sub btnRotate180_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRotate180.Click
+        btnRotate0_90_180_270_Click(180)
+    End Sub
+
+    Private Sub btnRotate270_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRotate270.Click
+        btnRotate0_90_180_270_Click(270)
+    End Sub
+
+    Private Sub btnRotate0_90_180_270_Click(ByVal newAngle As Short)
+        Glyph.RotationAngle = newAngle
         setRotationAngle()
         tbInputGlyphFoot.Focus()
     End Sub
 
-    Private Sub btnMirrorFalse_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMirrorFalse.Click, btnMirrorTrue.Click
-        Glyph.Mirror = sender Is btnMirrorTrue
+    Private Sub btnMirrorFalse_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMirrorFalse.Click
+        Glyph.Mirror = False
+        setButtonMirror()
+        pbPreviewGlyph.Invalidate()
+        tbInputGlyphFoot.Focus()
+    End Sub
+
+    Private Sub btnMirrorTrue_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMirrorTrue.Click
+        Glyph.Mirror = True
         setButtonMirror()
         pbPreviewGlyph.Invalidate()
         tbInputGlyphFoot.Focus()
@@ -109,12 +149,24 @@ Partial Public Class frmVisualGlyph
         btnGlyphAnyColor.BackColor = frmColor.CurrentColor
         frmColor.Dispose()
         showFrmHieroglyphs()
-        btnGlyphColorBlack_Click(btnGlyphAnyColor, Nothing)
+        btnGlyphAnyColor_Click(btnGlyphAnyColor, Nothing)
     End Sub
 
     ' Black, red and the any-colour button each give their own BackColor to the next signs.
-    Public Sub btnGlyphColorBlack_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnGlyphColorBlack.Click, btnGlyphColorRed.Click, btnGlyphAnyColor.Click
-        Glyph.Color = CType(sender, Button).BackColor
+    Private Sub btnGlyphColorBlack_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnGlyphColorBlack.Click
+        Glyph.Color = btnGlyphColorBlack.BackColor
+        pbPreviewGlyph.Invalidate()
+        tbInputGlyphFoot.Focus()
+    End Sub
+
+    Private Sub btnGlyphColorRed_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnGlyphColorRed.Click
+        Glyph.Color = btnGlyphColorRed.BackColor
+        pbPreviewGlyph.Invalidate()
+        tbInputGlyphFoot.Focus()
+    End Sub
+
+    Private Sub btnGlyphAnyColor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnGlyphAnyColor.Click
+        Glyph.Color = btnGlyphAnyColor.BackColor
         pbPreviewGlyph.Invalidate()
         tbInputGlyphFoot.Focus()
     End Sub
@@ -162,8 +214,14 @@ Partial Public Class frmVisualGlyph
 #End Region
 
 #Region "Internal clipboard, foreground and background"
-    Private Sub btnCut_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCut.Click, btnCopy.Click
-        CutOrCopy(IIf(sender Is btnCut, "Cut", "Copy"))
+    Private Sub btnCut_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCut.Click
+        CutOrCopy("Cut")
+        pbDraw(pbDrawIndex).Invalidate()
+        tbInputGlyphFoot.Focus()
+    End Sub
+
+    Private Sub btnCopy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCopy.Click
+        CutOrCopy("Copy")
         pbDraw(pbDrawIndex).Invalidate()
         tbInputGlyphFoot.Focus()
     End Sub
@@ -213,8 +271,13 @@ Partial Public Class frmVisualGlyph
         FileSaved = False
     End Sub
 
-    Private Sub btnForeground_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnForeground.Click, btnBackground.Click
-        ObjectToBackGround(sender Is btnBackground)
+    Private Sub btnForeground_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnForeground.Click
+        ObjectToBackGround(False)
+        tbInputGlyphFoot.Focus()
+    End Sub
+
+    Private Sub btnBackground_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnBackground.Click
+        ObjectToBackGround(True)
         tbInputGlyphFoot.Focus()
     End Sub
 
@@ -231,12 +294,26 @@ Partial Public Class frmVisualGlyph
         For i As Integer = 0 To Objects.Count - 1
             If Array.IndexOf(Selected, i) >= 0 Then Moved.Add(Objects(i)) Else Others.Add(Objects(i))
         Next
-        SelectedObjects.Pointer = Enumerable.Range(0, Objects.Count).ToArray()
+        ReDim SelectedObjects.Pointer(Objects.Count - 1)
+        For i As Integer = 0 To Objects.Count - 1
+            SelectedObjects.Pointer(i) = i
+        Next
         ObjectsToStackBeforeAction(2)
-        If BackGround Then Moved.AddRange(Others) : Objects = Moved Else Others.AddRange(Moved) : Objects = Others
+        If BackGround Then
+            Moved.AddRange(Others)
+            Objects = Moved
+        Else
+            Others.AddRange(Moved)
+            Objects = Others
+        End If
         ScreenObjects(pbDrawIndex).Objects = Objects.ToArray()
         ObjectsToStackAfterAction(2)
-        SelectedObjects.Pointer = Enumerable.Range(IIf(BackGround, 0, Objects.Count - Selected.Length), Selected.Length).ToArray()
+        Dim FirstMoved As Integer = 0
+        If Not BackGround Then FirstMoved = Objects.Count - Selected.Length
+        ReDim SelectedObjects.Pointer(Selected.Length - 1)
+        For i As Integer = 0 To Selected.Length - 1
+            SelectedObjects.Pointer(i) = FirstMoved + i
+        Next
         FileSaved = False
         pbDraw(pbDrawIndex).Invalidate()
     End Sub
@@ -305,12 +382,19 @@ Partial Public Class frmVisualGlyph
 #End Region
 
 #Region "Zoom, notes and tools"
-    Private Sub btnZoomOut_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles btnZoomOut.MouseDown, btnZoomIn.MouseDown
+    Private Sub btnZoomOut_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles btnZoomOut.MouseDown
         ' As in frmDrawVectorGlyph, btnZoomOut enlarges and btnZoomIn reduces; the right button
         ' steps by 0.5, the left by 0.1.
-        Dim Stepping As Single = IIf(e.Button = MouseButtons.Right, 0.5F, 0.1F)
-        If sender Is btnZoomIn Then Stepping = -Stepping
+        Dim Stepping As Single = 0.1F
+        If e.Button = MouseButtons.Right Then Stepping = 0.5F
         ZoomFactor = Math.Min(ZoomFactorMax, Math.Max(ZoomFactorMin, ZoomFactor + Stepping))
+        setZoom()
+    End Sub
+
+    Private Sub btnZoomIn_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles btnZoomIn.MouseDown
+        Dim Stepping As Single = 0.1F
+        If e.Button = MouseButtons.Right Then Stepping = 0.5F
+        ZoomFactor = Math.Min(ZoomFactorMax, Math.Max(ZoomFactorMin, ZoomFactor - Stepping))
         setZoom()
     End Sub
 

@@ -138,50 +138,50 @@ Partial Module modDrawVectorGlyph
     ''' Returns the number of contours.
     ''' </summary>
     Public Function d_ElementsToSVGContours() As Integer
-        Dim n As Integer = -1
+        Dim ContourIndex As Integer = -1
         svgContours = Nothing
         If IsNothing(mContours) Then Return 0
-        For Each grp As String In mContours
-            If grp Is Nothing OrElse grp = "" OrElse grp.StartsWith("N,") Then Continue For
-            n += 1
-            ReDim Preserve svgContours(n)
-            Dim o As Integer = -1
-            Dim nums As New List(Of Single)
-            For Each t As String In (grp & ",").Split(","c)
-                If t = "" Then Continue For
-                If Char.IsLetter(t(0)) Then
-                    If o >= 0 Then svgContours(n).SVGObject(o).Points = NumbersToPoints(svgContours(n).SVGObject(o).Name, nums)
-                    o += 1
-                    ReDim Preserve svgContours(n).SVGObject(o)
-                    svgContours(n).SVGObject(o).Name = t
-                    nums.Clear()
+        For Each PathGroup As String In mContours
+            If PathGroup Is Nothing OrElse PathGroup = "" OrElse PathGroup.StartsWith("N,") Then Continue For
+            ContourIndex += 1
+            ReDim Preserve svgContours(ContourIndex)
+            Dim ObjectIndex As Integer = -1
+            Dim Numbers As New List(Of Single)
+            For Each Item As String In (PathGroup & ",").Split(","c)
+                If Item = "" Then Continue For
+                If Char.IsLetter(Item(0)) Then
+                    If ObjectIndex >= 0 Then svgContours(ContourIndex).SVGObject(ObjectIndex).Points = NumbersToPoints(svgContours(ContourIndex).SVGObject(ObjectIndex).Name, Numbers)
+                    ObjectIndex += 1
+                    ReDim Preserve svgContours(ContourIndex).SVGObject(ObjectIndex)
+                    svgContours(ContourIndex).SVGObject(ObjectIndex).Name = Item
+                    Numbers.Clear()
                 Else
-                    nums.Add(Single.Parse(t, Globalization.CultureInfo.InvariantCulture))
+                    Numbers.Add(Single.Parse(Item, Globalization.CultureInfo.InvariantCulture))
                 End If
             Next
-            If o >= 0 Then svgContours(n).SVGObject(o).Points = NumbersToPoints(svgContours(n).SVGObject(o).Name, nums)
+            If ObjectIndex >= 0 Then svgContours(ContourIndex).SVGObject(ObjectIndex).Points = NumbersToPoints(svgContours(ContourIndex).SVGObject(ObjectIndex).Name, Numbers)
         Next
-        Return n + 1
+        Return ContourIndex + 1
     End Function
 
-    Private Function NumbersToPoints(ByVal Name As String, ByVal nums As List(Of Single)) As PointF()
-        Dim pts As New List(Of PointF)
+    Private Function NumbersToPoints(ByVal Name As String, ByVal Numbers As List(Of Single)) As PointF()
+        Dim Points As New List(Of PointF)
         Select Case Name
             Case "H", "V"
-                For Each v As Single In nums
-                    pts.Add(New PointF(v, v))
+                For Each Number As Single In Numbers
+                    Points.Add(New PointF(Number, Number))
                 Next
             Case "A"
                 ' An arc is read as a line to its end point (the last two of each seven numbers).
-                For i As Integer = 6 To nums.Count - 1 Step 7
-                    pts.Add(New PointF(nums(i - 1), nums(i)))
+                For i As Integer = 6 To Numbers.Count - 1 Step 7
+                    Points.Add(New PointF(Numbers(i - 1), Numbers(i)))
                 Next
             Case Else
-                For i As Integer = 1 To nums.Count - 1 Step 2
-                    pts.Add(New PointF(nums(i - 1), nums(i)))
+                For i As Integer = 1 To Numbers.Count - 1 Step 2
+                    Points.Add(New PointF(Numbers(i - 1), Numbers(i)))
                 Next
         End Select
-        Return pts.ToArray
+        Return Points.ToArray
     End Function
 
     ''' <summary>
@@ -189,79 +189,88 @@ Partial Module modDrawVectorGlyph
     ''' relative; quadratic curves are raised to cubic ones.
     ''' </summary>
     Public Sub SVG_dElementsToFontContours()
-        Dim cur, start, lastCtrl As PointF
-        Dim lastCmd As String = ""
-        Dim nc As Integer = -1
+        Dim CurrentPoint, StartPoint, LastControlPoint As PointF
+        Dim LastCommand As String = ""
+        Dim ContourIndex As Integer = -1
         fontContours = Nothing
         If IsNothing(svgContours) Then Exit Sub
-        For Each sc As structSVGContour In svgContours
-            If IsNothing(sc.SVGObject) Then Continue For
-            Dim seg As New List(Of structLineBezier)
-            For Each so As structSVGObject In sc.SVGObject
-                If IsNothing(so.Points) Then Continue For
-                Dim rel As Boolean = Char.IsLower(so.Name(0))
-                Dim cmd As String = UCase(so.Name)
+        For Each SVGContour As structSVGContour In svgContours
+            If IsNothing(SVGContour.SVGObject) Then Continue For
+            Dim LineBeziers As New List(Of structLineBezier)
+            For Each SVGCommand As structSVGObject In SVGContour.SVGObject
+                If IsNothing(SVGCommand.Points) Then Continue For
+                Dim Relative As Boolean = Char.IsLower(SVGCommand.Name(0))
+                Dim Command As String = UCase(SVGCommand.Name)
                 Dim i As Integer = 0
-                Do While i < so.Points.Length
-                    Dim o As PointF = If(rel, cur, PointF.Empty)
-                    Dim pt As New PointF(o.X + so.Points(i).X, o.Y + so.Points(i).Y)
-                    Select Case cmd
+                Do While i < SVGCommand.Points.Length
+                    Dim Origin As PointF = PointF.Empty
+                    If Relative Then Origin = CurrentPoint
+                    Dim ReadPoint As New PointF(Origin.X + SVGCommand.Points(i).X, Origin.Y + SVGCommand.Points(i).Y)
+                    Select Case Command
                         Case "M"
                             ' Further pairs after the move are lines.
-                            cur = pt : start = pt : cmd = "L"
+                            CurrentPoint = ReadPoint : StartPoint = ReadPoint : Command = "L"
                         Case "L", "A"
-                            AddSvgLine(seg, cur, pt)
+                            AddSvgLine(LineBeziers, CurrentPoint, ReadPoint)
                         Case "H"
-                            AddSvgLine(seg, cur, New PointF(pt.X, cur.Y))
+                            AddSvgLine(LineBeziers, CurrentPoint, New PointF(ReadPoint.X, CurrentPoint.Y))
                         Case "V"
-                            AddSvgLine(seg, cur, New PointF(cur.X, pt.Y))
+                            AddSvgLine(LineBeziers, CurrentPoint, New PointF(CurrentPoint.X, ReadPoint.Y))
                         Case "C", "S"
-                            Dim c1 As PointF = pt
-                            If cmd = "S" Then
-                                c1 = If(lastCmd = "C" Or lastCmd = "S", New PointF(2 * cur.X - lastCtrl.X, 2 * cur.Y - lastCtrl.Y), cur)
+                            Dim FirstControlPoint As PointF = ReadPoint
+                            If Command = "S" Then
+                                If LastCommand = "C" Or LastCommand = "S" Then
+                                    FirstControlPoint = New PointF(2 * CurrentPoint.X - LastControlPoint.X, 2 * CurrentPoint.Y - LastControlPoint.Y)
+                                Else
+                                    FirstControlPoint = CurrentPoint
+                                End If
                                 i -= 1
                             End If
-                            If i + 2 >= so.Points.Length Then Exit Do
-                            Dim c2 As New PointF(o.X + so.Points(i + 1).X, o.Y + so.Points(i + 1).Y)
-                            AddSvgBezier(seg, cur, c1, c2, New PointF(o.X + so.Points(i + 2).X, o.Y + so.Points(i + 2).Y))
-                            lastCtrl = c2 : i += 2
+                            If i + 2 >= SVGCommand.Points.Length Then Exit Do
+                            Dim SecondControlPoint As New PointF(Origin.X + SVGCommand.Points(i + 1).X, Origin.Y + SVGCommand.Points(i + 1).Y)
+                            AddSvgBezier(LineBeziers, CurrentPoint, FirstControlPoint, SecondControlPoint, New PointF(Origin.X + SVGCommand.Points(i + 2).X, Origin.Y + SVGCommand.Points(i + 2).Y))
+                            LastControlPoint = SecondControlPoint : i += 2
                         Case "Q", "T"
-                            Dim q As PointF = pt
-                            If cmd = "T" Then
-                                q = If(lastCmd = "Q" Or lastCmd = "T", New PointF(2 * cur.X - lastCtrl.X, 2 * cur.Y - lastCtrl.Y), cur)
+                            Dim QuadraticControlPoint As PointF = ReadPoint
+                            If Command = "T" Then
+                                If LastCommand = "Q" Or LastCommand = "T" Then
+                                    QuadraticControlPoint = New PointF(2 * CurrentPoint.X - LastControlPoint.X, 2 * CurrentPoint.Y - LastControlPoint.Y)
+                                Else
+                                    QuadraticControlPoint = CurrentPoint
+                                End If
                                 i -= 1
                             End If
-                            If i + 1 >= so.Points.Length Then Exit Do
-                            Dim p As New PointF(o.X + so.Points(i + 1).X, o.Y + so.Points(i + 1).Y)
-                            AddSvgBezier(seg, cur, New PointF(cur.X + 2 / 3 * (q.X - cur.X), cur.Y + 2 / 3 * (q.Y - cur.Y)), _
-                                         New PointF(p.X + 2 / 3 * (q.X - p.X), p.Y + 2 / 3 * (q.Y - p.Y)), p)
-                            lastCtrl = q : i += 1
+                            If i + 1 >= SVGCommand.Points.Length Then Exit Do
+                            Dim EndPoint As New PointF(Origin.X + SVGCommand.Points(i + 1).X, Origin.Y + SVGCommand.Points(i + 1).Y)
+                            AddSvgBezier(LineBeziers, CurrentPoint, New PointF(CurrentPoint.X + 2 / 3 * (QuadraticControlPoint.X - CurrentPoint.X), CurrentPoint.Y + 2 / 3 * (QuadraticControlPoint.Y - CurrentPoint.Y)), _
+                                         New PointF(EndPoint.X + 2 / 3 * (QuadraticControlPoint.X - EndPoint.X), EndPoint.Y + 2 / 3 * (QuadraticControlPoint.Y - EndPoint.Y)), EndPoint)
+                            LastControlPoint = QuadraticControlPoint : i += 1
                     End Select
-                    lastCmd = cmd
+                    LastCommand = Command
                     i += 1
                 Loop
             Next
             ' Every contour is closed: a line back to the start is added where the path stops short.
-            If seg.Count > 0 AndAlso cur <> start Then AddSvgLine(seg, cur, start)
-            If seg.Count < 2 Then Continue For
-            nc += 1
-            ReDim Preserve fontContours(nc)
-            fontContours(nc).LineBezier = seg.ToArray
+            If LineBeziers.Count > 0 AndAlso CurrentPoint <> StartPoint Then AddSvgLine(LineBeziers, CurrentPoint, StartPoint)
+            If LineBeziers.Count < 2 Then Continue For
+            ContourIndex += 1
+            ReDim Preserve fontContours(ContourIndex)
+            fontContours(ContourIndex).LineBezier = LineBeziers.ToArray
         Next
     End Sub
 
-    Private Sub AddSvgLine(ByVal seg As List(Of structLineBezier), ByRef cur As PointF, ByVal p As PointF)
-        Dim lb As structLineBezier
-        lb.Type = vgOneLineOfContour : lb.P1 = cur : lb.P2 = p
-        seg.Add(lb)
-        cur = p
+    Private Sub AddSvgLine(ByVal LineBeziers As List(Of structLineBezier), ByRef CurrentPoint As PointF, ByVal EndPoint As PointF)
+        Dim LineBezier As structLineBezier
+        LineBezier.Type = vgOneLineOfContour : LineBezier.P1 = CurrentPoint : LineBezier.P2 = EndPoint
+        LineBeziers.Add(LineBezier)
+        CurrentPoint = EndPoint
     End Sub
 
-    Private Sub AddSvgBezier(ByVal seg As List(Of structLineBezier), ByRef cur As PointF, ByVal c1 As PointF, ByVal c2 As PointF, ByVal p As PointF)
-        Dim lb As structLineBezier
-        lb.Type = vgOneBezierOfContour : lb.P1 = cur : lb.P2 = c1 : lb.P3 = c2
-        seg.Add(lb)
-        cur = p
+    Private Sub AddSvgBezier(ByVal LineBeziers As List(Of structLineBezier), ByRef CurrentPoint As PointF, ByVal FirstControlPoint As PointF, ByVal SecondControlPoint As PointF, ByVal EndPoint As PointF)
+        Dim LineBezier As structLineBezier
+        LineBezier.Type = vgOneBezierOfContour : LineBezier.P1 = CurrentPoint : LineBezier.P2 = FirstControlPoint : LineBezier.P3 = SecondControlPoint
+        LineBeziers.Add(LineBezier)
+        CurrentPoint = EndPoint
     End Sub
 
 End Module

@@ -119,18 +119,6 @@ Module modStart
         ShapeProperties = NewShapeProperties()
         CartoucheProperties = NewShapeProperties()
         CartoucheProperties.Radius = 75
-
-        ' No page counter until btnPageCount sets one; the font, size, style and alignment the footer tab starts with.
-        With PageCounter
-            .State = -1
-            .FontName = DefaultFontName
-            .FontSize = 22
-            .FontStyle = DefaultFontStyle
-            .Alignment = "Left"
-            .FormatLeft = ""
-            .FormatRight = ""
-            .InitialPageNumber = 1
-        End With
     End Sub
 
     ''' <summary>A black outline without filling; the brush fields hold the brushes' first colours.</summary>

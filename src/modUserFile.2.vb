@@ -62,7 +62,13 @@ Partial Module modUserFile
                     For i As Integer = 0 To Groups.Length - 1
                         Dim Values() As String = Split(Groups(i), ",")
                         For j As Integer = 0 To Values.Length - 1
-                            If Values(j) <> "" Then Values(j) = CStr(CSng(Values(j)) * If(j Mod 2 = 0, Size.Width, Size.Height))
+                            If Values(j) <> "" Then
+                                If j Mod 2 = 0 Then
+                                    Values(j) = CStr(CSng(Values(j)) * Size.Width)
+                                Else
+                                    Values(j) = CStr(CSng(Values(j)) * Size.Height)
+                                End If
+                            End If
                         Next
                         Groups(i) = Join(Values, ",")
                     Next

@@ -32,7 +32,8 @@ Partial Module modVisualGlyph
                 ' Five-pointed star; Text3 scales the inner radius (1 = 0.4 of the outer radius).
                 ReDim Points(9)
                 For i = 0 To 9
-                    Dim Factor As Single = If(i Mod 2 = 0, 1.0!, 0.4! * CSng(OneObject.Text3))
+                    Dim Factor As Single = 1.0!
+                    If i Mod 2 <> 0 Then Factor = 0.4! * CSng(OneObject.Text3)
                     Points(i) = New PointF(cx + Factor * r.Width / 2 * CSng(Cos(-PI / 2 + i * PI / 5)), cy + Factor * r.Height / 2 * CSng(Sin(-PI / 2 + i * PI / 5)))
                 Next
             Case 304, 310, 903
@@ -254,7 +255,13 @@ Partial Module modVisualGlyph
         FontSignToVectorGraphic(New Font(FontName, 100), ChrW(FontPosition), New PointF(0, 0), False, 0, 0)
         For Each Contour As modDrawVectorGlyph.structContour In Contours
             Dim ContourPath As New GraphicsPath
-            If Contour.LineBezier IsNot Nothing AndAlso Contour.LineBezier.Length > 1 Then ContourPath.AddPolygon(Array.ConvertAll(Contour.LineBezier, Function(lb) lb.P1))
+            If Contour.LineBezier IsNot Nothing AndAlso Contour.LineBezier.Length > 1 Then
+                Dim ContourPoints(Contour.LineBezier.Length - 1) As PointF
+                For LineBezierIndex As Integer = 0 To Contour.LineBezier.Length - 1
+                    ContourPoints(LineBezierIndex) = Contour.LineBezier(LineBezierIndex).P1
+                Next
+                ContourPath.AddPolygon(ContourPoints)
+            End If
             Paths.Add(ContourPath)
         Next
         For i As Integer = 0 To Paths.Count - 1
@@ -263,7 +270,10 @@ Partial Module modVisualGlyph
             For j As Integer = 0 To Paths.Count - 1
                 If j <> i AndAlso Paths(j).IsVisible(Paths(i).PathPoints(0)) Then Inside = True
             Next
-            If Not Inside Then Result &= If(Result = "", "", ",") & i
+            If Not Inside Then
+                If Result <> "" Then Result &= ","
+                Result &= i
+            End If
         Next
         Contours = SavedContours
         Return Result

@@ -24,7 +24,7 @@ Public Class EditTests
         Dim f As frmVisualGlyph = SignsTests.NewDocument()
         SignsTests.TypeCodes(f, "G17/N35")
         Dim Frame As RectangleF = DragObjects(0).Objects(1).Rectangle
-        Invoke(f, "btnCut_Click", Nothing, f.btnCopy)
+        Invoke(f, "btnCopy_Click")
         DragObjects(0).Objects(0).Rectangle.Location = New PointF(300, 400)
         Invoke(f, "btnPaste_Click")
         Assert.Equal(4, ScreenObjects(0).Objects.Length)
@@ -35,7 +35,7 @@ Public Class EditTests
             Assert.Equal(Original.BoundingRectangle.X - Frame.X + 300, Copy.BoundingRectangle.X, 2)
             Assert.Equal(Original.BoundingRectangle.Y - Frame.Y + 400, Copy.BoundingRectangle.Y, 2)
         Next
-        Invoke(f, "btnCut_Click", Nothing, f.btnCut)
+        Invoke(f, "btnCut_Click")
         Assert.Equal({-1, -1}, {ScreenObjects(0).Objects(2).State, ScreenObjects(0).Objects(3).State})
         Invoke(f, "btnUndo_Click")
         Assert.Equal({0, 0}, {ScreenObjects(0).Objects(2).State, ScreenObjects(0).Objects(3).State})
@@ -48,10 +48,10 @@ Public Class EditTests
         Dim f As frmVisualGlyph = SignsTests.NewDocument()
         SignsTests.TypeCodes(f, "G17/N35")
         SelectedObjects.Pointer = {0}
-        Invoke(f, "btnForeground_Click", Nothing, f.btnForeground)
+        Invoke(f, "btnForeground_Click")
         Assert.Equal({&HE187, &HE0EE}, ScreenObjects(0).Objects.Select(Function(o) o.Glyph).ToArray())
         Assert.Equal({1}, SelectedObjects.Pointer)
-        Invoke(f, "btnForeground_Click", Nothing, f.btnBackground)
+        Invoke(f, "btnBackground_Click")
         Assert.Equal({&HE0EE, &HE187}, ScreenObjects(0).Objects.Select(Function(o) o.Glyph).ToArray())
         Assert.Equal({0}, SelectedObjects.Pointer)
         Invoke(f, "btnUndo_Click")

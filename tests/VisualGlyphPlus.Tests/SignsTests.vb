@@ -78,9 +78,9 @@ Public Class SignsTests
         f.nudFontSize.Value = 44
         f.rbDesignOutline.Checked = True
         f.tbStyleLineWidth.Value = 4
-        f.btnGlyphColorBlack_Click(f.btnGlyphColorRed, EventArgs.Empty)
-        Invoke(f, "btnRotate0_Click", Nothing, f.btnRotate90)
-        Invoke(f, "btnMirrorFalse_Click", Nothing, f.btnMirrorTrue)
+        Invoke(f, "btnGlyphColorRed_Click")
+        Invoke(f, "btnRotate90_Click")
+        Invoke(f, "btnMirrorTrue_Click")
         Dim Placed As structObjects = TypeCodes(f, "A1").Single()
         Assert.Equal(44, Placed.FontSize)
         Assert.Equal(3, Placed.Type)
