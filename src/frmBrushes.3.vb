@@ -167,7 +167,9 @@ DrawSelector:
         Dim fiPapyrus As New IO.FileInfo(sapPapyrus)
         If Not fiPapyrus.Exists Then
             Dim imgPapyrus As Image = pbPapyrus.Image
-            imgPapyrus.Save(sapPapyrus)
+            Dim PapyrusBytes As New IO.MemoryStream
+            imgPapyrus.Save(PapyrusBytes, Imaging.ImageFormat.Jpeg)
+            IO.File.WriteAllBytes(sapPapyrus, PapyrusBytes.ToArray)
         End If
 
         btnNewImage.Enabled = True
@@ -191,7 +193,7 @@ DrawSelector:
         End If
 
         ' The preview always tiles Papyrus.jpg, whichever thumbnail was clicked.
-        Dim bmp As System.Drawing.Image = System.Drawing.Image.FromFile(pathAndFileName)
+        Dim bmp As System.Drawing.Image = System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(pathAndFileName)))
 
         Dim rctDrawPicture As System.Drawing.Rectangle = New Rectangle(0, 0, pbUserDefinedBrushPreview.Width, pbUserDefinedBrushPreview.Height)
 

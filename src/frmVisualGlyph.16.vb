@@ -376,7 +376,7 @@ Partial Public Class frmVisualGlyph
 
     ''' <summary>
     ''' The dialog fields are seeded from LineProperties before it opens. The values are copied back
-    ''' whenever it closes, before Dispose. Clearing frm releases only the local reference, not the
+    ''' on Apply, before Dispose. Clearing frm releases only the local reference, not the
     ''' default instance.
     ''' </summary>
     Private Sub btnLinesProperties_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLinesProperties.Click
@@ -390,9 +390,11 @@ Partial Public Class frmVisualGlyph
         frm = Nothing
 
         frmLineProperties.ShowDialog()
-        LineProperties.BorderWidth = frmLineProperties.LineWidth
-        LineProperties.BorderDashStyle = frmLineProperties.LineDashStyle
-        LineProperties.BorderColor = frmLineProperties.LineColor
+        If Not frmLineProperties.Cancel Then
+            LineProperties.BorderWidth = frmLineProperties.LineWidth
+            LineProperties.BorderDashStyle = frmLineProperties.LineDashStyle
+            LineProperties.BorderColor = frmLineProperties.LineColor
+        End If
         pbLinesPreview.Invalidate()
 
         frmLineProperties.Dispose()
@@ -643,9 +645,11 @@ Partial Public Class frmVisualGlyph
         frm = Nothing
 
         frmLineProperties.ShowDialog()
-        ShapeProperties.BorderWidth = frmLineProperties.LineWidth
-        ShapeProperties.BorderDashStyle = frmLineProperties.LineDashStyle
-        ShapeProperties.BorderColor = frmLineProperties.LineColor
+        If Not frmLineProperties.Cancel Then
+            ShapeProperties.BorderWidth = frmLineProperties.LineWidth
+            ShapeProperties.BorderDashStyle = frmLineProperties.LineDashStyle
+            ShapeProperties.BorderColor = frmLineProperties.LineColor
+        End If
         pbShapesPreview.Invalidate()
 
         frmLineProperties.Dispose()
@@ -724,10 +728,10 @@ Partial Public Class frmVisualGlyph
 
 
             Case 4
-                ' The bitmap is read from disk on every repaint. Image.FromFile throws if the file
-                ' is missing or is not a valid image.
+                ' The bitmap is read from disk on every repaint. Reading it throws if the file is
+                ' missing or is not a valid image.
                 path01 = UserFilePathes.PathBitmapBrushes & "\" & ShapeProperties.bmpFileName
-                img = Image.FromFile(path01)
+                img = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(path01)))
 
                 TextureBrush = New TextureBrush(img)
                 g.FillRectangle(TextureBrush, rect)

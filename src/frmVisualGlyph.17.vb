@@ -150,9 +150,11 @@ Partial Public Class frmVisualGlyph
         ' The values are read back after ShowDialog and before Dispose. Disposing first would lose
         ' them.
         frmLineProperties.ShowDialog()
-        CartoucheProperties.BorderWidth = frmLineProperties.LineWidth
-        CartoucheProperties.BorderDashStyle = frmLineProperties.LineDashStyle
-        CartoucheProperties.BorderColor = frmLineProperties.LineColor
+        If Not frmLineProperties.Cancel Then
+            CartoucheProperties.BorderWidth = frmLineProperties.LineWidth
+            CartoucheProperties.BorderDashStyle = frmLineProperties.LineDashStyle
+            CartoucheProperties.BorderColor = frmLineProperties.LineColor
+        End If
         pbCartouchePreview.Invalidate()
         frmLineProperties.Dispose()
         tbInputGlyphFoot.Focus()
@@ -163,8 +165,8 @@ Partial Public Class frmVisualGlyph
         hideFrmHieroglyphs()
         InitializeFrmBrushes()
         ' The brush dialog is preloaded from the active brush of the first selected object, but
-        ' only when the current page has objects at all.
-        If Not IsNothing(ScreenObjects(pbDrawIndex).Objects) Then
+        ' only when the current page has objects and one of them is selected.
+        If Not IsNothing(ScreenObjects(pbDrawIndex).Objects) AndAlso SelectedObjects.Pointer(0) <> NO_POINTER Then
             Dim P As Integer = SelectedObjects.Pointer(0)
             With ScreenObjects(pbDrawIndex).Objects(P)
                 setBrushes(.ActiveBrush, .Text2)
@@ -298,7 +300,7 @@ Partial Public Class frmVisualGlyph
                 Filename = UserFilePathes.PathBitmapBrushes & "\" & CartoucheProperties.bmpFileName
                 Dim fi As New FileInfo(Filename)
                 If fi.Exists Then
-                    rimg = Bitmap.FromFile(Filename)
+                    rimg = Bitmap.FromStream(New MemoryStream(File.ReadAllBytes(Filename)))
                     rtb = New TextureBrush(rimg)
                     B = rtb
                     GPC = getCartouchePath(rrf, CartoucheProperties.Radius)

@@ -430,6 +430,12 @@ Partial Public Class frmVisualGlyph
                 Return False
         End Select
 
+        ' The frame and bounds follow the points that are left, as after dragging an anchor.
+        With ScreenObjects(pbDrawIndex).Objects(iSeledObj)
+            .BlackBox = getSelectionFrameForOneObject(iSeledObj)
+            .BoundingRectangle = .BlackBox
+            DragObjects(pbDrawIndex).Objects(CursorFrame).Rectangle = .BlackBox
+        End With
         ObjectsToStackAfterAction(vgEditObject)
         Return True
     End Function

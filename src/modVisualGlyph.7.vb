@@ -361,7 +361,6 @@ Module modVisualGlyph
 
         With frmBrushes
             .TypeOfBrush = ShapeProperties.TypeOfBrush
-            ShapeProperties.TypeOfBrush = -1
 
             .SolidBrushProperties.DashStyle = ShapeProperties.BorderDashStyle
             .SolidBrushProperties.BackColor = ShapeProperties.BackColor

@@ -49,7 +49,7 @@ Partial Module modVisualGlyph
             Case 309
                 Points = New PointF() {New PointF(cx, r.Y), New PointF(r.Right, cy), New PointF(cx, r.Bottom), New PointF(r.X, cy)}
             Case 311
-                ShapePath.AddPie(r.X, r.Y, r.Width, r.Height, 0, 270)
+                ShapePath.AddPie(r.X, r.Y, r.Width, r.Height, 180, 180)
             Case 312
                 ' Text1 holds "NoEnd,ReverseEnd,Radius,..." as the cartouche menus edit it.
                 Items = OneObject.Text1.Split(","c)
@@ -206,7 +206,7 @@ Partial Module modVisualGlyph
     Public Sub CreateScreenObject(ByVal ObjectType As Integer, ByVal Properties As structLineProperties, ByVal x As Single, ByVal y As Single)
         With ScreenObjects(pbDrawIndex).Objects(ScreenObjects(pbDrawIndex).iCurrentObject)
             .Type = ObjectType : .State = 0 : .ActiveBrush = -1
-            .BlackBox = New RectangleF(x, y, SizeGripWidth, SizeGripWidth) : .BoundingRectangle = .BlackBox
+            .BlackBox = New RectangleF(x, y, 0, 0) : .BoundingRectangle = .BlackBox
             .BorderColor = Properties.BorderColor.ToArgb : .LineWidth = Properties.BorderWidth : .DashStyle = Properties.BorderDashStyle
             .Text1 = Properties.HeadVisible & "," & Properties.HeadWidth & "," & Properties.HeadHeight
             Select Case ObjectType
@@ -225,7 +225,7 @@ Partial Module modVisualGlyph
     Public Sub CreateScreenObject(ByVal ObjectType As Integer, ByVal Properties As structShapeProperties, ByVal x As Single, ByVal y As Single)
         With ScreenObjects(pbDrawIndex).Objects(ScreenObjects(pbDrawIndex).iCurrentObject)
             .Type = ObjectType : .State = 0
-            .BlackBox = New RectangleF(x, y, SizeGripWidth, SizeGripWidth) : .BoundingRectangle = .BlackBox
+            .BlackBox = New RectangleF(x, y, 0, 0) : .BoundingRectangle = .BlackBox
             .BorderColor = Properties.BorderColor.ToArgb : .LineWidth = Properties.BorderWidth : .DashStyle = Properties.BorderDashStyle
             .ActiveBrush = Properties.TypeOfBrush : .BackColor = Properties.BackColor.ToArgb
             Select Case Properties.TypeOfBrush
@@ -235,7 +235,8 @@ Partial Module modVisualGlyph
                 Case 4 : .Text2 = Properties.bmpFileName
             End Select
             Select Case ObjectType
-                Case 300, 301, 302, 904, 905, 906 : .Text1 = "3,3"
+                Case 300, 301, 302 : .Text1 = frmVisualGlyph.nudTableRows.Value & "," & frmVisualGlyph.nudTableCols.Value
+                Case 904, 905, 906 : .Text1 = frmVisualGlyph.nudGuidesTableRows.Value & "," & frmVisualGlyph.nudGuidesTableCols.Value
                 Case 303 : .Text3 = "1"
                 Case 307 : .Text1 = x & "," & y & ";" & x & "," & y
                 Case 308 : .Text1 = "10"

@@ -133,4 +133,61 @@ Public Class CanvasTests
         f.cmsEditObjects.Close()
     End Sub
 
+    <Fact>
+    Public Sub NewTablesTakeTheRowsAndColumnsOfTheirTab()
+        Dim f = MainForm()
+        f.nudTableRows.Value = 5 : f.nudTableCols.Value = 2
+        f.nudGuidesTableRows.Value = 4 : f.nudGuidesTableCols.Value = 6
+        Invoke(f, "btnShapeTable_Click")
+        Mouse(f, 100, 100, 200, 200)
+        Assert.Equal("5,2", LastObject().Text1)
+        Invoke(f, "btnGuidelinesTable_Click")
+        Mouse(f, 300, 300, 400, 400)
+        Assert.Equal("4,6", LastObject().Text1)
+    End Sub
+
+    <Fact>
+    Public Sub PlainClickWithShapeToolPlacesNothing()
+        Dim f = MainForm()
+        Invoke(f, "btnShapesRectangle_Click")
+        ' press and release with no move between
+        Invoke(f, "pbDraw0_MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 100, 100, 0))
+        Invoke(f, "pbDraw0_MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 100, 100, 0))
+
+        Assert.Equal(-1, LastObject().State)
+    End Sub
+
+    <Fact>
+    Public Sub CancelInFillingAndLineDialogsChangesNothing()
+        Dim f = MainForm()
+        ShapeProperties.TypeOfBrush = 0
+        ShapeProperties.BorderColor = Color.Blue
+        AnswerDialogs(Sub() Invoke(f, "btnShapeFilling_Click"), Sub(d) CType(d, frmBrushes).btnSolidBrushCancel.PerformClick())
+        AnswerDialogs(Sub() Invoke(f, "btnShapesLineProperties_Click"),
+                      Sub(d)
+                          CType(d, frmLineProperties).btnRed.PerformClick()
+                          CType(d, frmLineProperties).btnCancel.PerformClick()
+                      End Sub)
+
+        Assert.Equal(0, ShapeProperties.TypeOfBrush)
+        Assert.Equal(Color.Blue.ToArgb, ShapeProperties.BorderColor.ToArgb)
+    End Sub
+
+    <Fact>
+    Public Sub AfterDeleteAnchorPointRubberBandSelectsTheLine()
+        Dim f = MainForm()
+        Invoke(f, "btnLinesLines_Click")
+        For Each p As Point In {New Point(100, 100), New Point(300, 100), New Point(300, 300), New Point(500, 300), New Point(500, 300)}
+            Mouse(f, p.X, p.Y, p.X, p.Y)
+        Next
+        ' the menu of the last anchor point, then its Delete Anchor Point
+        Mouse(f, 500, 300, 500, 300, MouseButtons.Right)
+        f.cmsEditDragPoint.Close()
+        Invoke(f, "mnuDragPoint1_Click")
+        Assert.Equal("100,100;300,100;300,300", LastObject().Text1)
+
+        Mouse(f, 50, 50, 350, 350)
+        Assert.Equal({0}, SelectedObjects.Pointer)
+    End Sub
+
 End Class
