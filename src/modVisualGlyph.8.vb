@@ -49,7 +49,9 @@ Partial Module modVisualGlyph
             Case 309
                 Points = New PointF() {New PointF(cx, r.Y), New PointF(r.Right, cy), New PointF(cx, r.Bottom), New PointF(r.X, cy)}
             Case 311
-                ShapePath.AddPie(r.X, r.Y, r.Width, r.Height, 180, 180)
+                ' A half disc, as the pie tool's icon shows; AddPie refuses an empty box, as a new
+                ' pie has at the press.
+                If r.Width > 0 And r.Height > 0 Then ShapePath.AddPie(r.X, r.Y, r.Width, r.Height, 180, 180)
             Case 312
                 ' Text1 holds "NoEnd,ReverseEnd,Radius,..." as the cartouche menus edit it.
                 Items = OneObject.Text1.Split(","c)
