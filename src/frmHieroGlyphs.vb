@@ -848,6 +848,8 @@ next1Char:  ' next Character
 
     Private Sub pDoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pDoc.PrintPage
         Dim g As Graphics = e.Graphics
+        ' PrintString gives its coordinates in points.
+        g.PageUnit = GraphicsUnit.Point
         Dim pd1 As New PrintDocument
         Dim l As Single = pd1.DefaultPageSettings.HardMarginX / 100 * 25.4
         Dim t As Single = pd1.DefaultPageSettings.HardMarginY / 100 * 25.4
@@ -893,10 +895,9 @@ next1Char:  ' next Character
     ByRef f As Font, ByVal x As Single, ByVal y As Single)
         ' This function is used to print a string at a specified location.
 
-        ' Convert the specified coordinates in millimetres to hundredths of an  
-        ' inch
-        x = x * SizeMMToPixel.Width
-        y = y * SizeMMToPixel.Height
+        ' Convert the specified coordinates in millimetres to points (72 to the inch)
+        x = x * 72 / 25.4
+        y = y * 72 / 25.4
 
         ' Print the specified string at the specified point using the specified 
         ' font in the Graphics object

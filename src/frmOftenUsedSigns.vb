@@ -219,6 +219,7 @@ Public Class frmOftenUsedSigns
         Next
 
         dgv.Tag = GlyphGroupFont
+        Page.OftenUsedSigns = GlyphGroupFont
 
         ' An empty list is cleared directly, because CreateSignTable would turn "" into one empty
         ' code.

@@ -636,6 +636,8 @@ Partial Public Class frmVisualGlyph
 
     Dim Pointer As Integer = SelectedObjects.Pointer(SelectedObjectPointerIndex)
     With ScreenObjects(pbDrawIndex).Objects(Pointer)
+      ' A sign made filled fills contour "0", as the Edit tab's Filled button sets it.
+      If GlyphDesign = 4 And .Type <> 4 Then .Text1 = "0"
       .Type = GlyphDesign
     End With
     Return True

@@ -132,7 +132,8 @@ Partial Public Class frmVisualGlyph
     End Sub
 
     Public Function EditGlyph(ByVal Glyph As String) As Boolean
-        Return ChangeGlyphValue(Glyph)
+        EditGlyph = ChangeGlyphValue(Glyph)
+        pbDraw(pbDrawIndex).Invalidate()
     End Function
 #End Region
 

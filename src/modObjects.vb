@@ -349,10 +349,10 @@ Public Module modObjects
     Public Enum eWritingDirection
         LeftToRight = 10
         RightToLeft = 11
-        TopDownLR = 12
-        TopDown = 13
-        TopDown90Left = 14
-        TopDown90Right = 15
+        TopDownLR = 15
+        TopDown = 12
+        TopDown90Left = 13
+        TopDown90Right = 14
     End Enum
 
     ''' <summary>Print ranges, equal to vgPrintAll .. vgPrintSelection.</summary>

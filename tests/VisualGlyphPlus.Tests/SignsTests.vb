@@ -108,4 +108,37 @@ Public Class SignsTests
         End With
     End Sub
 
+    <Fact>
+    Public Sub Each_column_direction_writes_the_sign_inside_its_column()
+        Dim f As frmVisualGlyph = NewDocument()
+        ' The last pass sets left to right again for the other tests.
+        For Each Direction In {"btnDownLeftRight_Click", "btnDownRightLeft_Click", "btnVertikal90_Click", "btnVertikalRotate90Mirror_Click", "btnLeftToRight_Click"}
+            AnswerDialogs(Sub() Invoke(f, "btnPageFormat_Click"), Sub(dlg)
+                                                                       Invoke(dlg, Direction)
+                                                                       Invoke(dlg, "btnApplyGuides_Click")
+                                                                       CType(dlg, frmPageFormat).btnCancelPageFormat.PerformClick()
+                                                                   End Sub)
+            If Direction = "btnLeftToRight_Click" Then Exit For
+            Dim Sign As RectangleF = TypeCodes(f, "A1").Single().BoundingRectangle
+            Dim ColumnLeft As Single = modPageFormat.Page.PageGuidesXY(RowColIndex01(0) - 1)
+            Dim ColumnRight As Single = ColumnLeft + modPageFormat.Page.PageGuidesXY(1) - modPageFormat.Page.PageGuidesXY(0)
+            Assert.InRange(Sign.Left, ColumnLeft, ColumnRight)
+            Assert.InRange(Sign.Right, ColumnLeft, ColumnRight)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Filled_from_the_context_menu_fills_the_first_contour()
+        Dim f As frmVisualGlyph = NewDocument()
+        TypeCodes(f, "A1")
+        f.cmsEditGlyphs.Show(f.pbDraw0, Point.Empty)
+        AnswerDialogs(Sub() f.mnuGlyphsChangeDesign.PerformClick(), Sub(dlg)
+                                                                      CType(dlg, frmEditProperties).rbEditDesignFilled.Checked = True
+                                                                      dlg.Close()
+                                                                  End Sub)
+        f.cmsEditGlyphs.Close()
+        Assert.Equal(4, ScreenObjects(0).Objects(0).Type)
+        Assert.Equal("0", ScreenObjects(0).Objects(0).Text1)
+    End Sub
+
 End Class
