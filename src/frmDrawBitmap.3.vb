@@ -107,11 +107,11 @@ Partial Public Class frmDrawBitmap
         Dim ClipboardWidth As Integer
         ' Without an image on the clipboard nothing changes, and a pending object stays
         ' uncommitted.
-        If Not Clipboard.ContainsImage Then Exit Sub
+        If Not Clipboard.ContainsData(GetType(Bitmap).FullName) Then Exit Sub
         ' Commits the pending vector object to the background before the clipboard image replaces
         ' Clip. The vgPaste case does no transform.
         DrawOnBackgroundImage(vgObjectType.vgPaste)
-        CurrentBitmap.Clip = Clipboard.GetImage()
+        CurrentBitmap.Clip = Clipboard.GetData(GetType(Bitmap).FullName)
 
         ClipboardWidth = CurrentBitmap.Clip.Width
         ' The width is capped at 75 times the picture box width, and the height keeps the clip's

@@ -196,6 +196,7 @@ Partial Public Class frmDrawBitmap
 
         xyMouseMove.x = e.X
         xyMouseMove.y = e.Y
+        If ShowMouseXY Then lblMouseXY.Text = e.X & " / " & e.Y
         If e.Button <> MouseButtons.Left Then Exit Sub
         xDiff = e.X - PreviousPoint.X
         yDiff = e.Y - PreviousPoint.Y
@@ -286,7 +287,7 @@ Partial Public Class frmDrawBitmap
                 Exit Sub
         End Select
         PreviousPoint = e.Location
-        lblMouseXY.Text = Format(Math.Abs(DragPoints.SelectionFrame.Width), "0.00") & " / " & Format(Math.Abs(DragPoints.SelectionFrame.Height), "0.00")
+        If Not ShowMouseXY Then lblMouseXY.Text = Format(Math.Abs(DragPoints.SelectionFrame.Width), "0.00") & " / " & Format(Math.Abs(DragPoints.SelectionFrame.Height), "0.00")
         picDraw.Invalidate()
     End Sub
 
@@ -379,27 +380,20 @@ Partial Public Class frmDrawBitmap
 
     Private Sub frmDrawBitmap_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is on, so the keys act wherever the focus is; a disabled button is not run.
-        If e.Control Then
-            Select Case e.KeyCode
-                Case System.Windows.Forms.Keys.Z
-                    If btnUndo.Enabled Then btnUndo_Click(btnUndo, EventArgs.Empty)
-                Case System.Windows.Forms.Keys.Y
-                    If btnRedo.Enabled Then btnRedo_Click(btnRedo, EventArgs.Empty)
-                Case System.Windows.Forms.Keys.C
-                    If btnCopy.Enabled Then btnCopy_Click(btnCopy, EventArgs.Empty)
-                Case System.Windows.Forms.Keys.X
-                    If btnCut.Enabled Then btnCut_Click(btnCut, EventArgs.Empty)
-                Case System.Windows.Forms.Keys.V
-                    btnPaste_Click(btnPaste, EventArgs.Empty)
-            End Select
-        ElseIf e.KeyCode = System.Windows.Forms.Keys.Delete Then
-            If btnDeleteSelectedObject.Enabled Then btnDeleteSelectedObject_Click(btnDeleteSelectedObject, EventArgs.Empty)
-        End If
+        Select Case e.KeyCode
+            Case System.Windows.Forms.Keys.F1
+                frmVisualGlyph.ShowHelp(1)
+            Case System.Windows.Forms.Keys.F3
+                FormToClipboard(Me)
+            Case System.Windows.Forms.Keys.Delete
+                If btnDeleteSelectedObject.Enabled Then btnDeleteSelectedObject_Click(btnDeleteSelectedObject, EventArgs.Empty)
+        End Select
     End Sub
 
     Private Sub btnCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCopy.Click
         If currentObject.ObjectType <> vgObjectType.vgClip Then Exit Sub
-        Clipboard.SetImage(CurrentBitmap.Clip)
+        ' Kept under the Bitmap type's name: under Mono only such a format gives the image back.
+        Clipboard.SetData(GetType(Bitmap).FullName, CurrentBitmap.Clip)
     End Sub
 
     ''' <summary>
@@ -407,7 +401,7 @@ Partial Public Class frmDrawBitmap
     ''' </summary>
     Private Sub btnCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCut.Click
         If currentObject.ObjectType <> vgObjectType.vgClip Then Exit Sub
-        Clipboard.SetImage(CurrentBitmap.Clip)
+        Clipboard.SetData(GetType(Bitmap).FullName, CurrentBitmap.Clip)
         DeactivateDragPoints()
         currentObject.ObjectType = vgObjectType.None
         currentObject.RotationAngle = 0
@@ -446,7 +440,16 @@ Partial Public Class frmDrawBitmap
         CreateBitmapGlyph(SelectedDrawingObject.SelectedFileName)
     End Sub
 
+    ''' <summary>True while lblMouseXY shows the mouse position on picDraw, False for the selection's size.</summary>
+    Private ShowMouseXY As Boolean = False
+
     Private Sub lblMouseXYTitle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblMouseXYTitle.Click
+        ShowMouseXY = Not ShowMouseXY
+        If ShowMouseXY Then
+            lblMouseXYTitle.Text = "Mouse X / Y:"
+        Else
+            lblMouseXYTitle.Text = "Width / Height:"
+        End If
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click

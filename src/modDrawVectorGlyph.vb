@@ -292,7 +292,7 @@ Partial Module modDrawVectorGlyph
                     Select Case .Type
 
                         Case vgOneLineOfContour
-                            gp.AddLine(Contours(PointPointer).LineBezier(Pointer).P1, pn1)
+                            gp.AddLine(Contours2(PointPointer).LineBezier(Pointer).P1, pn1)
                         Case vgOneBezierOfContour
                             With Contours2(PointPointer).LineBezier(Pointer)
                                 gp.AddBezier(.P1, .P2, .P3, pn1)

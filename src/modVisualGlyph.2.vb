@@ -332,12 +332,15 @@ Partial Module modVisualGlyph
           OneObject.BoundingRectangle.Height = 1
         End If
         FileName = UserFilePathes.PathBitmaps & "\" & OneObject.Text2
+        ' ReadBitmapFromFile reads into BitmapGlyph, the glyph Draw Bitmap places next; it is
+        ' given back after drawing.
+        Dim CurrentBitmapGlyph As structBitmapGlyph = BitmapGlyph
         If ReadBitmapFromFile(OneObject.Text2) = False Then
           DrawErrorRectangle(g, OneObject.BoundingRectangle)
         Else
           If IsNothing(BitmapGlyph.Bitmap) = False Then
-            ' A Bitmap created from a file keeps that file open until it is disposed, which is why
-            ' it is disposed right after drawing.
+            ' A copy of the bitmap read is drawn, so MakeTransparent leaves that one as it is;
+            ' the copy is disposed right after drawing.
             newBitmap = New Bitmap(BitmapGlyph.Bitmap)
             ' Text3 holds "True" to make the bitmap transparent; the comparison ignores case.
             If OneObject.Text3 = "True" Then
@@ -349,6 +352,7 @@ Partial Module modVisualGlyph
             DrawErrorRectangle(g, OneObject.BoundingRectangle)
           End If
         End If
+        BitmapGlyph = CurrentBitmapGlyph
       Case 603
         Dim iVectorGlyphPointer As Integer = getVectorGlyphPointer(OneObject.Text2)
 

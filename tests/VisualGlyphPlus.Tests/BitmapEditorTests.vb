@@ -33,9 +33,8 @@ Public Class BitmapEditorTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub A_glyph_drawn_in_the_editor_is_saved_on_Apply_and_placed_as_a_602_object_and_Cancel_changes_nothing()
-        Dim f As frmVisualGlyph = MainForm()
+    ''' <summary>An empty page saved by SaveFile in a new folder; returns the folder.</summary>
+    Private Shared Function SavedEmptyDocument() As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), "vgBitmapTests_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim file As String = Path.Combine(dir, "Page.vgPlus")
@@ -43,6 +42,13 @@ Public Class BitmapEditorTests
         CreateSubfolders(dir)
         ScreenObjects(0).Objects = Nothing
         SaveFile(file)
+        Return dir
+    End Function
+
+    <Fact>
+    Public Sub A_glyph_drawn_in_the_editor_is_saved_on_Apply_and_placed_as_a_602_object_and_Cancel_changes_nothing()
+        Dim f As frmVisualGlyph = MainForm()
+        Dim dir As String = SavedEmptyDocument()
 
         DrawNewGlyph(f, "btnCancel_Click")
         Assert.Empty(Directory.GetFiles(UserFilePathes.PathBitmaps))
@@ -64,6 +70,20 @@ Public Class BitmapEditorTests
         Assert.Equal(1, ScreenObjects(0).Objects.Length)
         Assert.Equal(602, ScreenObjects(0).Objects(0).Type)
         Assert.Equal("Bitmap1.png", ScreenObjects(0).Objects(0).Text2)
+    End Sub
+
+    <Fact>
+    Public Sub The_glyph_placed_after_New_is_the_new_one_though_the_page_was_painted()
+        Dim f As frmVisualGlyph = MainForm()
+        SavedEmptyDocument()
+        DrawNewGlyph(f, "btnApply_Click")
+        Invoke(f, "btnDrawGlyph_Click")
+        Drag(f, "pbDraw0", 200, 200, 260, 250)
+        DrawNewGlyph(f, "btnApply_Click")
+        f.Refresh() ' paints the page with Bitmap1 on it
+        Invoke(f, "btnDrawGlyph_Click")
+        Drag(f, "pbDraw0", 400, 200, 460, 250)
+        Assert.Equal("Bitmap2.png", ScreenObjects(0).Objects(1).Text2)
     End Sub
 
 End Class

@@ -137,6 +137,22 @@ Public Class DrawTests
     End Sub
 
     <Fact>
+    Public Sub MirroredStraightContourDrawsAsItsMirrorImage()
+        UserFilePathes.PathVectorGlyphs = TempFolder("vgMirrored")
+        VectorGlyph = Nothing
+        ' A square of straight lines in the left part of a 100 x 50 glyph.
+        File.WriteAllText(Path.Combine(UserFilePathes.PathVectorGlyphs, "Left.vgGlyph"), "bg.png;0,0,0,0;0,0;False;1¬0,0,100,50¦L,10,10;L,30,10;L,30,40;L,10,40")
+        Dim o As structObjects = NewObject(603, 0, 0, 100, 50)
+        o.Text1 = "100,50" : o.Text2 = "Left.vgGlyph" : o.Text3 = "255,0,0,0" : o.FontStyle = "True" : o.Mirror = True
+        Using bmp As New Bitmap(100, 50), g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(Color.White)
+            DrawOneObject(g, o, "Screen")
+            Assert.Equal(Color.Black.ToArgb, bmp.GetPixel(80, 25).ToArgb)
+            Assert.Equal(Color.White.ToArgb, bmp.GetPixel(20, 25).ToArgb)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BitmapGlyphFollowsItsEditedBitmap()
         UserFilePathes.PathBitmaps = TempFolder("vgBitmaps")
         Using bmp As New Bitmap(40, 20)
