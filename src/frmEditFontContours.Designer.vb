@@ -74,6 +74,9 @@ Partial Class frmEditFontContours
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        ' Text comes before ClientSize: Mono sizes a window without a control box and title as
+        ' one without a title bar, and the client area would lose the bar's height.
+        Me.Text = "Edit Font Contours"
         Me.ClientSize = New System.Drawing.Size(539, 512)
         Me.ControlBox = False
         Me.Controls.Add(Me.pbDraw)
@@ -83,7 +86,6 @@ Partial Class frmEditFontContours
         Me.MinimizeBox = False
         Me.Name = "frmEditFontContours"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "Edit Font Contours"
         Me.TopMost = True
         Me.pnlBottom.ResumeLayout(False)
         CType(Me.pbDraw, System.ComponentModel.ISupportInitialize).EndInit()

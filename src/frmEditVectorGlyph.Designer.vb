@@ -298,6 +298,9 @@ Partial Class frmEditVectorGlyph
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        ' Text comes before ClientSize: Mono sizes a window without a control box and title as
+        ' one without a title bar, and the client area would lose the bar's height.
+        Me.Text = "Edit Vectorglyph"
         Me.ClientSize = New System.Drawing.Size(144, 465)
         Me.ControlBox = False
         Me.Controls.Add(Me.btnApply)
@@ -311,7 +314,6 @@ Partial Class frmEditVectorGlyph
         Me.MinimizeBox = False
         Me.Name = "frmEditVectorGlyph"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "Edit Vectorglyph"
         Me.TopMost = True
         Me.grbVectorGlyphProperties.ResumeLayout(False)
         Me.grbVectorGlyphLineWidth.ResumeLayout(False)

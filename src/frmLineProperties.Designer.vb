@@ -278,6 +278,9 @@ Partial Class frmLineProperties
         'frmLineProperties
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        ' Text comes before ClientSize: Mono sizes a window without a control box and title as
+        ' one without a title bar, and the client area would lose the bar's height.
+        Me.Text = "Line Properties"
         Me.ClientSize = New System.Drawing.Size(222, 327)
         Me.ControlBox = False
         Me.Controls.Add(Me.btnOK)
@@ -293,7 +296,6 @@ Partial Class frmLineProperties
         Me.MinimizeBox = False
         Me.Name = "frmLineProperties"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "Line Properties"
         Me.gbStyle.ResumeLayout(False)
         Me.gbWidth.ResumeLayout(False)
         CType(Me.nudDesignLineWidth, System.ComponentModel.ISupportInitialize).EndInit()
