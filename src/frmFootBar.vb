@@ -34,6 +34,7 @@ Public Class frmFootBar
     End Sub
     Private Sub tbCurrentPage_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbCurrentPage.Enter
         frmVisualGlyph.tbCurrentPage_Enter(Nothing, Nothing)
+        tbCurrentPage.Tag = tbCurrentPage.Text
     End Sub
 
     Private Sub tbCurrentPage_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbCurrentPage.Leave
@@ -77,6 +78,7 @@ Public Class frmFootBar
             Else
                 'giving new pagenumber
                 frmVisualGlyph.GotoPage(tbCurrentPage.Text)
+                tbCurrentPage.Tag = tbCurrentPage.Text
 
             End If
             Exit Sub
@@ -105,7 +107,7 @@ Public Class frmFootBar
     End Sub
 
     Private Sub tbInputGlyphFoot_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tbInputGlyphFoot.KeyDown
-        frmVisualGlyph.tbInputGlyphFoot_KeyDown(Nothing, Nothing)
+        frmVisualGlyph.tbInputGlyphFoot_KeyDown(Nothing, e)
 
     End Sub
 

@@ -6,8 +6,10 @@ Option Compare Text
 ''' </summary>
 Public Class frmInputGlyph
 
-    Private Sub tbInputGlyph_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbInputGlyph.KeyPress
-        If e.KeyChar <> vbCr Then Exit Sub
+    ' Enter's release, not its press, closes the window, so the release cannot reach tbDraw_KeyUp
+    ' of frmFormattedText and add a line break there.
+    Private Sub tbInputGlyph_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tbInputGlyph.KeyUp
+        If e.KeyCode <> Keys.Return Then Exit Sub
         e.Handled = True
         CreateGlyphGroup(Trim(tbInputGlyph.Text))
     End Sub

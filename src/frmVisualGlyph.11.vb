@@ -459,10 +459,10 @@ Partial Public Class frmVisualGlyph
 
                     MouseAction = modeDeleteDrawingArea
 
-                    ' One object shows its black box; several show the shared cursor frame.
+                    ' One object shows its bounding rectangle; several show the shared cursor frame.
                     Select Case SelectedObjects.Pointer.Length
                         Case 1
-                            ShowObjectPosition(ScreenObjects(pbDrawIndex).Objects(ObjInd).BlackBox)
+                            ShowObjectPosition(ScreenObjects(pbDrawIndex).Objects(ObjInd).BoundingRectangle)
                         Case Else
                             ShowObjectPosition(DragObjects(pbDrawIndex).Objects(CursorFrame).Rectangle)
                     End Select

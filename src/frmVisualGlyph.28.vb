@@ -203,6 +203,7 @@ Partial Public Class frmVisualGlyph
         CreateBitmapImage.FileName = FileName
         CreateBitmapImage.Bitmap = bmpImage
         CreateBitmapImage.BitmapSize = New SizeF(bmpImage.Width, bmpImage.Height)
+        btnDrawImage.Enabled = True
         picImagePreview.Invalidate()
     End Sub
 #End Region

@@ -199,10 +199,6 @@ Partial Public Class frmVisualGlyph
     End Sub
 
     Private Sub frmVisualGlyph_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
-        ' Counts every KeyDown, including auto-repeat while a key is held. Only the press that
-        ' brings the count to 1 stores the undo state below.
-        iKeyPressed = iKeyPressed + 1
-
         Select Case e.KeyCode
             Case System.Windows.Forms.Keys.Menu
             Case System.Windows.Forms.Keys.F1
@@ -260,6 +256,10 @@ Partial Public Class frmVisualGlyph
             Case System.Windows.Forms.Keys.Left, System.Windows.Forms.Keys.Right, System.Windows.Forms.Keys.Up, System.Windows.Forms.Keys.Down
                 Dim ox As Integer = 0
                 Dim oy As Integer = 0
+                ' Counts the arrow KeyDowns, auto-repeat included; KeyUp clears the count. Only the
+                ' press that brings it to 1 stores the undo state below. Other keys are not counted,
+                ' as a message they open may take their release.
+                iKeyPressed = iKeyPressed + 1
                 If iKeyPressed = 1 Then
                     ' Saves the objects before the first arrow step only, so a run of repeated
                     ' steps is not stored once per pixel.

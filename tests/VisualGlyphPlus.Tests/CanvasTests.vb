@@ -20,7 +20,7 @@ Public Class CanvasTests
     End Function
 
     ''' <summary>Press, move and release on pbDraw0 at page points (drawing units).</summary>
-    Private Shared Sub Mouse(f As Form, x1 As Single, y1 As Single, x2 As Single, y2 As Single, Optional Button As MouseButtons = MouseButtons.Left)
+    Friend Shared Sub Mouse(f As Form, x1 As Single, y1 As Single, x2 As Single, y2 As Single, Optional Button As MouseButtons = MouseButtons.Left)
         Dim z As Single = modVisualGlyph.ZoomFactor
         Invoke(f, "pbDraw0_MouseDown", New MouseEventArgs(Button, 1, CInt(x1 * z), CInt(y1 * z), 0))
         Invoke(f, "pbDraw0_MouseMove", New MouseEventArgs(Button, 0, CInt((x1 + x2) / 2 * z), CInt((y1 + y2) / 2 * z), 0))

@@ -98,4 +98,34 @@ Public Class EditTests
         Assert.Equal(Width, f.pbDraw0.Width)
     End Sub
 
+    <Fact>
+    Public Sub An_arrow_key_after_a_message_moves_the_sign_and_undo_takes_the_move_back()
+        Dim f As frmVisualGlyph = SignsTests.NewDocument()
+        SignsTests.TypeCodes(f, "A1")
+        Dim Place As RectangleF = ScreenObjects(0).Objects(0).BoundingRectangle
+        ' The window gets Enter's press; the message about the unknown code takes its release.
+        Invoke(f, "frmVisualGlyph_KeyDown", New KeyEventArgs(Keys.Return))
+        AnswerDialogs(Sub() SignsTests.TypeCodes(f, "Q99"), Nothing)
+        CanvasTests.Mouse(f, Place.X + 5, Place.Y + 5, Place.X + 5, Place.Y + 5)
+        Invoke(f, "frmVisualGlyph_KeyDown", New KeyEventArgs(Keys.Right))
+        Invoke(f, "frmVisualGlyph_KeyUp", New KeyEventArgs(Keys.Right))
+        Assert.Equal(Place.X + 1, ScreenObjects(0).Objects(0).BoundingRectangle.X)
+        Invoke(f, "btnUndo_Click")
+        Assert.Equal(Place, ScreenObjects(0).Objects(0).BoundingRectangle)
+    End Sub
+
+    <Fact>
+    Public Sub A_wrong_page_number_in_the_foot_bar_is_refused_and_the_page_number_comes_back()
+        Dim f As frmVisualGlyph = SignsTests.NewDocument()
+        Invoke(f, "lblPageCounter_DoubleClick")
+        Dim FootBar As frmFootBar = Application.OpenForms.OfType(Of frmFootBar)().Single()
+        Dim Shown As String = FootBar.tbCurrentPage.Text
+        Invoke(FootBar, "tbCurrentPage_Enter")
+        FootBar.tbCurrentPage.Text = "9"
+        Dim Said As List(Of String) = AnswerDialogs(Sub() Invoke(FootBar, "tbCurrentPage_KeyPress", New KeyPressEventArgs(ChrW(13))), Nothing)
+        Assert.Contains(Said, Function(m) m.Contains("Wrong Pagenumber: 9"))
+        Assert.Equal(Shown, FootBar.tbCurrentPage.Text)
+        FootBar.Hide()
+    End Sub
+
 End Class
