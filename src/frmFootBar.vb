@@ -25,7 +25,7 @@ Public Class frmFootBar
 #Region "Page formating"
     Private Sub btnFirst_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFirst.Click
         ' The main form's handlers are called with Nothing for sender and e, so they must not use
-        ' either.
+        ' either; only its key handler (tbInputGlyphFoot_KeyDown) is handed the key event.
         frmVisualGlyph.btnFirst_Click(Nothing, Nothing)
     End Sub
 
