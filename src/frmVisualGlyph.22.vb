@@ -649,7 +649,7 @@ Partial Public Class frmVisualGlyph
 
             pDoc.Print()
             ' This keeps the printer settings in step with the page the copy started from.
-            PrinterProperties.iArrPagesPointer = PageNumber
+            PrinterProperties.iArrPagesPointer = PrinterProperties.FromPagePointer
         Next
 
         'Open frmHieroglyphs and restore the focus on tbInputGlyphFoot

@@ -158,12 +158,13 @@ Partial Module modSVG
         ' any path.
         sb.Clear()
         sb.Append("<!-- Created with VisualGlyph+ -->")
-        sb.Append("<svg")
+        sb.Append("<svg xmlns=""http://www.w3.org/2000/svg""")
         sb.Append(" width=""" & SelectionFrame.Width & """")
         sb.Append(" height=""" & SelectionFrame.Height & """")
         ' The viewBox starts at 0,0 because setXY_Coordinates moves every glyph relative to the
-        ' selection frame's top-left.
-        sb.Append(" viewBox=""0 0 " & SelectionFrame.Width & " " & SelectionFrame.Height & """")
+        ' selection frame's top-left. It is in points (0.75 of a pixel), as setXY_Coordinates and
+        ' the glyph outlines are, so the signs fill the box of the frame's pixel size.
+        sb.Append(" viewBox=""0 0 " & SelectionFrame.Width * 0.75 & " " & SelectionFrame.Height * 0.75 & """")
         sb.Append(">")
     End Sub
     Private Sub closeSVG()

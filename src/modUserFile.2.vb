@@ -114,10 +114,13 @@ Partial Module modUserFile
         ' Every record ends with "¬", so the last piece of the split is empty.
         Dim Records() As String = Split(ObjectsString, "¬")
         If Records.Length < 2 Then Return Nothing
-        Dim Objects(Records.Length - 2) As structObjects
+        Dim Objects(Records.Length - 2) As structObjects, Converted As Integer = 0
+        ' A record that does not convert is left out.
         For i As Integer = 0 To Records.Length - 2
-            ConvertObjectStringToItems(Split(Records(i), "¦"), Objects(i), SizeToPixel)
+            If ConvertObjectStringToItems(Split(Records(i), "¦"), Objects(Converted), SizeToPixel) Then Converted += 1
         Next
+        If Converted = 0 Then Return Nothing
+        ReDim Preserve Objects(Converted - 1)
         Return Objects
     End Function
 
@@ -141,7 +144,7 @@ Partial Module modUserFile
 
     ''' <summary>
     ''' Imports records written by the file or clipboard export: record 0 is the selection frame,
-    ''' the others are added to the current page and selected.
+    ''' the others are kept relative to it and placed at the cursor as Paste places kept objects.
     ''' </summary>
     Public Sub ImportObjects(ByVal ObjectsString As String)
         SaveLoadObjects = StringToObjects(Replace(ObjectsString, vbNewLine, ""), New SizeF(1, 1))
@@ -149,8 +152,7 @@ Partial Module modUserFile
         For i As Integer = 0 To SaveLoadObjects.Length - 1
             MultiplyItemsOfOneObject(i, SizeMMToPixel.Width)
         Next
-        addImportedObjects()
-        FileSaved = False
+        frmVisualGlyph.Paste()
         pbDraw(pbDrawIndex).Invalidate()
     End Sub
 

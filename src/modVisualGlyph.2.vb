@@ -71,10 +71,13 @@ Partial Module modVisualGlyph
 
         myFont = New Font(fontFName, OneObject.FontSize, getFontStyleFromFontName(fontFName))
         MyBrush = New SolidBrush(ObjectColor)
+        ' Each sign is drawn at 0,0 of a transform that moves it: libgdiplus takes a text position
+        ' as pixels under the printer's PageUnit = Millimeter but applies the transform right.
         If OneObject.Angle = 0 Then
           If OneObject.Mirror = False Then
             ' ChrW needs Glyph between -32768 and 65535; other values throw.
-            g.DrawString(ChrW(OneObject.Glyph), myFont, MyBrush, OneObject.GlyphPosition)
+            g.TranslateTransform(OneObject.GlyphPosition.X, OneObject.GlyphPosition.Y)
+            g.DrawString(ChrW(OneObject.Glyph), myFont, MyBrush, 0, 0)
           Else
             If OneObject.Mirror = True Then
               ' Translating by GlyphPosition.X + 2 * BlackBox.X + BlackBox.Width before mirroring
@@ -93,7 +96,8 @@ Partial Module modVisualGlyph
             ' same spot at any angle.
             g.TranslateTransform(OneObject.GlyphPosition.X + OneObject.BlackBox.X + OneObject.BlackBox.Width / 2, OneObject.GlyphPosition.Y + OneObject.BlackBox.Y + OneObject.BlackBox.Height / 2) 'translate x axis to center
             g.RotateTransform(OneObject.Angle)
-            g.DrawString(ChrW(OneObject.Glyph), myFont, MyBrush, -OneObject.BlackBox.X - OneObject.BlackBox.Width / 2, -OneObject.BlackBox.Y - OneObject.BlackBox.Height / 2)
+            g.TranslateTransform(-OneObject.BlackBox.X - OneObject.BlackBox.Width / 2, -OneObject.BlackBox.Y - OneObject.BlackBox.Height / 2)
+            g.DrawString(ChrW(OneObject.Glyph), myFont, MyBrush, 0, 0)
           Else
             If OneObject.Mirror = True Then
               g.TranslateTransform(OneObject.GlyphPosition.X + OneObject.BlackBox.X + OneObject.BlackBox.Width / 2, OneObject.GlyphPosition.Y + OneObject.BlackBox.Y + OneObject.BlackBox.Height / 2) 'translate x axis to center
@@ -101,7 +105,8 @@ Partial Module modVisualGlyph
               ' Transforms are prepended, so the glyph is rotated first and mirrored afterwards.
               ' Because of this, the mirror also reverses the visible turning direction of Angle.
               g.RotateTransform(OneObject.Angle)
-              g.DrawString(ChrW(OneObject.Glyph), myFont, MyBrush, -OneObject.BlackBox.X - OneObject.BlackBox.Width / 2, -OneObject.BlackBox.Y - OneObject.BlackBox.Height / 2)
+              g.TranslateTransform(-OneObject.BlackBox.X - OneObject.BlackBox.Width / 2, -OneObject.BlackBox.Y - OneObject.BlackBox.Height / 2)
+              g.DrawString(ChrW(OneObject.Glyph), myFont, MyBrush, 0, 0)
             End If
           End If
         End If

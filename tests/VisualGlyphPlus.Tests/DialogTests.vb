@@ -59,14 +59,21 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub SVG_export_writes_the_selected_sign_as_a_path()
-        Dim f As frmVisualGlyph = MainForm()
-        TwoSignsWithTheFirstSelected()
+    Public Sub SVG_export_writes_the_selected_signs_as_paths_that_fill_their_box()
+        Dim f As frmVisualGlyph = SignsTests.NewDocument()
+        SignsTests.TypeCodes(f, "G17/N35")
         Dim file As String = Path.Combine(Path.GetTempPath(), "vgDialogTests_" & Guid.NewGuid().ToString("N") & ".svg")
         AnswerDialogs(Sub() Invoke(f, "btnExportSVG_Click"), Sub(dlg) CType(dlg, frmExportSVG).btnFilled.PerformClick(), file)
-        Dim svg As String = IO.File.ReadAllText(file)
-        Assert.Contains("<svg", svg)
-        Assert.Contains("<path", svg)
+        ' A browser draws only an svg element of the SVG namespace.
+        Dim svg As XElement = XElement.Load(file)
+        Assert.Equal("{http://www.w3.org/2000/svg}svg", svg.Name.ToString())
+        Dim paths As List(Of XElement) = svg.Elements("{http://www.w3.org/2000/svg}path").ToList()
+        Assert.Equal(2, paths.Count)
+        ' The signs reach the right and lower edges of the viewBox (the frame is their bounds).
+        Dim box() As Single = svg.Attribute("viewBox").Value.Split(" "c).Select(Function(v) CSng(v)).ToArray()
+        Dim points = paths.SelectMany(Function(p) Text.RegularExpressions.Regex.Matches(p.Attribute("d").Value, "(-?[\d.]+),(-?[\d.]+)").Cast(Of Text.RegularExpressions.Match)())
+        Assert.InRange(points.Max(Function(m) CSng(m.Groups(1).Value)), box(2) * 0.95F, box(2) + 1)
+        Assert.InRange(points.Max(Function(m) CSng(m.Groups(2).Value)), box(3) * 0.95F, box(3) + 1)
     End Sub
 
     <Fact>

@@ -84,19 +84,33 @@ Public Class FileTests
             DragObjects(0).Objects(1).State = 0 : DragObjects(0).Objects(1).Rectangle = frame
             AnswerDialogs(Sub() Invoke(f, route(0)), Nothing, file)
             ScreenObjects(0).Objects = Nothing
+            DragObjects(0).Objects(0).Rectangle.Location = New PointF(500, 700)
 
             AnswerDialogs(Sub() Invoke(f, route(1)), Nothing, file)
-            ' The export keeps positions relative to the selection frame; import adds them as
-            ' they are and selects them.
+            ' Import places the objects as Paste does: their frame's corner at the cursor,
+            ' selected with their frame, as one undo step.
             Assert.Equal(2, ScreenObjects(0).Objects.Length)
             Assert.Equal({0, 1}, SelectedObjects.Pointer)
+            Assert.Equal(0, DragObjects(0).Objects(1).State)
+            Assert.True(DragObjects(0).Objects(1).Rectangle.Contains(ScreenObjects(0).Objects(1).BoundingRectangle))
             Assert.False(FileSaved)
             Dim line As structObjects = page(1)
-            line.Text1 = "10,10;210,20"
-            AssertSameObject(line, ScreenObjects(0).Objects(0), frame.X, frame.Y)
-            AssertSameObject(page(2), ScreenObjects(0).Objects(1), frame.X, frame.Y)
+            line.Text1 = "510,710;710,720"
+            AssertSameObject(line, ScreenObjects(0).Objects(0), frame.X - 500, frame.Y - 700)
+            AssertSameObject(page(2), ScreenObjects(0).Objects(1), frame.X - 500, frame.Y - 700)
+            Invoke(f, "btnUndo_Click")
+            Assert.Equal({-1, -1}, {ScreenObjects(0).Objects(0).State, ScreenObjects(0).Objects(1).State})
         Next
         Assert.StartsWith("#VisualGlyph=", Clipboard.GetText())
+    End Sub
+
+    <Fact>
+    Public Sub Records_that_do_not_convert_are_not_imported()
+        Dim f As frmVisualGlyph = MainForm()
+        ScreenObjects(0).Objects = Nothing
+        Clipboard.SetText("#VisualGlyph=x¬y¬z¬")
+        Invoke(f, "btnClipboardImport_Click")
+        Assert.Null(ScreenObjects(0).Objects)
     End Sub
 
     <Fact>

@@ -26,9 +26,11 @@ Public Class PrintTests
     End Function
 
     <Fact>
-    Public Sub Preview_draws_the_objects_of_the_page_where_they_stand()
-        Dim f As frmVisualGlyph = MainForm()
-        TwoSignsWithTheFirstSelected(2)
+    Public Sub Preview_draws_the_standard_signs_of_the_page_where_they_stand()
+        Dim f As frmVisualGlyph = SignsTests.NewDocument()
+        For Each Code As String In {"A1", "G17", "N35"}
+            SignsTests.TypeCodes(f, Code)
+        Next
         Dim pages() As PreviewPageInfo = Nothing, page As Bitmap = Nothing
         Dim messages As List(Of String) = AnswerDialogs(Sub() Invoke(f, "btnPrintPreview_Click"), Sub(dlg)
                                                                     ' The preview makes its pages when it first paints.
@@ -42,9 +44,11 @@ Public Class PrintTests
                                                                 End Sub)
         Assert.Empty(messages)
         Assert.Single(pages)
-        Assert.True(HasInk(page, New RectangleF(105, 125, 20, 30)))
-        Assert.True(HasInk(page, New RectangleF(105, 605, 20, 30)))
-        Assert.False(HasInk(page, New RectangleF(300, 300, 100, 100)))
+        For Each Sign As structObjects In ScreenObjects(0).Objects
+            Assert.True(HasInk(page, Sign.BoundingRectangle))
+        Next
+        ' Nothing lands near the page corner (the signs stand lower, from about 28 mm).
+        Assert.False(HasInk(page, New RectangleF(0, 0, 90, 90)))
     End Sub
 
     <Fact>
@@ -73,6 +77,33 @@ Public Class PrintTests
         Assert.Single(pages)
         Assert.True(HasInk(pages(0).Image, New RectangleF(105, 125, 20, 30)))
         Assert.False(HasInk(pages(0).Image, New RectangleF(105, 605, 20, 30)))
+    End Sub
+
+    <Fact>
+    Public Sub Two_copies_of_pages_2_to_3_print_both_pages_each_time()
+        Dim f As frmVisualGlyph = SignsTests.NewDocument()
+        Invoke(f, "btnAppendPage_Click") : Invoke(f, "btnAppendPage_Click")
+        Dim pc As New PreviewPrintController
+        f.pDoc.PrintController = pc
+        Try
+            AnswerDialogs(Sub() Invoke(f, "btnPrint_Click"), Sub(dlg)
+                                                                  Dim p As frmPrint = CType(dlg, frmPrint)
+                                                                  p.rbPages.Checked = True
+                                                                  ' What its disabled Print button stores for pages 2 to 3.
+                                                                  With PrinterProperties
+                                                                      .PrinterName = p.cmbPrinter.Text : .Zoom = 100 : .Center = False : .PrintPreview = False
+                                                                      .NumberOfCopies = 2 : .DocumentName = "vgPrintTests" : .DoublePage = False
+                                                                      .FromPagePointer = get_iArrPagesPointerPrint(2) : .ToPagePointer = get_iArrPagesPointerPrint(3)
+                                                                      .iArrPagesPointer = .FromPagePointer : .iLeftRightPage = 0 : .ToLeftRightPage = 0
+                                                                  End With
+                                                                  p.Cancel = False : p.Visible = False
+                                                              End Sub)
+        Finally
+            f.pDoc.PrintController = New StandardPrintController
+        End Try
+        ' The controller keeps the pages of the last copy; the screen shows page 3.
+        Assert.Equal("3", f.tbCurrentPage.Text)
+        Assert.Equal(2, pc.GetPreviewPageInfo().Length)
     End Sub
 
     <Fact>
