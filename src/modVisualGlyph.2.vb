@@ -430,6 +430,11 @@ Partial Module modVisualGlyph
         Dim Text As String = OneObject.Text1
         Dim Centered As String = OneObject.Text3
         Dim TextAngle As Short = OneObject.Angle
+        ' libgdiplus lays out text drawn under the printer's PageUnit = Millimeter in screen pixels (the
+        ' box's position and size) but applies the transform right: on the printer the box is drawn at
+        ' 0,0 of a transform that moves it, sized in screen pixels (the unit it sizes the letters in).
+        Dim BoxScale As Single = 1
+        If ScreenOrPrinter = "Printer" Then BoxScale = SizeMMToPixel.Width
         ' On screen, boxes smaller than a size grip are not drawn at all, while the printer always
         ' draws them.
         If ScreenOrPrinter = "Screen" Then
@@ -448,12 +453,13 @@ Partial Module modVisualGlyph
 
           BlackBox = OneObject.BoundingRectangle
           If OneObject.Mirror = False Then
+            If ScreenOrPrinter = "Printer" Then g.TranslateTransform(BlackBox.X, BlackBox.Y) : BlackBox = New RectangleF(0, 0, BlackBox.Width * BoxScale, BlackBox.Height * BoxScale)
             g.DrawString(Text, myFont, MyBrush, BlackBox, StringFormat)
           Else
             If OneObject.Mirror = True Then
               g.TranslateTransform(BlackBox.X + BlackBox.Width, BlackBox.Y)
               g.ScaleTransform(-1, 1) 'mirror horizontally
-              g.DrawString(Text, myFont, MyBrush, New RectangleF(0, 0, BlackBox.Width, BlackBox.Height))
+              g.DrawString(Text, myFont, MyBrush, New RectangleF(0, 0, BlackBox.Width * BoxScale, BlackBox.Height * BoxScale))
             End If
           End If
         Else
@@ -464,6 +470,7 @@ Partial Module modVisualGlyph
               ' whatever transform g held.
               RotMatrix.RotateAt(TextAngle, New PointF(BlackBox.X + BlackBox.Width / 2, BlackBox.Y + BlackBox.Height / 2), Drawing2D.MatrixOrder.Append)
               g.Transform = RotMatrix
+              If ScreenOrPrinter = "Printer" Then g.TranslateTransform(BlackBox.X, BlackBox.Y) : BlackBox = New RectangleF(0, 0, BlackBox.Width * BoxScale, BlackBox.Height * BoxScale)
               g.DrawString(Text, myFont, MyBrush, New RectangleF(BlackBox.X, BlackBox.Y, BlackBox.Width, BlackBox.Height))
             Else
               If OneObject.Mirror = True Then
@@ -471,6 +478,7 @@ Partial Module modVisualGlyph
                 g.TranslateTransform(BlackBox.X + BlackBox.Width, BlackBox.Y)
                 g.ScaleTransform(-1, 1) 'mirror horizontally
                 g.Transform = RotMatrix
+                If ScreenOrPrinter = "Printer" Then g.TranslateTransform(BlackBox.X, BlackBox.Y) : BlackBox = New RectangleF(0, 0, BlackBox.Width * BoxScale, BlackBox.Height * BoxScale)
                 g.DrawString(Text, myFont, MyBrush, New RectangleF(BlackBox.X, BlackBox.Y, BlackBox.Width, BlackBox.Height))
               End If
             End If

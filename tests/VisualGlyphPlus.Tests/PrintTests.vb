@@ -31,6 +31,10 @@ Public Class PrintTests
         For Each Code As String In {"A1", "G17", "N35"}
             SignsTests.TypeCodes(f, Code)
         Next
+        ' A text from the Text tab, dragged into a box; the loop below looks for its ink in that box.
+        f.tbInputText.Text = "Text in a box"
+        Invoke(f, "btnText_Click")
+        CanvasTests.Mouse(f, 200, 300, 500, 400)
         Dim pages() As PreviewPageInfo = Nothing, page As Bitmap = Nothing
         Dim messages As List(Of String) = AnswerDialogs(Sub() Invoke(f, "btnPrintPreview_Click"), Sub(dlg)
                                                                     ' The preview makes its pages when it first paints.
