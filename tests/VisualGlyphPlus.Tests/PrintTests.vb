@@ -28,6 +28,8 @@ Public Class PrintTests
     <Fact>
     Public Sub Preview_draws_the_standard_signs_of_the_page_where_they_stand()
         Dim f As frmVisualGlyph = SignsTests.NewDocument()
+        ' The preview keeps the range of the last print; here the whole document, as at the start.
+        PrinterProperties.Range = vgPrintRange.All
         For Each Code As String In {"A1", "G17", "N35"}
             SignsTests.TypeCodes(f, Code)
         Next
