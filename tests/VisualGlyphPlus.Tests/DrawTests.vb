@@ -5,7 +5,9 @@ Imports System.Drawing.Drawing2D
 ' glyphs, through the program's own routines.
 Public Class DrawTests
 
+    ''' <summary>An empty first page of the started program (Load reads the font names the drawing takes).</summary>
     Private Shared Function NewPage() As Integer
+        MainForm()
         modVisualGlyph.pbDrawIndex = 0
         ScreenObjects(0).Objects = Nothing
         Return 0
@@ -138,6 +140,7 @@ Public Class DrawTests
 
     <Fact>
     Public Sub MirroredStraightContourDrawsAsItsMirrorImage()
+        NewPage()
         UserFilePathes.PathVectorGlyphs = TempFolder("vgMirrored")
         VectorGlyph = Nothing
         ' A square of straight lines in the left part of a 100 x 50 glyph.

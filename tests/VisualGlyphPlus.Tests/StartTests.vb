@@ -11,7 +11,7 @@ Public Class StartTests
         Assert.Equal("VisualGlyph+ (Test Version)", TitleAtStart)
         Assert.False(f.btnSave.Enabled)
         Assert.Equal(New SizeF(210, 297), PageSizeMM)
-        Assert.Equal(1, arrPages.Length)
+        Assert.Equal(1, PagesAtStart)
         With DragObjects(pbDrawIndex).Objects(0)
             Assert.Equal(vgSet, .State)
             Assert.Equal(Color.Red.ToArgb, .BackColor)

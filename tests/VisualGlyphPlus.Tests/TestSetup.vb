@@ -8,6 +8,8 @@ Friend Module TestProgram
 
     ''' <summary>The title Load gave the main window, before any test opened a document.</summary>
     Friend TitleAtStart As String
+    ''' <summary>The number of pages Load gave, before any test added one.</summary>
+    Friend PagesAtStart As Integer
 
     Friend Function MainForm() As frmVisualGlyph
         ' The program works on the default instance (My.Forms.frmVisualGlyph).
@@ -16,7 +18,7 @@ Friend Module TestProgram
         Dim f As frmVisualGlyph = CType(Forms.GetType().GetProperty("frmVisualGlyph").GetValue(Forms), frmVisualGlyph)
         If Not f.Visible Then
             f.Show()
-            If TitleAtStart Is Nothing Then TitleAtStart = f.Text
+            If TitleAtStart Is Nothing Then TitleAtStart = f.Text : PagesAtStart = arrPages.Length
         End If
         Application.DoEvents()
         Return f
