@@ -193,6 +193,9 @@ Partial Class frmArrowHead
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        ' Text comes before ClientSize: Mono sizes a window without a control box and title as
+        ' one without a title bar, and the client area would lose the bar's height.
+        Me.Text = "Arrow Head"
         Me.ClientSize = New System.Drawing.Size(98, 293)
         Me.ControlBox = False
         Me.Controls.Add(Me.pnlBottom)
@@ -214,7 +217,6 @@ Partial Class frmArrowHead
         Me.MinimizeBox = False
         Me.Name = "frmArrowHead"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "Arrow Head"
         CType(Me.pbPreview, System.ComponentModel.ISupportInitialize).EndInit()
         Me.pnlBottom.ResumeLayout(False)
         Me.ResumeLayout(False)

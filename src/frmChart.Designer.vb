@@ -217,6 +217,9 @@ Partial Class frmChart
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        ' Text comes before ClientSize: Mono sizes a window without a control box and title as
+        ' one without a title bar, and the client area would lose the bar's height.
+        Me.Text = "Chart"
         Me.ClientSize = New System.Drawing.Size(504, 299)
         Me.ControlBox = False
         Me.Controls.Add(Me.Panel1)
@@ -235,7 +238,6 @@ Partial Class frmChart
         Me.MinimizeBox = False
         Me.Name = "frmChart"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "Chart"
         CType(Me.nudChartNumberOfPies, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pbChart, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.dgv, System.ComponentModel.ISupportInitialize).EndInit()
