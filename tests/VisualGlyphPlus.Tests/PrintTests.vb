@@ -57,29 +57,35 @@ Public Class PrintTests
         Assert.False(HasInk(page, New RectangleF(0, 0, 90, 90)))
     End Sub
 
-    <Fact>
-    Public Sub Print_range_selected_prints_only_the_selected_sign()
-        Dim f As frmVisualGlyph = MainForm()
-        TwoSignsWithTheFirstSelected(2)
-        Dim pc As New PreviewPrintController, messages As List(Of String)
+    ''' <summary>Print through frmPrint, whose Print button is disabled in the test version: the answer
+    ''' stores what that button stores (Range sets the range and copies), then hides the form. The pages of
+    ''' the last copy are caught; messages gets what the program said.</summary>
+    Private Shared Function PrintedPages(f As frmVisualGlyph, Range As Action(Of frmPrint), ByRef messages As List(Of String)) As PreviewPageInfo()
+        Dim pc As New PreviewPrintController
         f.pDoc.PrintController = pc
         Try
             messages = AnswerDialogs(Sub() Invoke(f, "btnPrint_Click"), Sub(dlg)
                                                                  Dim p As frmPrint = CType(dlg, frmPrint)
-                                                                 p.rbSelected.Checked = True
-                                                                 ' Print is disabled in the test version; what its Print
-                                                                 ' button stores for a selection, then it hides the form.
                                                                  With PrinterProperties
                                                                      .PrinterName = p.cmbPrinter.Text : .Zoom = 100 : .Center = False
                                                                      .PrintPreview = False : .NumberOfCopies = 1 : .DocumentName = "vgPrintTests"
                                                                  End With
+                                                                 Range(p)
                                                                  p.Cancel = False : p.Visible = False
                                                              End Sub)
         Finally
             f.pDoc.PrintController = New StandardPrintController
         End Try
+        Return pc.GetPreviewPageInfo()
+    End Function
+
+    <Fact>
+    Public Sub Print_range_selected_prints_only_the_selected_sign()
+        Dim f As frmVisualGlyph = MainForm()
+        TwoSignsWithTheFirstSelected(2)
+        Dim messages As List(Of String) = Nothing
+        Dim pages() As PreviewPageInfo = PrintedPages(f, Sub(p) p.rbSelected.Checked = True, messages)
         Assert.Empty(messages)
-        Dim pages() As PreviewPageInfo = pc.GetPreviewPageInfo()
         Assert.Single(pages)
         Assert.True(HasInk(pages(0).Image, New RectangleF(105, 125, 20, 30)))
         Assert.False(HasInk(pages(0).Image, New RectangleF(105, 605, 20, 30)))
@@ -89,27 +95,19 @@ Public Class PrintTests
     Public Sub Two_copies_of_pages_2_to_3_print_both_pages_each_time()
         Dim f As frmVisualGlyph = SignsTests.NewDocument()
         Invoke(f, "btnAppendPage_Click") : Invoke(f, "btnAppendPage_Click")
-        Dim pc As New PreviewPrintController
-        f.pDoc.PrintController = pc
-        Try
-            AnswerDialogs(Sub() Invoke(f, "btnPrint_Click"), Sub(dlg)
-                                                                  Dim p As frmPrint = CType(dlg, frmPrint)
-                                                                  p.rbPages.Checked = True
-                                                                  ' What its disabled Print button stores for pages 2 to 3.
-                                                                  With PrinterProperties
-                                                                      .PrinterName = p.cmbPrinter.Text : .Zoom = 100 : .Center = False : .PrintPreview = False
-                                                                      .NumberOfCopies = 2 : .DocumentName = "vgPrintTests" : .DoublePage = False
-                                                                      .FromPagePointer = get_iArrPagesPointerPrint(2) : .ToPagePointer = get_iArrPagesPointerPrint(3)
-                                                                      .iArrPagesPointer = .FromPagePointer : .iLeftRightPage = 0 : .ToLeftRightPage = 0
-                                                                  End With
-                                                                  p.Cancel = False : p.Visible = False
-                                                              End Sub)
-        Finally
-            f.pDoc.PrintController = New StandardPrintController
-        End Try
+        Dim messages As List(Of String) = Nothing
+        Dim pages() As PreviewPageInfo = PrintedPages(f, Sub(p)
+                                                             p.rbPages.Checked = True
+                                                             ' pages 2 to 3, two copies
+                                                             With PrinterProperties
+                                                                 .NumberOfCopies = 2 : .DoublePage = False
+                                                                 .FromPagePointer = get_iArrPagesPointerPrint(2) : .ToPagePointer = get_iArrPagesPointerPrint(3)
+                                                                 .iArrPagesPointer = .FromPagePointer : .iLeftRightPage = 0 : .ToLeftRightPage = 0
+                                                             End With
+                                                         End Sub, messages)
         ' The controller keeps the pages of the last copy; the screen shows page 3.
         Assert.Equal("3", f.tbCurrentPage.Text)
-        Assert.Equal(2, pc.GetPreviewPageInfo().Length)
+        Assert.Equal(2, pages.Length)
     End Sub
 
     <Fact>
