@@ -423,6 +423,23 @@ Partial Public Class frmVisualGlyph
         tbInputGlyphFoot.Focus()
     End Sub
 
+    ''' <summary>
+    ''' Opens the document's notes, a text file of its name beside it, with the system's editor; the
+    ''' file is created empty the first time. When no editor can be started, the message names the file.
+    ''' </summary>
+    Private Sub btnNotes_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNotes.Click
+        If UserFilePathes.PathAndFileName = "" Then
+            GeneralMessage("M02.17.01", "Save your file before using this function") : Exit Sub
+        End If
+        Dim sNotesFile As String = IO.Path.ChangeExtension(UserFilePathes.PathAndFileName, "txt")
+        If Not IO.File.Exists(sNotesFile) Then IO.File.WriteAllText(sNotesFile, "")
+        Try
+            Process.Start(sNotesFile)
+        Catch ex As Exception
+            MsgBox("Notes: " & sNotesFile, MsgBoxStyle.Information, "Notes")
+        End Try
+    End Sub
+
     Private Sub btnTools_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnTools.Click
         tcTools.Visible = Not tcTools.Visible
         tbInputGlyphFoot.Focus()

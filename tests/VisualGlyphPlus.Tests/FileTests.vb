@@ -73,6 +73,25 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub Notes_are_a_text_file_beside_the_document_and_ask_for_a_saved_one()
+        Dim f As frmVisualGlyph = MainForm()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "vgFileTests_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim file As String = Path.Combine(dir, "Page.vgPlus")
+        ScreenObjects(0).Objects = SamplePage()
+        UserFilePathes.PathAndFileName = file
+        SaveFile(file)
+        Invoke(f, "btnNew_Click")
+
+        Dim messages As List(Of String) = AnswerDialogs(Sub() Invoke(f, "btnNotes_Click"), Nothing)
+        Assert.Contains(messages, Function(m) m.Contains("M02.17.01"))
+
+        f.ReadFile(file)
+        AnswerDialogs(Sub() Invoke(f, "btnNotes_Click"), Nothing)
+        Assert.Equal({"Page.txt", "Page.vgPlus"}, Directory.GetFiles(dir).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n))
+    End Sub
+
+    <Fact>
     Public Sub Selected_objects_go_to_a_vgObjects_file_and_the_clipboard_and_come_back_by_import()
         Dim f As frmVisualGlyph = MainForm()
         Dim page() As structObjects = SamplePage()
