@@ -75,8 +75,7 @@ Public Class FileTests
     <Fact>
     Public Sub Notes_are_a_text_file_beside_the_document_and_ask_for_a_saved_one()
         Dim f As frmVisualGlyph = MainForm()
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "vgFileTests_" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(dir)
+        Dim dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "vgNotes_" & Guid.NewGuid().ToString("N"))).FullName
         Dim file As String = Path.Combine(dir, "Page.vgPlus")
         ScreenObjects(0).Objects = SamplePage()
         UserFilePathes.PathAndFileName = file
