@@ -128,6 +128,7 @@ Public Class frmArrowHead
                     .DrawLine(pen, point1, New Point(point1.X + HeadWidth, y - HeadHeight))
                     .DrawLine(pen, point1, New Point(point1.X + HeadWidth, y + HeadHeight))
             End Select
+            pen.Dispose()
         End With
     End Sub
 
