@@ -445,6 +445,8 @@ Partial Public Class frmBrushes
         ' puts the origin at 100, 50. The glyph is always drawn black, whatever the brush colour.
         newPointF = New PointF((picPreView.Width / 2 - strCharacterSize.Width / 2), (picPreView.Height / 2 - strCharacterSize.Height / 2))
         g.DrawString(strCharacter, newFont, Brushes.Black, newPointF)
+        newFont.Dispose()
+        newBrush.Dispose()
 
     End Sub
 
@@ -699,6 +701,7 @@ Partial Public Class frmBrushes
         SelectedBrush = New Drawing2D.LinearGradientBrush(newRect, LinearGradientBrushProperties.StartColor, LinearGradientBrushProperties.EndColor, vgLinearGradientMode(LinearGradientBrushProperties.Direction))
 
         g.FillRectangle(linGrBrush, origRect)
+        linGrBrush.Dispose()
 
     End Sub
 
@@ -836,6 +839,10 @@ Partial Public Class frmBrushes
         g.FillRectangle(bottomBrush, Margin, pbHeight - Margin - 2, pbWidth - 2 * Margin, pbHeight - Margin - 2)
         g.FillRectangle(leftBrush, 0, Margin, Margin, pbHeight - 2 * Margin)
         g.FillRectangle(rightBrush, pbWidth - Margin - 2, Margin, pbWidth - 2 * Margin - 2, pbHeight - 2 * Margin)
+        leftBrush.Dispose()
+        topBrush.Dispose()
+        rightBrush.Dispose()
+        bottomBrush.Dispose()
 
         ' For a 300 by 300 box this is 12, 12, 274, 274, which keeps the ellipse inside the
         ' coloured edge bars.
@@ -879,6 +886,7 @@ Partial Public Class frmBrushes
 
         ' Only the ellipse inscribed in tRect is painted; the gradient outside it is not drawn.
         g.FillEllipse(ellipseBrush, tRect)
+        pathGradientPoints.Dispose()
 
     End Sub
 
