@@ -10,17 +10,17 @@ Partial Public Class frmBrushes
         Dim iXValueRest As Single
         Dim iYValueRest As Single
 
-        ' This snaps to 50-pixel steps. For example, x = 137 gives 100, which is column 2.
-        iXValueRest = x - (x Mod imgWidth)
-        iXValueRest = iXValueRest / 50
+        ' This snaps to 49-pixel steps, as the cells are drawn. For example, x = 137 gives 98, which is column 2.
+        iXValueRest = x - (x Mod (imgWidth - 1))
+        iXValueRest = iXValueRest / (imgWidth - 1)
         iColDrawSelectionFrame = CInt(iXValueRest)
 
-        iYValueRest = y - (y Mod imgWidth)
-        iYValueRest = iYValueRest / 50
+        iYValueRest = y - (y Mod (imgWidth - 1))
+        iYValueRest = iYValueRest / (imgWidth - 1)
         iRowDrawSelectionFrame = CInt(iYValueRest)
 
         '----------------------------------------------------------------------------------------------
-        If ((iRowDrawSelectionFrame * NumberOfBitmapsCols) + iColDrawSelectionFrame) > NumberOfBitmaps Then
+        If ((iRowDrawSelectionFrame * (NumberOfBitmapsCols + 1)) + iColDrawSelectionFrame) > NumberOfBitmaps Then
             Exit Sub
         End If
 
@@ -141,6 +141,7 @@ Partial Public Class frmBrushes
                     g.DrawRectangle(Pens.Red, rctDrawSelectionFrame)
                 End If
                 g.DrawImage(theImage, rctImageDraw)
+                theImage.Dispose()
             Next
         Next
 
@@ -184,6 +185,7 @@ DrawSelector:
         Dim g As Graphics = e.Graphics
 
         Dim pathAndFileName As String = UserFilePathes.PathBitmapBrushes & "\Papyrus.jpg"
+        If UserDefinedBrushProperties.bmpFileName <> "" Then pathAndFileName = UserFilePathes.PathBitmapBrushes & "\" & UserDefinedBrushProperties.bmpFileName
         If pathAndFileName Is Nothing Then Exit Sub
 
         Dim sProperties() As String = pathAndFileName.Split("\")
@@ -192,13 +194,15 @@ DrawSelector:
             Exit Sub
         End If
 
-        ' The preview always tiles Papyrus.jpg, whichever thumbnail was clicked.
+        ' The preview tiles the selected picture, or Papyrus.jpg before one is chosen.
         Dim bmp As System.Drawing.Image = System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(pathAndFileName)))
 
         Dim rctDrawPicture As System.Drawing.Rectangle = New Rectangle(0, 0, pbUserDefinedBrushPreview.Width, pbUserDefinedBrushPreview.Height)
 
         Dim tbr As New TextureBrush(bmp)
+        bmp.Dispose()
         g.FillRectangle(tbr, rctDrawPicture)
+        If TypeOf SelectedBrush Is TextureBrush Then DirectCast(SelectedBrush, TextureBrush).Dispose()
         ' SelectedBrush is replaced on every repaint of the preview.
         SelectedBrush = tbr
 
