@@ -51,6 +51,8 @@ Public Class frmChart
 
         Catch ex As Exception
             i = 0
+            SupressChartEvent = False
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -175,7 +177,7 @@ Public Class frmChart
 
         Select Case column
             Case 1
-                If IsNumeric(e.FormattedValue) = False Then
+                If IsNumeric(e.FormattedValue) = False OrElse CDbl(e.FormattedValue) > Integer.MaxValue OrElse CDbl(e.FormattedValue) < Integer.MinValue Then
                     MessageBox.Show("Value not numeric")
                     ' Cancelling keeps focus in the cell until a numeric value is entered.
                     e.Cancel = True
@@ -228,6 +230,7 @@ Public Class frmChart
 
         'add outside edge
         g.DrawEllipse(Pens.Black, rect)
+        brush.Dispose()
     End Sub
 
 
