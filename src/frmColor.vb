@@ -217,11 +217,16 @@ Public Class frmColor
                 Page = New SolidBrush(modPageFormat.Page.Color)
                 GraphicsObj.FillRectangle(Page, Rectangle)
                 GraphicsObj.DrawString(Glyph, Font, Brush, GlyphPlace)
+                Brush.Dispose()
+                Page.Dispose()
             Case "BackGround"
                 Page = New SolidBrush(CurrentColor)
-                GraphicsObj.DrawString(Glyph, Font, Brushes.Black, GlyphPlace)
                 GraphicsObj.FillRectangle(Page, Rectangle)
+                GraphicsObj.DrawString(Glyph, Font, Brushes.Black, GlyphPlace)
+                Page.Dispose()
         End Select
+
+        Font.Dispose()
 
     End Sub
 
