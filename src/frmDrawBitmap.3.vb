@@ -29,6 +29,7 @@ Partial Public Class frmDrawBitmap
                         DragPoints.PointArray(2) = pRect(1)
                         DragPoints.PointArray(3) = pRect(3)
 
+                        If gBackGroundImage IsNot Nothing Then gBackGroundImage.Dispose()
                         gBackGroundImage = Graphics.FromImage(CurrentBitmap.BackGroundImage)
                         ' The rectangle case paints the area white in the background bitmap.
                         gBackGroundImage.FillPolygon(Brushes.White, DragPoints.PointArray)
@@ -78,7 +79,7 @@ Partial Public Class frmDrawBitmap
                     For i = 0 To OldPointArray.Length - 1
                         transPoint.X = cosAngle * (OldPointArray(i).X - rotatingPointX) - sinAngle * (OldPointArray(i).Y - rotatingPointY) + rotatingPointX
 
-                        transPoint.Y = sinAngle * (OldPointArray(i).X - rotatingPointX) - cosAngle * (OldPointArray(i).Y - rotatingPointY) + rotatingPointY
+                        transPoint.Y = sinAngle * (OldPointArray(i).X - rotatingPointX) + cosAngle * (OldPointArray(i).Y - rotatingPointY) + rotatingPointY
 
                         NewPointArray(i).X = transPoint.X
                         NewPointArray(i).Y = transPoint.Y
@@ -86,6 +87,7 @@ Partial Public Class frmDrawBitmap
 
                     DragPoints.PointArray = NewPointArray
 
+                    If gBackGroundImage IsNot Nothing Then gBackGroundImage.Dispose()
                     gBackGroundImage = Graphics.FromImage(CurrentBitmap.BackGroundImage)
                     gBackGroundImage.FillPolygon(Brushes.Transparent, NewPointArray)
 
@@ -228,6 +230,7 @@ Partial Public Class frmDrawBitmap
                 DragPoints.SelectionRectangleVisible = False
                 gBgr = Graphics.FromImage(BitmapStack(0).CurrentBitmap.BackGroundImage)
                 gBgr.Clear(Color.White)
+                gBgr.Dispose()
                 gBackGroundImage.Clear(Color.White)
                 Me.picDraw.BackgroundImage = CType(BitmapStack(0).CurrentBitmap.BackGroundImage.Clone, Bitmap)
                 Me.picDraw.Invalidate()
@@ -277,6 +280,7 @@ Partial Public Class frmDrawBitmap
                 ' Two clones: the working bitmap is kept apart from the stack slot, so drawing on
                 ' it leaves the undo state intact, and the picture box gets its own copy.
                 CurrentBitmap.BackGroundImage = CType(BitmapStack(BitmapStackPointer).CurrentBitmap.BackGroundImage.Clone, Bitmap)
+                If gBackGroundImage IsNot Nothing Then gBackGroundImage.Dispose()
                 gBackGroundImage = Graphics.FromImage(CurrentBitmap.BackGroundImage)
                 picDraw.BackgroundImage = CType(CurrentBitmap.BackGroundImage.Clone, Bitmap)
             End If
@@ -478,6 +482,7 @@ Partial Public Class frmDrawBitmap
 
         newBrush = New SolidBrush(newObject.ObjectColor)
         newPen = New Pen(newBrush)
+        newPen.Dispose()
         newPen = New Pen(Color.LightBlue)
         Select Case BrushOutline
             Case "Square"
@@ -487,6 +492,8 @@ Partial Public Class frmDrawBitmap
                 g.FillEllipse(newBrush, rect)
                 g.DrawEllipse(newPen, rect)
         End Select
+        newPen.Dispose()
+        newBrush.Dispose()
     End Sub
     Private Sub btnGlyph_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGlyph.Click
         Dim Glyph As String
@@ -633,30 +640,35 @@ Partial Public Class frmDrawBitmap
             Case vgObjectType.vgBitmapGlyph
                 If SelectedDrawingObject.SelectedFileName = "" Then Exit Sub
 
+                bmpGlyph = Nothing
                 fr = New IO.FileStream(UserFilePathes.PathBitmaps & "\" & SelectedDrawingObject.SelectedFileName, IO.FileMode.Open, IO.FileAccess.Read)
-                bmpGlyph = Bitmap.FromStream(fr)
-                fr.Close()
+                Try
+                    bmpGlyph = Bitmap.FromStream(fr)
 
-                ' White turns transparent, so the bitmap's white ground does not cover the
-                ' preview.
-                bmpGlyph.MakeTransparent(Color.White)
+                    ' White turns transparent, so the bitmap's white ground does not cover the
+                    ' preview.
+                    bmpGlyph.MakeTransparent(Color.White)
 
-                ' The longer side fills the box and the shorter one is centred. The aspect ratio
-                ' holds only while picGlyph is square. Example: a 200 by 100 bitmap in an 80 by 80
-                ' box is drawn 80 by 40 at y 20.
-                If bmpGlyph.Width > bmpGlyph.Height Then
-                    yF = bmpGlyph.Height / bmpGlyph.Width
-                    gw = Me.picGlyph.Width
-                    gh = Me.picGlyph.Height * yF
-                    y = (Me.picGlyph.Height / 2) - (gh / 2)
-                    g.DrawImage(bmpGlyph, New Rectangle(0, y, gw, gh))
-                Else
-                    xF = bmpGlyph.Width / bmpGlyph.Height
-                    gw = Me.picGlyph.Width * xF
-                    gh = Me.picGlyph.Height
-                    x = (Me.picGlyph.Width / 2) - (gw / 2)
-                    g.DrawImage(bmpGlyph, New Rectangle(x, 0, gw, gh))
-                End If
+                    ' The longer side fills the box and the shorter one is centred. The aspect ratio
+                    ' holds only while picGlyph is square. Example: a 200 by 100 bitmap in an 80 by 80
+                    ' box is drawn 80 by 40 at y 20.
+                    If bmpGlyph.Width > bmpGlyph.Height Then
+                        yF = bmpGlyph.Height / bmpGlyph.Width
+                        gw = Me.picGlyph.Width
+                        gh = Me.picGlyph.Height * yF
+                        y = (Me.picGlyph.Height / 2) - (gh / 2)
+                        g.DrawImage(bmpGlyph, New Rectangle(0, y, gw, gh))
+                    Else
+                        xF = bmpGlyph.Width / bmpGlyph.Height
+                        gw = Me.picGlyph.Width * xF
+                        gh = Me.picGlyph.Height
+                        x = (Me.picGlyph.Width / 2) - (gw / 2)
+                        g.DrawImage(bmpGlyph, New Rectangle(x, 0, gw, gh))
+                    End If
+                Finally
+                    If bmpGlyph IsNot Nothing Then bmpGlyph.Dispose()
+                    fr.Close()
+                End Try
             Case vgObjectType.vgGlyph
                 If SelectedDrawingObject.vgPlusFontName = "" Then
                     Exit Sub
@@ -693,6 +705,9 @@ Partial Public Class frmDrawBitmap
                         g.DrawString(ChrW(SelectedDrawingObject.vgPlusFontPos), newFont, glyphBrush, CInt(-textWidth / 2), yPos)
                         g.ResetTransform()
                 End Select
+                glyphBrush.Dispose()
+                newFont.Dispose()
+                FontFamily.Dispose()
 
         End Select
     End Sub
