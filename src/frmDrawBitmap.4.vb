@@ -39,7 +39,9 @@ Partial Public Class frmDrawBitmap
         ElseIf State = "Off" Then
             Me.btnSmooth.Text = "On"
         End If
-        SetSmooth(picDraw.CreateGraphics)
+        Dim gSmooth As Graphics = picDraw.CreateGraphics
+        SetSmooth(gSmooth)
+        gSmooth.Dispose()
         picDraw.Invalidate()
     End Sub
     Private Sub btnClearImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearImage.Click
@@ -47,11 +49,12 @@ Partial Public Class frmDrawBitmap
         Dim currentG As Graphics
         Dim InValue As Integer = MsgBox("Clear Image", MsgBoxStyle.YesNo, "Clear Image")
         If InValue = vbNo Then Exit Sub
-        gBackGroundImage = Graphics.FromImage(CurrentBitmap.BackGroundImage)
+        ReplaceBackGroundGraphics()
         ' Commits the current object to the background before the reset discards the selection
         ' state.
         ObjectToBackGround(currentObject.ObjectType)
         CurrentBTM = picDraw.BackgroundImage.Clone()
+        CurrentBTM.Dispose()
         ResetForm()
         InitializeObjects()
 
@@ -63,7 +66,8 @@ Partial Public Class frmDrawBitmap
         Dim newG As Graphics
         newG = Graphics.FromImage(newBTM)
         newG.Clear(Color.White)
-        Me.picDraw.BackgroundImage = newBTM
+        newG.Dispose()
+        ShowBackGroundImage(newBTM)
     End Sub
 
     Private Sub btnDeleteSelectedObject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteSelectedObject.Click
@@ -95,14 +99,15 @@ Partial Public Class frmDrawBitmap
         If IsNothing(BitmapStack(0).currentBitmap.BackGroundImage) = False Then
             gStackImage = Graphics.FromImage(BitmapStack(0).currentBitmap.BackGroundImage)
             gStackImage.Clear(Color.White)
+            gStackImage.Dispose()
             Me.gBackGroundImage.Clear(Color.White)
-            Me.picDraw.BackgroundImage = BitmapStack(0).currentBitmap.BackGroundImage.Clone()
+            ShowBackGroundImage(BitmapStack(0).currentBitmap.BackGroundImage.Clone())
         ElseIf IsNothing(BitmapStack(0).currentBitmap.BackGroundImage) = TextIsNothing Then
         End If
     End Sub
 
     Private Sub ResetSelectedObject()
-        gBackGroundImage = Graphics.FromImage(CurrentBitmap.BackGroundImage)
+        ReplaceBackGroundGraphics()
         ' The active object is drawn into the background before its state is cleared; otherwise it
         ' would be lost.
         ObjectToBackGround(currentObject.ObjectType)
@@ -232,6 +237,8 @@ Partial Public Class frmDrawBitmap
                 End If
             Next j
         Next i
+        zD.Dispose()
+        computerFont.Dispose()
         ' Every repaint, whether from a scroll or a font change, resets the selected character to
         ' the first code point of the range. The preview then shows that character until the next
         ' click.
@@ -315,7 +322,10 @@ Partial Public Class frmDrawBitmap
 
         position = New Point((picPreViewSign.Width / 2) - (glyphSize.Width / 2), 0)
         g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
-        g.DrawString(ChrW(SelectedDrawingObject.ComputerFontPos), fntVGDraw, New SolidBrush(newObject.TextColor), position)
+        Dim brText As New SolidBrush(newObject.TextColor)
+        g.DrawString(ChrW(SelectedDrawingObject.ComputerFontPos), fntVGDraw, brText, position)
+        brText.Dispose()
+        fntVGDraw.Dispose()
 
     End Sub
 
@@ -343,7 +353,7 @@ Partial Public Class frmDrawBitmap
         If yDiff > 0 Then
 
             ' With e_y = 10 and yDiff = 3 this covers rows 9 to 13.
-            For y = e_y - 1 To e_y - 1 + yDiff + 1
+            For y = e_y - 1 To Math.Min(e_y - 1 + yDiff + 1, newBTM.Height - 1)
                 For x = e_x To picDraw.Width - 1
                     xyPixel = newBTM.GetPixel(x, y)
                     newBTM.SetPixel(x, y, FillColor)
@@ -351,7 +361,7 @@ Partial Public Class frmDrawBitmap
                 Next x
             Next y
 
-            For y = e_y - 1 To e_y - 1 + yDiff + 1
+            For y = e_y - 1 To Math.Min(e_y - 1 + yDiff + 1, newBTM.Height - 1)
                 For x = e_x - 1 To 1 Step -1
                     xyPixel = newBTM.GetPixel(x, y)
                     newBTM.SetPixel(x, y, FillColor)
@@ -363,7 +373,7 @@ Partial Public Class frmDrawBitmap
 
             ' With yDiff = -3 this covers rows e_y+1 to e_y+3. With yDiff = 0 the range is empty
             ' and nothing is filled.
-            For y = e_y + 1 To e_y + 1 - yDiff - 1
+            For y = e_y + 1 To Math.Min(e_y + 1 - yDiff - 1, newBTM.Height - 1)
                 For x = e_x To picDraw.Width - 1
                     xyPixel = newBTM.GetPixel(x, y)
                     newBTM.SetPixel(x, y, FillColor)
@@ -371,7 +381,7 @@ Partial Public Class frmDrawBitmap
                 Next x
             Next y
 
-            For y = e_y + 1 To e_y + 1 - yDiff - 1
+            For y = e_y + 1 To Math.Min(e_y + 1 - yDiff - 1, newBTM.Height - 1)
                 For x = e_x - 1 To 1 Step -1
                     xyPixel = newBTM.GetPixel(x, y)
                     newBTM.SetPixel(x, y, FillColor)
@@ -415,7 +425,7 @@ Partial Public Class frmDrawBitmap
             ' Widens the band by one column. For example, e_x = 10 and xDiff = 2 becomes 3, so
             ' columns 9 to 13 are filled.
             xDiff = xDiff + 1
-            For x = e_x - 1 To e_x - 1 + xDiff + 1
+            For x = e_x - 1 To Math.Min(e_x - 1 + xDiff + 1, newBTM.Width - 1)
                 ' The downward pass starts at e_y itself and the upward pass at e_y-1, so the
                 ' start row is painted once.
                 For y = e_y To picDraw.Height - 1
@@ -425,7 +435,7 @@ Partial Public Class frmDrawBitmap
                 Next y
             Next x
 
-            For x = e_x - 1 To e_x - 1 + xDiff + 1
+            For x = e_x - 1 To Math.Min(e_x - 1 + xDiff + 1, newBTM.Width - 1)
                 For y = e_y - 1 To 1 Step -1
                     xyPixel = newBTM.GetPixel(x, y)
                     newBTM.SetPixel(x, y, FillColor)
@@ -473,27 +483,27 @@ Partial Public Class frmDrawBitmap
     Private Sub SaveVectorObjectToBackGround()
         ' Without a background bitmap there is nothing to draw the object into.
         If IsNothing(CurrentBitmap.BackGroundImage) = True Then Exit Sub
-        gBackGroundImage = Graphics.FromImage(CurrentBitmap.BackGroundImage)
+        ReplaceBackGroundGraphics()
         DrawObject(gBackGroundImage)
-        picDraw.BackgroundImage = CurrentBitmap.BackGroundImage.Clone()
+        ShowBackGroundImage(CurrentBitmap.BackGroundImage.Clone())
     End Sub
 
     Private Sub SaveImageObjectToBackGround()
         ' A zero-sized frame has nothing to draw, so the background is left untouched.
         If currentObject.rect.Width = 0 Or currentObject.rect.Height = 0 Then Exit Sub
-        Me.gBackGroundImage = Graphics.FromImage(CurrentBitmap.BackGroundImage)
+        ReplaceBackGroundGraphics()
         RotateFrameContents(gBackGroundImage, CurrentBitmap.Clip)
 
         ' Once the frame has been drawn into the background, the angle goes back to 0.
         currentObject.RotationAngle = 0
-        picDraw.BackgroundImage = CurrentBitmap.BackGroundImage.Clone()
+        ShowBackGroundImage(CurrentBitmap.BackGroundImage.Clone())
 
     End Sub
 
     Private Sub SaveTextObjectToBackGround()
-        gBackGroundImage = Graphics.FromImage(CurrentBitmap.BackGroundImage)
+        ReplaceBackGroundGraphics()
         DrawObject(gBackGroundImage)
-        picDraw.BackgroundImage = CurrentBitmap.BackGroundImage.Clone()
+        ShowBackGroundImage(CurrentBitmap.BackGroundImage.Clone())
 
     End Sub
 
@@ -524,22 +534,25 @@ Partial Public Class frmDrawBitmap
                 If FillBrush = True Then
                     gBackGroundImage.FillRectangle(brsColor, dRect)
                     gBackGroundImage.DrawRectangle(pnColor, dRect)
-                    picDraw.BackgroundImage = CurrentBitmap.BackGroundImage.Clone()
+                    ShowBackGroundImage(CurrentBitmap.BackGroundImage.Clone())
                 Else
                     gBackGroundImage.FillRectangle(Brushes.White, dRect)
-                    picDraw.BackgroundImage = CurrentBitmap.BackGroundImage.Clone()
+                    ShowBackGroundImage(CurrentBitmap.BackGroundImage.Clone())
                 End If
             Case "Circle"
                 If FillBrush = True Then
                     gBackGroundImage.DrawEllipse(pnColor, dRect)
                     gBackGroundImage.FillEllipse(brsColor, dRect)
 
-                    picDraw.BackgroundImage = CurrentBitmap.BackGroundImage.Clone()
+                    ShowBackGroundImage(CurrentBitmap.BackGroundImage.Clone())
                 Else
                     gBackGroundImage.FillEllipse(Brushes.White, dRect)
-                    picDraw.BackgroundImage = CurrentBitmap.BackGroundImage.Clone()
+                    ShowBackGroundImage(CurrentBitmap.BackGroundImage.Clone())
                 End If
         End Select
+        brsColor.Dispose()
+        pn.Dispose()
+        pnColor.Dispose()
     End Sub
 
     Private Sub DrawBezierPoints(ByVal g As Graphics)
@@ -602,6 +615,7 @@ Partial Public Class frmDrawBitmap
         ' height 50 and a measured height of 150, Scale = 50 * 100 / 150 = 33.3.
         glyphSize = g.MeasureString(ChrW(SelectedDrawingObject.ComputerFontPos), zD)
         Scale = (currentObject.rect.Height * currentFontSize) / glyphSize.Height
+        zD.Dispose()
         zD = New Font(SelectedDrawingObject.ComputerFontName, Scale, FontStyle.Regular)
         glyphSize = g.MeasureString(ChrW(SelectedDrawingObject.ComputerFontPos), zD)
 
@@ -613,6 +627,9 @@ Partial Public Class frmDrawBitmap
         ' The object's width follows the glyph's measured width, so the frame fits whatever the
         ' font draws.
         currentObject.rect.Width = glyphSize.Width
+        zD.Dispose()
+        br.Dispose()
+        pn.Dispose()
 
 
     End Sub
@@ -633,6 +650,17 @@ Partial Public Class frmDrawBitmap
         g.DrawImage(currentBTM, dRect)
 
 
+    End Sub
+
+    Private Sub ReplaceBackGroundGraphics()
+        If IsNothing(gBackGroundImage) = False Then gBackGroundImage.Dispose()
+        gBackGroundImage = Graphics.FromImage(CurrentBitmap.BackGroundImage)
+    End Sub
+
+    Private Sub ShowBackGroundImage(ByVal newImage As Image)
+        Dim oldImage As Image = picDraw.BackgroundImage
+        picDraw.BackgroundImage = newImage
+        If IsNothing(oldImage) = False AndAlso Not oldImage Is CurrentBitmap.BackGroundImage Then oldImage.Dispose()
     End Sub
 
 
