@@ -85,6 +85,10 @@ Partial Public Class frmDrawBitmap
                 g.ResetTransform()
         End Select
 
+        If font IsNot Nothing Then font.Dispose()
+        p.Dispose()
+        cb.Dispose()
+
     End Sub
     ''' <summary>
     ''' The order of the checks sets priority when handles overlap: rotation circle, rotation
@@ -266,7 +270,10 @@ Partial Public Class frmDrawBitmap
         Dim g_path As New System.Drawing.Drawing2D.GraphicsPath
         g_path.AddPolygon(DragPoints.Polygon)
         Dim rect_region As New Region(g_path)
-        Dim rect_bounds As RectangleF = rect_region.GetBounds(Me.CreateGraphics)
+        Dim rect_bounds As RectangleF
+        Using gForm As Graphics = Me.CreateGraphics
+            rect_bounds = rect_region.GetBounds(gForm)
+        End Using
         currentObject.rect.X = CInt(rect_bounds.X)
         currentObject.rect.Y = CInt(rect_bounds.Y)
         currentObject.rect.Width = CInt(rect_bounds.Width)
@@ -509,7 +516,9 @@ Partial Public Class frmDrawBitmap
         ' After being scaled, the background image grows smaller or larger
         ' while the clipped portion does not change size. By drawing it over the 
         ' new BackgroundImage, resizing occurs nicely.
+        Dim oldStretched As Image = CurrentBitmap.ClipStretched
         CurrentBitmap.ClipStretched = CType(CurrentBitmap.BackGroundImage.Clone(), Bitmap)
+        If oldStretched IsNot Nothing Then oldStretched.Dispose()
         ' The clone has the background's size; once cleared, it is a white canvas into which the
         ' clip is drawn.
         Dim g2 As Graphics = Graphics.FromImage(CurrentBitmap.ClipStretched)
@@ -518,6 +527,7 @@ Partial Public Class frmDrawBitmap
         CurrentBitmap.Clip.MakeTransparent(Color.White)
         ' Drawing into a rectangle scales the clip to fit it, and that scaling is the stretch.
         g2.DrawImage(CurrentBitmap.Clip, DragPoints.SelectionFrame)
+        g2.Dispose()
 
     End Sub
     Private Sub TransformedImageToBackGround(ByVal g As Graphics)
@@ -550,6 +560,7 @@ Partial Public Class frmDrawBitmap
         g2.DrawImage(CurrentBitmap.Clip, currentObject.rect)
         g.ResetTransform()
         g2.ResetTransform()
+        g2.Dispose()
 
     End Sub
     Private Function getRotatedRectangle(ByVal tempPoints() As PointF) As RectangleF
@@ -558,7 +569,9 @@ Partial Public Class frmDrawBitmap
         Dim g_path As New System.Drawing.Drawing2D.GraphicsPath
         g_path.AddPolygon(tempPoints)
         Dim rect_region As New Region(g_path)
-        rect_bounds = rect_region.GetBounds(picDraw.CreateGraphics)
+        Using gPic As Graphics = picDraw.CreateGraphics
+            rect_bounds = rect_region.GetBounds(gPic)
+        End Using
         Dim tempRect As RectangleF
         ' The bounds are rounded to whole pixels.
         tempRect.X = CInt(rect_bounds.X)
@@ -584,7 +597,9 @@ Partial Public Class frmDrawBitmap
         ' can be larger than those of the points alone.
         g_path.AddClosedCurve(tempPoints)
         Dim rect_region As New Region(g_path)
-        rect_bounds = rect_region.GetBounds(picDraw.CreateGraphics)
+        Using gPic As Graphics = picDraw.CreateGraphics
+            rect_bounds = rect_region.GetBounds(gPic)
+        End Using
 
         tempRect.X = rect_bounds.X
         tempRect.Y = rect_bounds.Y
@@ -627,7 +642,7 @@ Partial Public Class frmDrawBitmap
             For k = 1 To height - 1
                 pixelColor = bmp.GetPixel(i, k)
                 If pixelColor.ToArgb <> whiteArgb Then
-                    If newFrame.X < 2 Then
+                    If i < 2 Then
                         hTol = 1
                     End If
                     newFrame.X = i - hTol
@@ -659,7 +674,7 @@ LeftBoundFound:
         '
         For k = 1 To height - 1
             ' Only columns inside the left and right bounds already found are scanned.
-            For i = newFrame.X To newFrame.X + newFrame.Width 'can use Left and Right Boundaries
+            For i = newFrame.X To Min(newFrame.X + newFrame.Width, width - 1) 'can use Left and Right Boundaries
                 pixelColor = bmp.GetPixel(i, k)
                 If pixelColor.ToArgb <> whiteArgb Then
                     ' Two rows of padding go above the first non-white row. Near the top edge the
@@ -681,7 +696,7 @@ TopBoundFound:
         ' Establish the bottom boundary
         '
         For k = height - 1 To 1 Step -1
-            For i = newFrame.X To newFrame.X + newFrame.Width 'can use Left and Right Boundaries
+            For i = newFrame.X To Min(newFrame.X + newFrame.Width, width - 1) 'can use Left and Right Boundaries
                 pixelColor = bmp.GetPixel(i, k)
                 If pixelColor.ToArgb <> whiteArgb Then
                     ' Y = 3, a last non-white row of 40 and vTol = 2 give a Height of 39.
@@ -787,8 +802,13 @@ TopBoundFound:
         ' Dividing by the hypotenuse normalises the direction, so the end lies hypot from the
         ' centre. A 60 x 80 frame at 0,0 turned 90 degrees gives centre 30,40, hypot 50 and the
         ' handle at 30,90.
-        X2 = AdjacentSideLength / HypotenuseSideLength * hypot + SelectionX
-        Y2 = OppositeSideLength / HypotenuseSideLength * hypot + SelectionY
+        If HypotenuseSideLength = 0 Then
+            X2 = SelectionX
+            Y2 = SelectionY
+        Else
+            X2 = AdjacentSideLength / HypotenuseSideLength * hypot + SelectionX
+            Y2 = OppositeSideLength / HypotenuseSideLength * hypot + SelectionY
+        End If
         '
         ' Draw line 
         '
