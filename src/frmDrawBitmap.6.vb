@@ -24,6 +24,7 @@ Partial Public Class frmDrawBitmap
         dFrameCenterY = DragPoints.SelectionFrame.Y + (DragPoints.SelectionFrame.Height / 2)
         dFrameCenterDistanceX = xyMouseMove.x - dFrameCenterX
         dFrameCenterDistanceY = xyMouseMove.y - dFrameCenterY
+        If dFrameCenterDistanceX = 0 AndAlso dFrameCenterDistanceY = 0 Then Exit Sub
         If dFrameCenterDistanceX >= 0 Then
             ' Angle in degrees from the frame centre to the mouse. Atan only covers -90 to 90, so
             ' this branch handles the right half. With dx zero and dy nonzero the quotient is
@@ -72,7 +73,9 @@ Partial Public Class frmDrawBitmap
         If isOutsideDrawingSurface(rectTmp) = False Then
             Temp1 = CType(backgrImageClone.Clone(rectTmp, bmpPixelFormat), System.Drawing.Bitmap)
             CurrentBitmap.Clip = CType(Temp1.Clone(), Bitmap)
+            Temp1.Dispose()
         End If
+        backgrImageClone.Dispose()
         Select Case newObject.ObjectType
             ' Object types 1 to 7 leave the background as it is. Every other type blanks the
             ' source area to white.
@@ -113,7 +116,7 @@ Partial Public Class frmDrawBitmap
         DragPoints.SelectionFrame = rectTmp
         CurrentBitmap.Clip = CurrentBitmap.BackGroundImage.Clone(rectTmp, bmpPixelFormat)
 
-        GrPath.AddCurve(DragPoints.Polygon)
+        GrPath.AddClosedCurve(DragPoints.Polygon)
         Dim regPath As New Region(GrPath)
         Dim picDrawBounds As New Rectangle(0, 0, picDraw.Width, picDraw.Height)
         Dim regpicDrawBounds As New Region(picDrawBounds)
@@ -130,10 +133,15 @@ Partial Public Class frmDrawBitmap
             .SetClip(regPath, CombineMode.Replace)
             .DrawImage(CurrentBitmap.Clip, rectTmp.X, rectTmp.Y)
         End With
+        g.Dispose()
 
         ' Crops back to the curve's bounds, so the clip matches the size of the earlier
         ' rectangular copy.
         CurrentBitmap.Clip = GrBitmap.Clone(rectTmp, bmpPixelFormat)
+        GrBitmap.Dispose()
+        regPath.Dispose()
+        regpicDrawBounds.Dispose()
+        GrPath.Dispose()
         currentObject.rect = rectTmp
         gBackGroundImage.FillClosedCurve(Brushes.White, DragPoints.Polygon)
         picDraw.BackgroundImage = CurrentBitmap.BackGroundImage
