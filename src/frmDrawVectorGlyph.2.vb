@@ -24,6 +24,7 @@ Partial Public Class frmDrawVectorGlyph
                 cmb.Items.Add(ffamily.Name)
             End If
         Next
+        fnt.Dispose()
         cmb.Text = "Arial"
 
         Return True
