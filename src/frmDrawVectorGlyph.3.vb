@@ -1,6 +1,7 @@
 Option Compare Text
 
 Imports System.Drawing.Drawing2D
+Imports System.Globalization
 Imports System.Text
 
 Partial Public Class frmDrawVectorGlyph
@@ -71,6 +72,7 @@ Private Sub pbDraw_Paint(sender As Object, e As System.Windows.Forms.PaintEventA
             rectF = New RectangleF(Selected.RectAllContours.X - 2, Selected.RectAllContours.Y - 2, Selected.RectAllContours.Width + 4, Selected.RectAllContours.Height + 4)
 
             g.DrawRectangle(p, RectFtoRect(rectF))
+            p.Dispose()
         End If
 
 
@@ -96,6 +98,7 @@ Private Sub pbDraw_Paint(sender As Object, e As System.Windows.Forms.PaintEventA
             ' drawn whichever way the mouse went.
             rectF = getPositiveRectangle(rectF)
             g.DrawRectangle(p, rectF.X, rectF.Y, rectF.Width, rectF.Height)
+            p.Dispose()
         End If
 
     Catch ex As Exception
@@ -109,6 +112,7 @@ Private Sub DrawControlVector(g As Graphics, iContour As Integer)
     Dim p As New Pen(Color.LightBlue)
     Dim i As Integer
 
+    Try
     p.DashStyle = Drawing2D.DashStyle.Dot
     ' The Graphics is already scaled by ZoomFactor, so dividing keeps the dots 2 pixels wide on
     ' screen. At zoom 4 the pen is 0.5 units wide.
@@ -159,6 +163,9 @@ Private Sub DrawControlVector(g As Graphics, iContour As Integer)
             g.DrawLine(p, cpt1, cpt2)
     End Select
 
+    Finally
+        p.Dispose()
+    End Try
 End Sub
 ''' <summary>
 ''' This returns 2 on the resize area, 1 elsewhere on the bitmap and 0 off it. The resize area is
@@ -202,10 +209,10 @@ Private Sub lblActionTitle_MouseMove(sender As Object, e As System.Windows.Forms
 
     ' These clamps keep the panel right of the left edge, below pnlTop, and within pbDraw and the
     ' form.
-    If p.Left < 0 Then p.Left = 1 : Mouse.xDown = -1
-    If p.Top < pnlTop.Height Then p.Top = pnlTop.Height + 1 : Mouse.xDown = -1
-    If p.Left + p.Width > pbDraw.Width Then p.Left = pbDraw.Width - p.Width - 8 : Mouse.xDown = -1
-    If p.Top + p.Height > Me.Height Then p.Top = Me.Height - p.Height - 20 : Mouse.xDown = -1
+    If p.Left < 0 Then p.Left = 1 : Mouse.xDown = 0
+    If p.Top < pnlTop.Height Then p.Top = pnlTop.Height + 1 : Mouse.xDown = 0
+    If p.Left + p.Width > pbDraw.Width Then p.Left = pbDraw.Width - p.Width - 8 : Mouse.xDown = 0
+    If p.Top + p.Height > Me.Height Then p.Top = Me.Height - p.Height - 20 : Mouse.xDown = 0
 
     p = Nothing
 End Sub
@@ -243,6 +250,7 @@ End Sub
 
 Private Sub btnActionClose_Click(sender As System.Object, e As System.EventArgs) Handles btnActionClose.Click
 
+    If IsNothing(NewContourInProgress.LineBezier) OrElse NewContourInProgress.LineBezier.Length < 2 Then Exit Sub
     CloseContour()
     ContoursToStack(0)
     pbDraw.Invalidate()
@@ -330,6 +338,7 @@ Private Sub btnDrawSign_Click(sender As System.Object, e As System.EventArgs) Ha
 
     startPoint = New PointF(50, 50)
     FontSignToVectorGraphic(f, ChrW(SelectedGlyph.FontPos), startPoint, True, pbDraw.Width, pbDraw.Height)
+    f.Dispose()
 
     Selected.RectAllContours = getBoundingRectAllContours(Contours)
     Selected.AllContoursSelected = True
@@ -369,8 +378,10 @@ Private Sub picFontSigns_Paint(sender As System.Object, e As System.Windows.Form
     Else
         ' When none of the four styles tested above is available, nothing is painted.
         If fp.IsStyleAvailable(FontStyle.Underline) Then SelectedTextFontStyle = FontStyle.Underline
+        fp.Dispose()
         Exit Sub
     End If
+    fp.Dispose()
 
     f = New Font(SelectedTextFontName, 16, SelectedTextFontStyle)
 
@@ -403,6 +414,7 @@ Private Sub picFontSigns_Paint(sender As System.Object, e As System.Windows.Form
         End If
         Next ic
     Next j
+    f.Dispose()
 
 End Sub
 
@@ -490,6 +502,9 @@ Private Sub btnImportSVG_Click(sender As System.Object, e As System.EventArgs) H
             Exit Sub 'No Contour imported
         End If
         Contours = Nothing
+        Selected.ContourSelected = False
+        Selected.AllContoursSelected = False
+        Selected.ContourIndex = -1
 
         rectF = getBoundingRectangleFromVectorGlyphstring(s) 'Gets the Boundingbox of all shapes
         Contours = getContoursFromVectorGlyphString(s)
@@ -599,7 +614,7 @@ Private Function CreateSvgString() As String
     For i = 0 To c.Length - 1
 
         pf = c(i).LineBezier(0).P1
-        sb.Append(" M " & pf.X & "," & pf.Y & " ") 'MoveTo P1
+        sb.Append(" M " & pf.X.ToString(CultureInfo.InvariantCulture) & "," & pf.Y.ToString(CultureInfo.InvariantCulture) & " ") 'MoveTo P1
         pt = New PointF(0, 0)
         ' Each segment ends at the next contour point. A Bezier writes its P2 and P3 as the two
         ' control points of the SVG cubic.
@@ -608,14 +623,14 @@ Private Function CreateSvgString() As String
                 Case "L"
                     sb.Append(" L ")
                     pt = getNextContourPoint(c, i, j)
-                    sb.Append(" " & pt.X & "," & pt.Y & " ")
+                    sb.Append(" " & pt.X.ToString(CultureInfo.InvariantCulture) & "," & pt.Y.ToString(CultureInfo.InvariantCulture) & " ")
 
                 Case "B"
                     sb.Append(" C ")
-                    sb.Append(" " & c(i).LineBezier(j).P2.X & "," & c(i).LineBezier(j).P2.Y & " ")
-                    sb.Append(" " & c(i).LineBezier(j).P3.X & "," & c(i).LineBezier(j).P3.Y & " ")
+                    sb.Append(" " & c(i).LineBezier(j).P2.X.ToString(CultureInfo.InvariantCulture) & "," & c(i).LineBezier(j).P2.Y.ToString(CultureInfo.InvariantCulture) & " ")
+                    sb.Append(" " & c(i).LineBezier(j).P3.X.ToString(CultureInfo.InvariantCulture) & "," & c(i).LineBezier(j).P3.Y.ToString(CultureInfo.InvariantCulture) & " ")
                     pt = getNextContourPoint(c, i, j)
-                    sb.Append(" " & pt.X & "," & pt.Y & " ")
+                    sb.Append(" " & pt.X.ToString(CultureInfo.InvariantCulture) & "," & pt.Y.ToString(CultureInfo.InvariantCulture) & " ")
 
             End Select
 
