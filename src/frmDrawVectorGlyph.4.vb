@@ -85,7 +85,8 @@ Partial Public Class frmDrawVectorGlyph
         ' The glyph is centred horizontally. For example, a width of 100 and a text width of 40
         ' give x = 30.
         Dim pt As New Point(picPreViewSign.Width / 2 - OutputTextSize.Width / 2, 0)
-        g.DrawString(ChrW(SelectedTextFontPos), printFont, New SolidBrush(Color.Black), pt)
+        g.DrawString(ChrW(SelectedTextFontPos), printFont, Brushes.Black, pt)
+        printFont.Dispose()
     End Sub
 
 #End Region
@@ -179,7 +180,9 @@ Partial Public Class frmDrawVectorGlyph
 
                 ReDim Preserve Contours(iNumberOfContours - 2)
 
-                DrawContours(pbDraw.CreateGraphics)
+                Using gContours As Graphics = pbDraw.CreateGraphics
+                    DrawContours(gContours)
+                End Using
                 ContoursToStack(0)
 
         End Select
@@ -227,8 +230,10 @@ Partial Public Class frmDrawVectorGlyph
 
         Dim i, ContourIndex As Integer
         ContourIndex = Selected.ContourIndex
-        ' This reads the type of the last segment, before the shift below changes the array.
+        ' This reads the type of the segment before the deleted one (the last segment for index 0),
+        ' before the shift below changes the array.
         Dim TypeBehindDeleteObject As String = Contours(Selected.ContourIndex).LineBezier(LineBezierCount - 1).Type
+        If LineBezierIndex > 0 Then TypeBehindDeleteObject = Contours(Selected.ContourIndex).LineBezier(LineBezierIndex - 1).Type
         ' Taken before the shift, while LineBezierIndex still refers to the segment being removed.
         Dim newPoint As PointF = getNextFirstPoint(Contours(Selected.ContourIndex), LineBezierIndex)
 
@@ -499,6 +504,8 @@ Partial Public Class frmDrawVectorGlyph
         Dim hDC As IntPtr = g.GetHdc
         Dim sc As New System.Collections.Specialized.StringCollection
         If (IsNothing(Contours)) Then
+            g.ReleaseHdc(hDC)
+            g.Dispose()
             Exit Sub
         End If
 
@@ -515,6 +522,8 @@ Partial Public Class frmDrawVectorGlyph
 
                 Catch e1 As Exception
                     GeneralMessage("S11.05", e1.Message)
+                    g.ReleaseHdc(hDC)
+                    g.Dispose()
                     Exit Sub
                 End Try
 
@@ -536,6 +545,7 @@ Partial Public Class frmDrawVectorGlyph
             ' The device context is only the reference for creating the metafile. It is released
             ' before drawing into it.
             g.ReleaseHdc(hDC)
+            g.Dispose()
             gMetaFile = Graphics.FromImage(mf)
             gMetaFile.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             gMetaFile.PageUnit = GraphicsUnit.Pixel
@@ -576,6 +586,7 @@ Partial Public Class frmDrawVectorGlyph
                     ' The path holds every figure added so far, so after the last contour the
                     ' region covers all of them. GraphicsPath uses alternate fill mode by default,
                     ' so contours nested inside others become holes.
+                    OutlineRegion.Dispose()
                     OutlineRegion = New Region(OutlinePath)
 
                 End If
@@ -595,6 +606,7 @@ Partial Public Class frmDrawVectorGlyph
         ' Disposing the metafile Graphics before the metafile ends the recording.
         gMetaFile.Dispose()
         mf.Dispose()
+        OutlineRegion.Dispose()
     End Sub
 
     Private Sub btnGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrid.Click
