@@ -84,10 +84,11 @@ Partial Public Class frmDrawVectorGlyph
         ' after Undo discards the Redo history.
         ReDim Preserve StackVectorGraphics(StackVectorGraphicsPointer)
 
-        ' With no contours the new entry stays empty: no outlines, no background and no selection
-        ' are stored.
+        ' With no contours an outline entry stays empty: no outlines and no selection are stored.
+        ' A background entry is still stored, with an empty outline list.
         If IsNothing(Contours) Then
-            Exit Sub
+            If VectorGraphicsOrBackgroundBitmap = 0 Then Exit Sub
+            i = -1
         Else
             i = Contours.Length - 1
         End If
@@ -167,8 +168,8 @@ Partial Public Class frmDrawVectorGlyph
 
         Dim i As Integer
 
-        ' A background entry restores only the bitmap placement and leaves the current outlines as
-        ' they are.
+        ' A background entry restores the bitmap placement and leaves the current outlines as
+        ' they are, unless it was stored with no outlines.
         Select Case StackVectorGraphics(iStack).VectorGraphicsOrBimap
             Case 0
 
@@ -224,6 +225,9 @@ Partial Public Class frmDrawVectorGlyph
                     .xOffset = StackVectorGraphics(iStack).Background.xOffset
                     .yOffset = StackVectorGraphics(iStack).Background.yOffset
                 End With
+                If Not IsNothing(StackVectorGraphics(iStack).Contours) AndAlso StackVectorGraphics(iStack).Contours.Length = 0 Then
+                    Erase Contours
+                End If
                 Call DrawBackgroundImage()
         End Select
 
@@ -296,6 +300,8 @@ Partial Public Class frmDrawVectorGlyph
             g.DrawLine(p, pStart, PEnd)
         Next
 
+        p.Dispose()
+        b.Dispose()
     End Sub
 
     Private Sub btnHieroGlyphs_Click(sender As System.Object, e As System.EventArgs) Handles btnHieroGlyphs.Click
@@ -342,6 +348,7 @@ Partial Public Class frmDrawVectorGlyph
         ' ChrW turns the stored font position into the character to outline, drawn at size 500
         ' from the page origin.
         FontSignToVectorGraphic(f, ChrW(SelectedGlyph.FontPos), New PointF(0, 0), True, pbDraw.Width, pbDraw.Height)
+        f.Dispose()
 
         newObjectType = ""
         DrawingMode = "N"
