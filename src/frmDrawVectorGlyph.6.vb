@@ -1,5 +1,7 @@
 Option Compare Text
 
+Imports System.Globalization
+
 Partial Public Class frmDrawVectorGlyph
     Inherits System.Windows.Forms.Form
 
@@ -155,8 +157,8 @@ Partial Public Class frmDrawVectorGlyph
                     End Select
                     OneOffsetBezier = calculateOneOffsetBezier(OneOriginalBezier, Distance)
                     ' A P1.X of 1000000 marks an offset Bezier that could not be built. The curve
-                    ' is then replaced by a straight parallel to its chord P1-P4. No "T" separator
-                    ' is appended after it.
+                    ' is then replaced by a straight parallel to its chord P1-P4, followed by a "T"
+                    ' separator.
                     If OneOffsetBezier.P1.X = 1000000 Then
                         Dim P() As PointF
                         P = getParallel(OneOriginalBezier.P1, OneOriginalBezier.P4, Distance, False)
@@ -167,6 +169,10 @@ Partial Public Class frmDrawVectorGlyph
                             .P1 = P(0)
                             .P2 = P(1)
                         End With
+                        'Add Trenner
+                        nr1 += 1
+                        ReDim Preserve OffsetLineBezier(nr1)
+                        OffsetLineBezier(nr1).Type = "T"
                     Else
                         nr1 += 1
                         ReDim Preserve OffsetLineBezier(nr1)
@@ -433,8 +439,10 @@ Partial Public Class frmDrawVectorGlyph
         Dim GDFoot As System.Drawing.Drawing2D.GraphicsPath = pathOriginalGD
         Dim BoundsF As RectangleF = getExactBoundsVectorGlyph(GDFoot, newSize)
         RectangleF = BoundsF
+        GraphGroup.Dispose()
         ' An empty exact bound means there is nothing to save, so the form closes as cancelled.
         If RectangleF.Width = 0 Or RectangleF.Height = 0 Then
+            pbDraw.Cursor = Cursors.Default
             Cancel = True
             Me.Visible = False
             Exit Sub
@@ -478,12 +486,13 @@ Partial Public Class frmDrawVectorGlyph
 
 
                 SelectedFileName = InputBox("Glyph Filename:", "Save this Glyph as", "VectorGlyph" + CStr(nr))
+                If SelectedFileName = "" Then Exit Sub
                 ' The extension is always appended, so the name is entered without it.
                 SelectedFileName += ".vgGlyph"
                 Dim path As String = UserFilePathes.PathVectorGlyphs + "\" + SelectedFileName
                 ' This is the stored layout: background file; rect X,Y,W,H; original W,H; Show;
                 ' Alpha. The "¬" character separates it from the contour data.
-                Dim GlyphSizeString As String = CStr(Background.rectf.X) + "," + CStr(Background.rectf.Y) + "," + CStr(Background.rectf.Width) + "," + CStr(Background.rectf.Height) + ";" + CStr(Background.OriginalSizeF.Width) + "," + CStr(Background.OriginalSizeF.Height)
+                Dim GlyphSizeString As String = Background.rectf.X.ToString(CultureInfo.InvariantCulture) + "," + Background.rectf.Y.ToString(CultureInfo.InvariantCulture) + "," + Background.rectf.Width.ToString(CultureInfo.InvariantCulture) + "," + Background.rectf.Height.ToString(CultureInfo.InvariantCulture) + ";" + Background.OriginalSizeF.Width.ToString(CultureInfo.InvariantCulture) + "," + Background.OriginalSizeF.Height.ToString(CultureInfo.InvariantCulture)
                 Dim bg As String = Background.BackgroundImageFileName
                 Dim ContourString As String = StringBd.ToString
                 Dim backgroundString As String = bg + ";" + GlyphSizeString + ";" + CStr(Background.Show) + ";" + CStr(Background.Alpha)
@@ -491,14 +500,22 @@ Partial Public Class frmDrawVectorGlyph
 
                 ' WriteAllText replaces any existing file with the same name.
                 System.IO.File.WriteAllText(path, VectorGlyphString)
-                ' The in-memory list grows by exactly one entry, and the new glyph is placed in
-                ' the last slot.
-                If IsNothing(VectorGlyph) Then
-                    ReDim VectorGlyph(0)
-                ElseIf Not IsNothing(VectorGlyph) Then
-                    ReDim Preserve VectorGlyph(VectorGlyph.Length)
+                ' An entry with the same file name is reused. Otherwise the in-memory list grows
+                ' by exactly one entry, and the new glyph is placed in the last slot.
+                Dim nr1 As Integer = -1
+                If Not IsNothing(VectorGlyph) Then
+                    For m As Integer = 0 To VectorGlyph.Length - 1 Step 1
+                        If VectorGlyph(m).FileName = SelectedFileName Then nr1 = m
+                    Next
                 End If
-                Dim nr1 As Integer = VectorGlyph.Length - 1
+                If nr1 = -1 Then
+                    If IsNothing(VectorGlyph) Then
+                        ReDim VectorGlyph(0)
+                    ElseIf Not IsNothing(VectorGlyph) Then
+                        ReDim Preserve VectorGlyph(VectorGlyph.Length)
+                    End If
+                    nr1 = VectorGlyph.Length - 1
+                End If
                 With VectorGlyph(nr1)
                     .VectorGlyphString = VectorGlyphString
                     .BoundingRectangle = RectangleF
@@ -512,7 +529,7 @@ Partial Public Class frmDrawVectorGlyph
                 ' entry in place and keeps its FileName.
                 Dim path As String = UserFilePathes.PathVectorGlyphs + "\" + SelectedFileName
 
-                Dim GlyphSizeString As String = CStr(Background.rectf.X) + "," + CStr(Background.rectf.Y) + "," + CStr(Background.rectf.Width) + "," + CStr(Background.rectf.Height) + ";" + CStr(Background.OriginalSizeF.Width) + "," + CStr(Background.OriginalSizeF.Height)
+                Dim GlyphSizeString As String = Background.rectf.X.ToString(CultureInfo.InvariantCulture) + "," + Background.rectf.Y.ToString(CultureInfo.InvariantCulture) + "," + Background.rectf.Width.ToString(CultureInfo.InvariantCulture) + "," + Background.rectf.Height.ToString(CultureInfo.InvariantCulture) + ";" + Background.OriginalSizeF.Width.ToString(CultureInfo.InvariantCulture) + "," + Background.OriginalSizeF.Height.ToString(CultureInfo.InvariantCulture)
 
                 Dim bg As String = Background.BackgroundImageFileName
                 Dim ContourString As String = StringBd.ToString
