@@ -2,6 +2,7 @@ Option Compare Text
 
 Imports System.Text
 Imports System.Drawing.Drawing2D
+Imports System.Globalization
 
 Partial Public Class frmDrawVectorGlyph
     Inherits System.Windows.Forms.Form
@@ -31,7 +32,7 @@ Partial Public Class frmDrawVectorGlyph
         icsep = ""
         ics = ""
         sb.Clear()
-        sb.Append(CStr(BoundingRectangle.X) & "," & CStr(BoundingRectangle.Y) & "," & CStr(BoundingRectangle.Width) & "," & CStr(BoundingRectangle.Height))
+        sb.Append(BoundingRectangle.X.ToString(CultureInfo.InvariantCulture) & "," & BoundingRectangle.Y.ToString(CultureInfo.InvariantCulture) & "," & BoundingRectangle.Width.ToString(CultureInfo.InvariantCulture) & "," & BoundingRectangle.Height.ToString(CultureInfo.InvariantCulture))
         sb.Append("¦"c)
         For iContour As Integer = 0 To Contours.Length - 1
             ContourPointCount = Contours(iContour).LineBezier.Length
@@ -42,15 +43,15 @@ Partial Public Class frmDrawVectorGlyph
                     Select Case .Type
                         Case "L"
                             sb.Append(.Type & ",")
-                            icon = CStr(.P1.X - BoundingRectangle.X) & "," & CStr(.P1.Y - BoundingRectangle.Y)
+                            icon = (.P1.X - BoundingRectangle.X).ToString(CultureInfo.InvariantCulture) & "," & (.P1.Y - BoundingRectangle.Y).ToString(CultureInfo.InvariantCulture)
                             sb.Append(icon)
                         Case "B"
                             sb.Append(.Type & ",")
-                            icon = CStr(.P1.X - BoundingRectangle.X) & "," & CStr(.P1.Y - BoundingRectangle.Y) & ","
+                            icon = (.P1.X - BoundingRectangle.X).ToString(CultureInfo.InvariantCulture) & "," & (.P1.Y - BoundingRectangle.Y).ToString(CultureInfo.InvariantCulture) & ","
                             sb.Append(icon)
-                            icon = CStr(.P2.X - BoundingRectangle.X) & "," & CStr(.P2.Y - BoundingRectangle.Y) & ","
+                            icon = (.P2.X - BoundingRectangle.X).ToString(CultureInfo.InvariantCulture) & "," & (.P2.Y - BoundingRectangle.Y).ToString(CultureInfo.InvariantCulture) & ","
                             sb.Append(icon)
-                            icon = CStr(.P3.X - BoundingRectangle.X) & "," & CStr(.P3.Y - BoundingRectangle.Y)
+                            icon = (.P3.X - BoundingRectangle.X).ToString(CultureInfo.InvariantCulture) & "," & (.P3.Y - BoundingRectangle.Y).ToString(CultureInfo.InvariantCulture)
                             sb.Append(icon)
                     End Select
                 End With
@@ -163,6 +164,7 @@ Partial Public Class frmDrawVectorGlyph
                     Dim myBrush As New SolidBrush(Color.FromArgb(150, 200, 200, 200))
                     Dim myPen As New Pen(myBrush)
                     g.DrawPath(myPen, gr)
+                    myPen.Dispose() : myBrush.Dispose()
 
                 Case Else
                     g.DrawPath(Pens.Black, gr)
@@ -251,7 +253,7 @@ Partial Public Class frmDrawVectorGlyph
         isHitContour = False
         ' With no contours the selection is cleared to -1, even when SetSelectedContourIndex is
         ' False.
-        If IsNothing(Contours) Then Selected.ContourIndex = -1 : Exit Function
+        If IsNothing(Contours) Then Selected.ContourIndex = -1 : gr.Dispose() : Exit Function
         SelectCol = Color.Red
         Dim myPen As New Pen(SelectCol)
         myPen.Alignment = PenAlignment.Inset
@@ -280,6 +282,7 @@ Partial Public Class frmDrawVectorGlyph
             gr.Reset()
             gr.StartFigure()
         Next
+        myPen.Dispose() : gr.Dispose()
     End Function
 
     Private Function isHitLineBezier(ByVal e_x As Single, ByVal e_y As Single) As Integer
@@ -314,18 +317,19 @@ Partial Public Class frmDrawVectorGlyph
                         Dim selColor As Color = bm.GetPixel(CInt(e_x), CInt(e_y))
                         If selColor = colSelect Then
                             isHitLineBezier = ilb
-                            Exit Function
+                            Exit For
                         End If
                     Case "B"
                         g.DrawBezier(myPen, .P1, .P2, .P3, NextPoint)
                         Dim selColor As Color = bm.GetPixel(CInt(e_x), CInt(e_y))
                         If selColor = colSelect Then
                             isHitLineBezier = ilb
-                            Exit Function
+                            Exit For
                         End If
                 End Select
             End With
         Next
+        myPen.Dispose() : g.Dispose() : gr.Dispose()
         bm.Dispose()
     End Function
 
@@ -347,8 +351,8 @@ Partial Public Class frmDrawVectorGlyph
         End With
         Dim r As RectangleF
         Dim PointCount As Integer = Contours(iContour).LineBezier.Length
-        Dim myAnchorPointPen As Pen = AnchorPointPen
-        Dim myDragPointPen As Pen = DragPointPen
+        Dim myAnchorPointPen As Pen = CType(AnchorPointPen.Clone(), Pen)
+        Dim myDragPointPen As Pen = CType(DragPointPen.Clone(), Pen)
         With myAnchorPointPen : .Width = .Width / ZoomFactor : End With
         With myDragPointPen : .Width = .Width / ZoomFactor : End With
         For ilb As Integer = 0 To PointCount - 1
@@ -391,6 +395,7 @@ Partial Public Class frmDrawVectorGlyph
             End With
         Next
         g.DrawLine(myPen, ArrowLineP2.X, ArrowLineP2.Y, ArrowLineP1.X, ArrowLineP1.Y)
+        myPen.Dispose() : myAnchorPointPen.Dispose() : myDragPointPen.Dispose()
     End Sub
 
     ''' <summary>
