@@ -240,15 +240,19 @@ Partial Public Class frmDrawVectorGlyph
                     r = New RectangleF(.P1.X - 3, .P1.Y - 3, 6, 6)
                     If r.Contains(MouseClickPoint) Then
                         isHitContourPoint = True
-                        If SelectContourPoint Then Contours(ContourIndex).LineBezier(i).P1Selected = True
-                        Selected.LineBezierIndex = i
+                        If SelectContourPoint Then
+                            Contours(ContourIndex).LineBezier(i).P1Selected = True
+                            Selected.LineBezierIndex = i
+                        End If
                         Exit For
                     End If
                     r = New RectangleF(.P2.X - 2.5, .P2.Y - 2.5, 5, 5)
                     If r.Contains(MouseClickPoint) Then
                         isHitContourPoint = True
-                        If SelectContourPoint Then Contours(ContourIndex).LineBezier(i).P2Selected = True
-                        Selected.LineBezierIndex = i
+                        If SelectContourPoint Then
+                            Contours(ContourIndex).LineBezier(i).P2Selected = True
+                            Selected.LineBezierIndex = i
+                        End If
                         Exit For
                     End If
                     r = New RectangleF(.P3.X - 2.5, .P3.Y - 2.5, 5, 5)
