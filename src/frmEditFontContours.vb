@@ -122,7 +122,7 @@ Public Class frmEditFontContours
                 ' which is the mirrored copy when Mirror is set.
                 With Contours(iCur).LineBezier(j)
                     If .Type = "L" Then
-                        gPath.AddLine(.P1, ptChange)
+                        gPath.AddLine(arrContours(iCur).LineBezier(j).P1, ptChange)
                     ElseIf .Type = "B" Then
                         With arrContours(iCur).LineBezier(j)
                             gPath.AddBezier(.P1, .P2, .P3, ptChange)
@@ -146,6 +146,9 @@ Public Class frmEditFontContours
         Next
 
         gPath.CloseFigure()
+        myPen.Dispose()
+        myPenE.Dispose()
+        gPath.Dispose()
 
     End Sub
     Private Sub DrawRegion(ByRef g As Graphics)
@@ -184,7 +187,7 @@ Public Class frmEditFontContours
 
                     With Contours(iCur).LineBezier(j)
                         If .Type = "L" Then
-                            gPath.AddLine(.P1, ptChange)
+                            gPath.AddLine(arrContours(iCur).LineBezier(j).P1, ptChange)
                         ElseIf .Type = "B" Then
                             With arrContours(iCur).LineBezier(j)
                                 gPath.AddBezier(.P1, .P2, .P3, ptChange)
@@ -207,6 +210,9 @@ Public Class frmEditFontContours
         myRegion = New Region(gPath)
 
         g.FillRegion(Brushes.Black, myRegion)
+        myRegion.Dispose()
+        gPath.Dispose()
+        myPen.Dispose()
 
     End Sub
     Private Sub ConvertGlyphToVectorGlyph()
@@ -227,6 +233,8 @@ Public Class frmEditFontContours
             ' shift is 268.5 - 100 - 30 = 138.5, so the box's left edge lands at 168.5.
             Contours = TranslateContours(Contours, pbDraw.Width / 2 - BlackBox.Width / 2 - BlackBox.X, _
                                                    pbDraw.Height / 2 - BlackBox.Height / 2 - BlackBox.Y)
+            g.Dispose()
+            myFont.Dispose()
             ' The glyph is centred in pbDraw, so a mirrored view flips it within pbDraw in place.
             ContourProperties.OriginalBoundingRect = New RectangleF(0, 0, pbDraw.Width, pbDraw.Height)
 
@@ -246,6 +254,13 @@ Public Class frmEditFontContours
         myPen.Alignment = PenAlignment.Inset
         myPen.Width = 4
 
+        Dim arrContours() As structContour = Nothing
+        If ContourProperties.Mirror = True Then
+            arrContours = MirrorContours(Contours, ContourProperties.OriginalBoundingRect)
+        ElseIf ContourProperties.Mirror = False Then
+            arrContours = Contours
+        End If
+
         'Loop thru all contours
         iContourCount = Contours.Length
         ' The first contour in index order that is hit wins. The result is -1 when none is hit.
@@ -253,13 +268,13 @@ Public Class frmEditFontContours
             'Start a figure for new contour
             gPath.StartFigure()
             'Get number lines & bezier
-            lines = Contours(i).LineBezier.Length
+            lines = arrContours(i).LineBezier.Length
             'Loop thru all lines & bezier
             For j As Integer = 0 To lines - 1
                 'calculate new point to link to line
-                ptChange = getNextFirstPoint(Contours(i), j)
+                ptChange = getNextFirstPoint(arrContours(i), j)
                 'Create the next line or beziers
-                With Contours(i).LineBezier(j)
+                With arrContours(i).LineBezier(j)
                     If .Type = "L" Then
                         'Add a line to the path
                         gPath.AddLine(.P1, ptChange)
