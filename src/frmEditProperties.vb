@@ -173,10 +173,11 @@ Public Class frmEditProperties
     End Sub
 
     ''' <summary>
-    ''' The main form's font size box takes this value on every close, whichever property was
-    ''' edited. If it was never changed, that is the designer default of 22.
+    ''' The main form's font size box takes this value on close, but only when the font size was
+    ''' the property being edited.
     ''' </summary>
     Private Sub frmEditProperties_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If EditObject <> 4 Then Exit Sub
         With frmVisualGlyph
             .nudEditFontSize.Value = Me.nudEditFontSize.Value
             .gbEditFontSize.Text = "Edit Font Size: " & nudEditFontSize.Value
