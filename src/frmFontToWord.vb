@@ -37,6 +37,7 @@ Public Class frmFontToWord
 
         'find selected font
         Dim intSel As Integer = lstFontnames.SelectedIndex
+        If intSel < 0 Then Exit Sub
         ReadFontDefinitions(lstFontnames.Items(intSel).ToString)
         ' Must be set before CreateHTMLFile, which uses it for the file name, the title and FONT
         ' FACE.
@@ -173,6 +174,7 @@ Public Class frmFontToWord
 
         'open the file and read the document
         Dim srf As IO.StreamReader = IO.File.OpenText(strCurPath)
+        Try
 
         'search for tree definitions
         Dim strInput As String = ""
@@ -292,7 +294,9 @@ LoopEnd:
             End While
         End If
 
-        srf.Close()
+        Finally
+            srf.Close()
+        End Try
 
     End Sub
 
@@ -325,6 +329,7 @@ LoopEnd:
             ' ASCII survive. False overwrites an existing file, which OverwritePrompt has already
             ' confirmed.
             Dim sw As New IO.StreamWriter(dest, False, System.Text.Encoding.Unicode)
+            Try
 
             'first write the header infos...
             sw.WriteLine("<html>")
@@ -337,7 +342,9 @@ LoopEnd:
             sw.WriteLine("</BODY>")
             sw.WriteLine("</HTML>")
             sw.Flush()
-            sw.Close()
+            Finally
+                sw.Close()
+            End Try
 
             strReturn = dest
 
@@ -464,7 +471,7 @@ LoopEnd:
                 SigleFrom += 1
                 ' A position above 65535 makes ChrW throw, so glyph positions must fit in one
                 ' UTF-16 code unit.
-                sw.Write("<td width=40 align=center><FONT FACE=" & SelectedFontName & " Size=6>" & ChrW(FontPosition) & "</Font></td>")
+                sw.Write("<td width=40 align=center><FONT FACE=""" & SelectedFontName & """ Size=6>" & ChrW(FontPosition) & "</Font></td>")
                 str1 &= "<td width=40 align=center><FONT FACE=Times New Roman SIZE=1>" & Sigle & CStr(SigleFrom - 1) & "</Font></td>"
 
                 ' SigleTo is inclusive. Leaving here skips the row end after the For, so a range
