@@ -448,6 +448,7 @@ Public Class frmFormattedText
             FontProperties.FontName = "" ' set empty Name to set currentFont if sign was selected by inputwindow
 
             key = CtrlPlusSignPressed
+            CtrlPlusSignPressed = ""
 
             Select Case key
                 ' Set by Ctrl+Minus in tbDraw_KeyDown. Instead of the typed character, a type 6
@@ -493,6 +494,7 @@ Public Class frmFormattedText
                             ' Moves the typed code into the selected Unicode block. With Greek and
                             ' Coptic, SubFontPosition is &H370, so "a" (&H61) becomes &H61 + &H370
                             ' - &H20 = &H3B1. With Latin the shift is zero.
+                            If AscW(str) < &H20 Then Exit Sub
                             ascCode = Asc(str) + SubFontPosition - &H20
                             str = (ChrW(ascCode))
 
@@ -630,8 +632,11 @@ Public Class frmFormattedText
 
             Next
 
+            suppressEvent = True
             cbFontNames.Text = FontName.ToString
+            suppressEvent = True
             cbFontSize.Text = FontSize.ToString
+            suppressEvent = False
 
             FontProperties.FontName = FontName
             FontProperties.FontSize = FontSize
@@ -826,12 +831,13 @@ Public Class frmFormattedText
 
                     End If
 
-                    newFontSize = 14
-                    For i = SignPositionFrom To modFormattedText.ArrayListTextItem.Count - 1
+                    newFontSize = CType(TagContent, Single)
+                    Dim firstAfterTag As Integer = SignPositionFrom + 1
+                    If aktuellerTyp = TagType Then firstAfterTag = firstAfterTag - vorEinfuege
+                    For i = firstAfterTag To modFormattedText.ArrayListTextItem.Count - 1
                         Dim objItem As Object = modFormattedText.ArrayListTextItem.Item(i)
                         structTextItem = CType(objItem, structTextItem)
                         If structTextItem.Type = 4 Then
-                            newFontSize = CType(structTextItem.Item, Single)
                             Exit For
                         End If
                     Next
@@ -839,7 +845,7 @@ Public Class frmFormattedText
                     ' When the For loop ends without Exit For, i is Count, which
                     ' ResizeGlyphGroupsFromTo turns into Count - 1. Otherwise i is the index of
                     ' the first size tag found.
-                    ResizeGlyphGroupsFromTo(SignPositionFrom + 1, i, newFontSize)
+                    ResizeGlyphGroupsFromTo(firstAfterTag, i, newFontSize)
 
                     '''''''''''''''''''''''''''' Ende Abfrage nach Fontsize und Aktualisierung der Glyphgroups''''''''''''''''''''''''''''''''''''''''''''''
                 End If
@@ -974,6 +980,8 @@ Public Class frmFormattedText
                         Exit Do
                     Case Type
                         modFormattedText.ArrayListTextItem.RemoveAt(SignPosition)
+                        SignPosition = SignPosition - 1
+                        count = count - 1
                 End Select
                 SignPosition = SignPosition + 1
             Loop
@@ -1242,16 +1250,17 @@ Public Class frmFormattedText
         Dim sSize As Integer
         Dim f As Integer
         Dim rows As Integer
-        Dim cSgFont As FontFamily
+        Dim cSgFont As FontFamily = Nothing
         Dim FontName As String
         Dim FontStyle As FontStyle = Nothing
-        Dim drawFont As Font
+        Dim drawFont As Font = Nothing
         Dim x, y As Integer
 
         Try
 
             FontName = cbFontNames.Text
             cSgFont = New FontFamily(FontName)
+            cSgFont.Dispose()
 
             cSgFont = New FontFamily(FontName)
 
@@ -1295,6 +1304,9 @@ Public Class frmFormattedText
             tbDraw.Focus()
         Catch ex As Exception
 
+        Finally
+            If drawFont IsNot Nothing Then drawFont.Dispose()
+            If cSgFont IsNot Nothing Then cSgFont.Dispose()
         End Try
     End Sub
 
