@@ -436,6 +436,7 @@ next1Char:  ' next Character
     End Function
 
     ' ==============================================================
+    Private GridFonts As New List(Of Font)
     Private Function FillLabelArray(ByVal FirstGlyph As Integer) As Integer
         ' Shows up to 56 glyphs starting at FirstGlyph. Returns -1 when a font number has no name.
         ' Cells from that point on stay blank.
@@ -456,10 +457,19 @@ next1Char:  ' next Character
             ' Every cell is blanked first, so cells past the end of the array keep Tag Nothing.
             ' The click, zoom and caption code treat that as "no glyph here".
             ArrLabelTitle(i).Text = ""
+            ArrLabelTitle(i).Tag = Nothing
+            ArrLabelTitle(i).ResetFont()
             ArrLabelGlyphs(i).Text = ""
             ArrLabelGlyphs(i).Tag = Nothing
+            ArrLabelGlyphs(i).ResetFont()
 
         Next
+
+        For Each oldFont As Font In GridFonts
+            oldFont.Dispose()
+        Next
+        GridFonts.Clear()
+        GridFonts.Add(ArialFont)
 
         Try
             For i = 0 To ArrLabelGlyphs.Length - 1
@@ -485,6 +495,7 @@ next1Char:  ' next Character
                         Exit Function
                     End If
                     vgFont = New Font(vgName, 36, getFontStyleFromFontName(vgName), GraphicsUnit.Pixel)
+                    GridFonts.Add(vgFont)
 
                     ArrLabelGlyphs(i).Font = vgFont
                     ArrLabelGlyphs(i).Text = ChrW(.FontPosition)
@@ -553,6 +564,7 @@ next1Char:  ' next Character
             Case "GGSigle"      ' get Tag (search sigle + number, Text from Title())
                 Dim GG_Titel_Value, arrLabelNum As String
                 GG_Titel_Value = ""
+                If IsNothing(ArrLabelTitle(0).Tag) = True Then Exit Sub
                 arrLabelNum = ArrLabelTitle(0).Tag.ToString
                 FoundNum = False
                 ' The prefix is everything before the first digit of cell 0's caption, e.g. "A"
@@ -573,6 +585,7 @@ next1Char:  ' next Character
                 ' get the number position
 
                 Dim IA_First As Integer
+                FoundNum = False
                 ' Only the contiguous run of entries starting with the prefix is collected. This
                 ' relies on arrPhoneticValues keeping each prefix's entries together.
                 For i = 0 To arrPhoneticValues.Length - 1
@@ -725,7 +738,7 @@ next1Char:  ' next Character
     ''' <summary>
     ''' Collects the selected entry and the entries that belong to it. For a Title, that is
     ''' everything up to the next Title. For other entries, it is everything up to a different
-    ''' GGPrefix or an entry with the same number of Hierarchy parts. Returns the group title as a
+    ''' GGPrefix or an entry with the same or fewer Hierarchy parts. Returns the group title as a
     ''' file-name base.
     ''' </summary>
     Private Function CreateGGSSelectedItems() As String
@@ -777,7 +790,7 @@ next1Char:  ' next Character
 
                     ' Suffix
                     ThreeParts1 = arrSignList(j).Hierarchy.Split(CChar("."))
-                    If iGrp0 = ThreeParts1.Length Then        ' next Level
+                    If ThreeParts1.Length <= iGrp0 Then        ' next Level
                         iGrp1 = j - 1
                         Exit For
                     End If
@@ -1204,10 +1217,12 @@ next1Char:  ' next Character
             Dim drawPoint As Point = New Point(leftmargin, 0)
             g.Clear(Color.White)
             g.DrawString(stringlabel, gFont, Brushes.Black, drawPoint)
+            gFont.Dispose()
 
             lblZoomTitle.Text = tar(0) & tar(1)
 
         End If
+        g.Dispose()
     End Sub
 
     ''' <summary>
@@ -1341,9 +1356,9 @@ next1Char:  ' next Character
                         Select Case FontPosFrom
                             ' These font positions are written left-aligned, all others centred.
                             Case &H64B, &H64C, &H651 To &H655, &H670
-                                sw.Write("<td  width=40 align=left><FONT FACE=" & FontName & " Size=6>" & "&#" & FontPosFrom & "</Font></td>")
+                                sw.Write("<td  width=40 align=left><FONT FACE=""" & FontName & """ Size=6>" & "&#" & FontPosFrom & "</Font></td>")
                             Case Else
-                                sw.Write("<td  width=40 align=center><FONT FACE=" & FontName & " Size=6>" & "&#" & FontPosFrom & "</Font></td>")
+                                sw.Write("<td  width=40 align=center><FONT FACE=""" & FontName & """ Size=6>" & "&#" & FontPosFrom & "</Font></td>")
                         End Select
                         RowTitle = RowTitle & "<td width=40 align=center><FONT FACE=Times New Roman SIZE=1>" & GGPrefix & SubrangeFrom - 1 & "</Font></td>"
                         FontPosFrom = FontPosFrom + 1
