@@ -180,6 +180,8 @@ Public Class frmLineProperties
         P.DashStyle = vgDashStyles(LineDashStyle)
         P.Width = LineWidth
         G.DrawLine(P, pt1, pt2)
+        P.Dispose()
+        B.Dispose()
 
     End Sub
 
