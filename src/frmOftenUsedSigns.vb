@@ -152,6 +152,11 @@ Public Class frmOftenUsedSigns
         Dim cnt As Integer
 
         If numberOfRows > maxOftenUsedSignRows Then numberOfRows = maxOftenUsedSignRows
+        For Each r As DataGridViewRow In dgv.Rows
+            For Each c As DataGridViewCell In r.Cells
+                If c.HasStyle AndAlso c.Style.Font IsNot Nothing Then c.Style.Font.Dispose()
+            Next
+        Next
         dgv.Rows.Clear()
         dgv.Rows.Add(numberOfRows)
         ' Only the last row can be partly filled, so its tags are preset to "" to keep
@@ -203,6 +208,7 @@ Public Class frmOftenUsedSigns
 
         ' No rows means nothing to delete.
         If countRows = -1 Then Exit Sub
+        If RowIndex > countRows Then Exit Sub
 
         Dim separator As String = ""
         Dim GlyphGroupFont As String = ""
