@@ -39,6 +39,7 @@ Public Class frmOptions
         ' one, so a sign spacing of 0 would show the two signs touching. The paint handler adds
         ' the chosen spacing on top of this.
         Owl.LeftPositionOfOwl = Reed.RightPositionOfReed - Owl.Blackbox.X
+        myGraphic.Dispose()
 
         ' The stored values must lie within the control ranges, 1 to 50 for spacing and 4 to 10
         ' for cursor width. Otherwise assigning Value throws.
