@@ -266,8 +266,9 @@ Public Class frmPageFormat
 #End Region
 #Region "btnApplyPageFormat_Click"
     Private Sub btnApplyPageFormat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApplyPageFormat.Click
-        ' DoublePage is written here, before the comparison further down, so that comparison sees
-        ' equal values.
+        ' DoublePage is written here, so the change is recorded first for the row/column reset
+        ' further down.
+        Dim doublePageChanged As Boolean = Page.DoublePage <> newPage.DoublePage
         Page.DoublePage = newPage.DoublePage
         Page.PageFrameColor = newPage.PageFrameColor
         frmVisualGlyph.ResetPage()
@@ -298,7 +299,7 @@ Public Class frmPageFormat
             Page.NumberOfFirstPages = newPage.NumberOfFirstPages
             index = 0
         End If
-        If Page.DoublePage <> newPage.DoublePage Then
+        If doublePageChanged Then
             Page.DoublePage = newPage.DoublePage : RowColIndex01(0) = 1 : RowColIndex01(1) = 1
         End If
 
@@ -512,8 +513,9 @@ Public Class frmPageFormat
                 fileLength = New System.IO.FileInfo(ofd.FileName).Length
                 ' The limit is 2,000,000 bytes. A rejected file leaves BackgroundImagePath and the
                 ' preview unchanged.
-                If fileLength > 2000000 Then MsgBox("Large files (> 2 MB) are not accepted") : Exit Sub
+                If fileLength > 2000000 Then img.Dispose() : MsgBox("Large files (> 2 MB) are not accepted") : Exit Sub
                 BackgroundImagePath = .FileName
+                If picBackgroundImage.BackgroundImage IsNot Nothing Then picBackgroundImage.BackgroundImage.Dispose()
                 picBackgroundImage.BackgroundImage = img
             End If
         End With
