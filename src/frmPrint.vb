@@ -246,13 +246,12 @@ Public Class frmPrint
                                 .iLeftRightPage = isLeftRightPage(.FromUserPage)
                                 .ToLeftRightPage = .iLeftRightPage
                             Case vgPrintRange.Selected
-                                ' This runs before FromUserPage is overwritten, so it takes the
-                                ' value left from the previous job.
-                                .iArrPagesPointer = .FromUserPage
                                 .FromUserPage = frmVisualGlyph.tbCurrentPage.Text
                                 .ToUserPage = .FromUserPage
                                 .FromPagePointer = get_iArrPagesPointerPrint(frmVisualGlyph.tbCurrentPage.Text)
                                 .ToPagePointer = .FromPagePointer
+                                ' This runs after FromPagePointer is computed for this job.
+                                .iArrPagesPointer = .FromPagePointer
                                 .iLeftRightPage = isLeftRightPage(.FromUserPage)
                                 .ToLeftRightPage = .iLeftRightPage
                         End Select
