@@ -142,7 +142,7 @@ Public Class frmText
                     yPos = (y * Width)
                     Select Case cbSubFonts.Text
                         Case "Private Area"
-                            M = ChrW(CharSet + &HF000 - 32)
+                            M = ChrW(CharSet + &HE000 - 32)
                             e.Graphics.DrawString(M, myFont, Brushes.Black, xPos, yPos)
                         Case Else
                             M = ChrW(CharSet)
@@ -150,6 +150,8 @@ Public Class frmText
                     End Select
                 Next
             Next
+            myFont.Dispose()
+            myFontFam.Dispose()
         Catch ex As Exception
         End Try
     End Sub
