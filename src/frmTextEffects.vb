@@ -271,11 +271,10 @@ Public Class frmTextEffects
         sizeOneGlyphF = New SizeF()
         zeroPoint = New PointF(0, 0)
         sizeOneGlyph1 = New PointF()
-        Dim myPath As New System.Drawing.Drawing2D.GraphicsPath()
-
         ' Blank or all-space text draws nothing and leaves TextBoundingRectangle as it was after
         ' the last paint.
         If Trim(txt) = "" Then Exit Sub
+        Dim myPath As New System.Drawing.Drawing2D.GraphicsPath()
 
         '
         '   Draw Text
@@ -321,6 +320,7 @@ Public Class frmTextEffects
                 'the filling of line
                 br = getBrush(TextEffects.FillingBrushString, DrawingRectangle)
                 g.DrawString(txt, Font, br, x, y)
+                br.Dispose()
             Case vgOutline
                 ' AddString takes the em size in drawing units, not points. The factor 1.3 brings
                 ' it near the DrawString size (96 / 72 ≈ 1.33 at 96 DPI).
@@ -331,9 +331,14 @@ Public Class frmTextEffects
                 ' The stroke is drawn before the fill, so the fill covers its inner half. A width
                 ' of 3 shows about 1.5 pixels outside the letters.
                 g.DrawPath(p, myPath)
+                p.Dispose()
+                br.Dispose()
                 br = getBrush(TextEffects.FillingBrushString, DrawingRectangle)
                 g.FillPath(br, myPath)
+                br.Dispose()
         End Select
+        myPath.Dispose()
+        Font.Dispose()
 
     End Sub
 
@@ -633,6 +638,8 @@ Public Class frmTextEffects
                     End If
                 Next x
             Next y
+            Font.Dispose()
+            fontFamily.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -770,8 +777,14 @@ Public Class frmTextEffects
         Dim myBrushes() As String
         '
         myBrushes = BrushString.Split(",")
-        ' The type is the first comma field, so "2,..." gives 2.
-        getTypeOfBrush = myBrushes(0)
+        ' The type is the first comma field, so "2,..." gives 2. A bitmap file name or an empty
+        ' string gives 4.
+        Dim brushType As Integer
+        If Integer.TryParse(myBrushes(0), brushType) Then
+            getTypeOfBrush = brushType
+        Else
+            getTypeOfBrush = 4
+        End If
     End Function
 
     Private Sub picTextEffects_Click(sender As Object, e As System.EventArgs) Handles picTextEffects.Click
