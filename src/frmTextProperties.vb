@@ -184,6 +184,9 @@ Public Class frmTextProperties
         drawTextBrush = New SolidBrush(Color)
         drawTextPen = New Pen(drawTextBrush)
         gfx.DrawString(previewText, arialFont, drawTextBrush, startingPoint)
+        drawTextPen.Dispose()
+        drawTextBrush.Dispose()
+        arialFont.Dispose()
 
         ' Restore the graphics state.
         gfx.ResetTransform()
