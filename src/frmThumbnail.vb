@@ -57,9 +57,8 @@ Public Class frmThumbnail
         vsb.Value = 0
 
         ' The client area fits the grid: 5 x 80 = 400 wide by 3 x 80 = 240 high.
-        Me.Width = 400 + vsb.Width + 5
-        Me.Height = 240 + pnlBottom.Height + 25
-        btnApply.Left = Me.Width - btnApply.Width - 10
+        Me.ClientSize = New Size(400 + vsb.Width, 240 + pnlBottom.Height)
+        btnApply.Left = Me.ClientSize.Width - btnApply.Width - 10
 
         Text = FormTitle
 
@@ -196,7 +195,6 @@ Public Class frmThumbnail
 
                         pbIndex += 1
                         pbArrThumbnails(pbIndex).Tag = CurrentFile
-                        pbArrThumbnails(pbIndex).Visible = True
 
                         GR.Clear(Color.White)
                         GR.ResetTransform()
@@ -253,20 +251,29 @@ Public Class frmThumbnail
                         'and visualize thumbnail:
                         Dim bmLocal As Bitmap = CType(bm.Clone, Bitmap)
                         bmLocal.MakeTransparent()
+                        Dim oldImage As Image = pbArrThumbnails(pbIndex).BackgroundImage
                         pbArrThumbnails(pbIndex).BackgroundImage = CType(bmLocal, Image)
+                        If oldImage IsNot Nothing Then oldImage.Dispose()
+                        pbArrThumbnails(pbIndex).Visible = True
 
                     Case Else
 
-                        Dim fs As New System.IO.FileStream(CurrentFile, IO.FileMode.Open, IO.FileAccess.Read)
-                        Dim bmFile As Bitmap = CType(Bitmap.FromStream(fs), Bitmap)
-                        fs.Close()
+                        Dim bmFile As Bitmap
+                        Using fs As New System.IO.FileStream(CurrentFile, IO.FileMode.Open, IO.FileAccess.Read)
+                            Using imgFile As Image = Bitmap.FromStream(fs)
+                                bmFile = New Bitmap(imgFile)
+                            End Using
+                        End Using
 
                         pbIndex += 1
 
                         'Make the background of the BitMap transparent
                         'and visualize thumbnail:
                         bmFile.MakeTransparent()
+                        Dim oldImage As Image = pbArrThumbnails(pbIndex).BackgroundImage
                         pbArrThumbnails(pbIndex).BackgroundImage = CType(bmFile.Clone, Image)
+                        bmFile.Dispose()
+                        If oldImage IsNot Nothing Then oldImage.Dispose()
 
                         pbArrThumbnails(pbIndex).Tag = CurrentFile
                         pbArrThumbnails(pbIndex).Visible = True
@@ -275,10 +282,15 @@ Public Class frmThumbnail
 
 
             Catch ex As Exception
+                System.Diagnostics.Debug.WriteLine(ex.Message)
+                If pbIndex > -1 AndAlso Not pbArrThumbnails(pbIndex).Visible Then pbIndex -= 1
 
             End Try
 
         Next i
+
+        GR.Dispose()
+        bm.Dispose()
 
         ' Box 0 is marked as the current choice, which matches the field pbIndex default of 0 used
         ' by Apply when nothing was clicked.
@@ -382,7 +394,7 @@ Public Class frmThumbnail
 
     Private Sub btnApply_Click(sender As Object, e As System.EventArgs) Handles btnApply.Click
 
-        Dim PathAndFileName As String = pbArrThumbnails(pbIndex).Tag.ToString
+        Dim PathAndFileName As String = PathAndFileNameCurrentGlyph
         Dim fInfo As New FileInfo(PathAndFileName)
         Dim ext As String = fInfo.Extension
 
