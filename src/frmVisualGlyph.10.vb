@@ -249,7 +249,7 @@ Partial Public Class frmVisualGlyph
                     pbDraw(pbDrawIndex).Cursor = Cursors.UpArrow
                 End If
             Case 3
-                If DragObjects(pbDrawIndex).Objects(1).State = 0 Then
+                If DragObjects(pbDrawIndex).Objects(3).State = 0 Then
                     pbDraw(pbDrawIndex).Cursor = Cursors.UpArrow
                 End If
             Case 6
