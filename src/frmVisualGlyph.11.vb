@@ -553,9 +553,7 @@ Partial Public Class frmVisualGlyph
                                             DragObjects(pbDrawIndex).MouseOnDragObject = CursorFrame
                                             DragObjects(pbDrawIndex).Objects(CursorFrame).State = ObjectVisible
                                             DragObjects(pbDrawIndex).Objects(CursorFrame).Rectangle = ScreenObjects(pbDrawIndex).Objects(ObjInd).BoundingRectangle
-                                        Case 601
-                                        Case 603
-                                        Case 602
+                                        Case 601, 603, 602
                                             DragObjects(pbDrawIndex).MouseOnDragObject = CursorFrame
                                             DragObjects(pbDrawIndex).Objects(CursorFrame).Rectangle = ScreenObjects(pbDrawIndex).Objects(ObjInd).BoundingRectangle
                                             DragObjects(pbDrawIndex).Objects(CursorFrame).State = ObjectVisible
