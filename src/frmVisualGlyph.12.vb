@@ -166,9 +166,9 @@ Partial Public Class frmVisualGlyph
             End If
             If Cursor_x > Pb_width Then
                 ' Off the right edge the cursor is pulled back inside in canvas units. For
-                ' example, with width 800, ZoomFactor 2 and cursor width 10 in pixels, X = 400 -
+                ' example, with width 800, ZoomFactor 2 and cursor width 10 in canvas units, X = 400 -
                 ' 10 - 2 = 388.
-                .Rectangle.X = CSng((Pb_width / ZoomFactor) - Cursor_width - 2)
+                .Rectangle.X = CSng((Pb_width / ZoomFactor) - .Rectangle.Width - 2)
             End If
 
             Pb_height = pbDraw(pbDrawIndex).Height
@@ -180,7 +180,7 @@ Partial Public Class frmVisualGlyph
                 .Rectangle.Y = YHeight
             End If
             If Cursor_y > Pb_height Then
-                .Rectangle.Y = CSng((Pb_height / ZoomFactor) - Cursor_height - 2)
+                .Rectangle.Y = CSng((Pb_height / ZoomFactor) - .Rectangle.Height - 2)
             End If
             pbDraw(pbDrawIndex).Invalidate()
         End With
@@ -447,7 +447,10 @@ Partial Public Class frmVisualGlyph
         hideFrmHieroglyphs()
         Result = MsgBox("Delete object(s)", MsgBoxStyle.YesNo, "Message")
         ' Answering No leaves the object and the undo stack untouched.
-        If Result = vbNo Then Exit Sub
+        If Result = vbNo Then
+            showFrmHieroglyphs()
+            Exit Sub
+        End If
 
         showFrmHieroglyphs()
         ' The Before and After snapshot calls bracket the change so it can be undone as one step.
@@ -591,6 +594,7 @@ Partial Public Class frmVisualGlyph
             ' to the rotation controls.
             If .RotationAngle = Angle Then
                 .Dispose()
+                showFrmHieroglyphs()
                 Exit Sub
             End If
             .Dispose()
