@@ -37,9 +37,9 @@ Partial Public Class frmVisualGlyph
             ' If a Gardiner sigle is found, it is shown before the value, e.g. "sigle/value";
             ' otherwise the value is shown alone.
             Select Case Gardiner
-                Case "" : Case Else : G = Gardiner & "/" & G
+                Case "" : .Text = "Change Glyph Value: " & G
+                Case Else : .Text = "Change Glyph Value: " & Gardiner & "/" & G
             End Select
-            .Text = "Change Glyph Value: " & G
             .ShowDialog()
             .Dispose()
         End With
@@ -240,9 +240,9 @@ Partial Public Class frmVisualGlyph
                 End Select
             End With
 
-            showFrmHieroglyphs()
-
         End If
+
+        showFrmHieroglyphs()
 
     End Sub
 
@@ -474,13 +474,13 @@ Partial Public Class frmVisualGlyph
         For i = 0 To SelectedObjects.Pointer.Length - 1
             SelIndex = SelectedObjects.Pointer(i)
             If isGlyphSelected(i) Then
-                ' Edited keeps only the result of the last selected glyph visited, not whether any
-                ' glyph changed.
-                Edited = setGlyphStyle(i, Design)
+                ' Edited records whether any selected glyph changed.
+                Edited = setGlyphStyle(i, Design) Or Edited
             End If
         Next
 
         If Edited = False Then
+            showFrmHieroglyphs()
             tbEditGlyph.Focus()
             Exit Sub
         End If
