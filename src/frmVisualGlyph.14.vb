@@ -198,7 +198,7 @@ Partial Public Class frmVisualGlyph
                         ' object.
                         .Objects(1).State = 0 : .Objects(1).Rectangle = getSelectionFrameForOneObject(CurrentIndex)
                     End With
-                    setSizeGripFrame1(Rect)
+                    setSizeGripFrame1(DragObjects(pbDrawIndex).Objects(1).Rectangle)
                 End With
 
                 frmLineProperties.Dispose()
