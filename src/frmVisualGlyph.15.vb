@@ -125,6 +125,7 @@ Partial Public Class frmVisualGlyph
         g.ResetTransform()
 
       Case vgDesignStandardBold
+        font.Dispose()
         font = New Font("vgPlus01", emFontSize, FontStyle.Bold)
         g.TranslateTransform(pbPreviewGlyph.Width / 2, pbPreviewGlyph.Height / 2)
         If Glyph.Mirror Then
@@ -188,6 +189,7 @@ Partial Public Class frmVisualGlyph
         OuterContours = getOuterContours(font.Name, AscW(GlyphName))
         ' Scaled by Converter, giving 66.67 for 50, the same value the outline branch passes to
         ' AddString.
+        font.Dispose()
         font = New Font("vgPlus01", emFontSize * Converter)
         ' Contours is shared form state read by FillSelectedContours. It is cleared before
         ' FontSignToVectorGraphic runs.
@@ -224,6 +226,10 @@ Partial Public Class frmVisualGlyph
             End If
         End Select
     End Select
+    path.Dispose()
+    pen.Dispose()
+    brush.Dispose()
+    font.Dispose()
   End Sub
 
   Private Sub tbEditFontSize_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -414,11 +420,12 @@ Partial Public Class frmVisualGlyph
 
     ObjectsToStackBeforeAction(2)
     gbEditRotationAngle.Text = "Edit Rot. Angle: " & newAngle
+    pbDraw(pbDrawIndex).Invalidate(getRectInvalidate())
     setEditRotationAngle(newAngle)
     Dim rect As Rectangle = getRectInvalidate()
     ' The rectangle comes from the bounds after the new angle is set. Each side is widened by 50
-    ' px, so a 40x60 rect at (100,100) becomes 140x160 at (50,50). Only the earlier footprint that
-    ' lies inside this margin is repainted.
+    ' px, so a 40x60 rect at (100,100) becomes 140x160 at (50,50). The earlier footprint is
+    ' invalidated separately before the angle changes.
     rect.X -= 50
     rect.Y -= 50
     rect.Height += 100
@@ -591,7 +598,7 @@ Partial Public Class frmVisualGlyph
           With ScreenObjects(pbDrawIndex).Objects(Pointer)
             ' Text1 is what the contour editor receives as OuterContours. Choosing the filled
             ' design through this radio resets it to "0".
-            If .Type = 4 Then .Text1 = "0"
+            If .Type = 4 AndAlso rbEditDesignFilled.Checked Then .Text1 = "0"
           End With
         End If
         FileSaved = False
