@@ -182,6 +182,7 @@ Partial Public Class frmVisualGlyph
         ' Only Enter commits the edit; other keys are left to the text box.
         If Not e.KeyChar = vbCr Then Exit Sub ' <Enter>
 
+        If IsNothing(SelectedObjects.Pointer) Then Exit Sub
         SelectedPointer = SelectedObjects.Pointer(0)
         If isGlyph(SelectedPointer) Then
             AddSignIcon = EditGlyph(Trim(tbEditGlyph.Text))
@@ -459,6 +460,8 @@ Partial Public Class frmVisualGlyph
         If LineProperties.HeadVisible = "None" Then 'simple Line with dashstyle
             pen.DashCap = System.Drawing.Drawing2D.DashCap.Flat
             g.DrawLine(pen, start, Finish)
+            pen.Dispose()
+            solidbrush.Dispose()
             Exit Sub
         End If
 
@@ -485,6 +488,8 @@ Partial Public Class frmVisualGlyph
             g.DrawLine(pen, start, p3)
         End If
 
+        pen.Dispose()
+        solidbrush.Dispose()
     End Sub
 
     ''' <summary>
@@ -678,6 +683,7 @@ Partial Public Class frmVisualGlyph
                 BackColor = ShapeProperties.BackColor
                 solidbrush = New SolidBrush(BackColor)
                 g.FillRectangle(solidbrush, rect)
+                solidbrush.Dispose()
 
             Case 1
                 If ShapeProperties.ShowPattern Then
@@ -685,10 +691,12 @@ Partial Public Class frmVisualGlyph
                     ForeColor = ShapeProperties.ForeColor
                     hatch = New Drawing2D.HatchBrush(ShapeProperties.PatternNumber, ForeColor, BackColor)
                     g.FillRectangle(hatch, rect)
+                    hatch.Dispose()
                 Else
                     BackColor = ShapeProperties.BackColor
                     solidbrush = New SolidBrush(BackColor)
                     g.FillRectangle(solidbrush, rect)
+                    solidbrush.Dispose()
                 End If
 
             Case 2
@@ -698,6 +706,7 @@ Partial Public Class frmVisualGlyph
                 SmallRect = New Rectangle(rect.X, rect.Y, rect.Width / ShapeProperties.Repeat, rect.Width / ShapeProperties.Repeat)
                 lgBrush = New System.Drawing.Drawing2D.LinearGradientBrush(SmallRect, ShapeProperties.StartColor, ShapeProperties.EndColor, vgLinearGradientMode(ShapeProperties.Direction))
                 g.FillRectangle(lgBrush, rect)
+                lgBrush.Dispose()
 
             Case 3
                 small = ShapeProperties.Tile
@@ -713,6 +722,7 @@ Partial Public Class frmVisualGlyph
                     ' btnShapeFilling_Click.
                     pathLgBrush.SurroundColors = ShapeProperties.Colors
                     g.FillRectangle(pathLgBrush, rect)
+                    pathLgBrush.Dispose()
                 Else
                     small = rect.Width / ShapeProperties.Tile
                     ' The cell is anchored at (0,0), not at rect's corner, so the tile grid starts
@@ -724,6 +734,7 @@ Partial Public Class frmVisualGlyph
                     pathLgBrush.CenterColor = ShapeProperties.CenterColor
                     pathLgBrush.SurroundColors = ShapeProperties.Colors
                     g.FillRectangle(pathLgBrush, rect)
+                    pathLgBrush.Dispose()
                 End If
 
 
@@ -735,7 +746,10 @@ Partial Public Class frmVisualGlyph
 
                 TextureBrush = New TextureBrush(img)
                 g.FillRectangle(TextureBrush, rect)
+                TextureBrush.Dispose()
+                img.Dispose()
         End Select
+        Path.Dispose()
     End Sub
 
     Private Sub btnShapeFilling_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShapeFilling.Click
@@ -825,9 +839,12 @@ Partial Public Class frmVisualGlyph
         pen = New Pen(ShapeProperties.BorderColor)
 
         pen.Width = ShapeProperties.BorderWidth
-        pen.DashStyle = vgDashStyles(ShapeProperties.BorderDashStyle)
+        If Not ShapeProperties.BorderDashStyle = -1 Then
+            pen.DashStyle = vgDashStyles(ShapeProperties.BorderDashStyle)
+        End If
 
         g.DrawRectangle(pen, rect)
+        pen.Dispose()
     End Sub
 #End Region
 
