@@ -46,9 +46,12 @@ Partial Public Class frmVisualGlyph
             Else
                 g.DrawString("Apply", f, Brushes.Black, New Point(45, vgPageObject))
             End If
+            f.Dispose()
+            b.Dispose()
         Else
             Dim b As New Drawing2D.HatchBrush(rType, Color.Black, Color.Transparent)
             g.FillRectangle(b, r)
+            b.Dispose()
         End If
     End Sub
 
@@ -409,7 +412,7 @@ Partial Public Class frmVisualGlyph
 
         Dim cm As New ColorMatrix
         Dim ia As New ImageAttributes
-        If IsNothing(CreateBitmapImage.Bitmap) Then Exit Sub
+        If IsNothing(CreateBitmapImage.Bitmap) Then ia.Dispose() : Exit Sub
         Dim g As Graphics = e.Graphics
         Dim bmp As Bitmap = CreateBitmapImage.Bitmap
         Dim rectF As RectangleF
@@ -456,6 +459,7 @@ Partial Public Class frmVisualGlyph
         g.DrawImage(CreateBitmapImage.Bitmap, RectFtoRect(rectF),
                     0, 0, CreateBitmapImage.BitmapSize.Width, CreateBitmapImage.BitmapSize.Height,
                     GraphicsUnit.Pixel, ia)
+        ia.Dispose()
     End Sub
 
 #End Region
@@ -497,7 +501,7 @@ Partial Public Class frmVisualGlyph
     Private Function getFontFromFontString(ByVal FontString As String, ByVal newFonSize As Single) As Font
         ' The string is split at commas. Field 0 is the family name and field 2 the style, so a
         ' string with fewer than three fields throws.
-        Dim s = Split(TextEffects.FontString, ",", -1, CompareMethod.Text)
+        Dim s = Split(FontString, ",", -1, CompareMethod.Text)
         Return New Font(s(0), newFonSize, getFontstyle(s(2)))
     End Function
 #End Region
