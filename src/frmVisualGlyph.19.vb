@@ -186,6 +186,7 @@ Partial Public Class frmVisualGlyph
         Dim newfont As Font = New Font("vgPlus01", FontSize, FontStyle.Regular, GraphicsUnit.Pixel)
 
         Dim GlyphMetric As RectangleF = getGlyphMetric(newfont.Name, newfont.Size, 35, 0, False)
+        newfont.Dispose()
         Return GlyphMetric.Height
     End Function
 
@@ -278,7 +279,16 @@ Partial Public Class frmVisualGlyph
 
         ' The "&H" prefix makes CInt read the text as hex: "1F" gives 31. Up to seven hex digits
         ' always fit in an Integer.
-        Dim longVal As Integer = CInt("&H" & tbHex.Text)
+        Dim longVal As Integer
+        Try
+            longVal = CInt("&H" & tbHex.Text)
+        Catch ex As InvalidCastException
+            tbDec.Text = ""
+            Exit Sub
+        Catch ex As OverflowException
+            tbDec.Text = ""
+            Exit Sub
+        End Try
         tbDec.Text = longVal.ToString
     End Sub
 
@@ -296,7 +306,16 @@ Partial Public Class frmVisualGlyph
             Exit Sub
         End If
         ' Values above 2147483647 do not fit in an Integer; CInt then throws an OverflowException.
-        Dim longVal As Integer = CInt(tbDec.Text)
+        Dim longVal As Integer
+        Try
+            longVal = CInt(tbDec.Text)
+        Catch ex As InvalidCastException
+            tbHex.Text = ""
+            Exit Sub
+        Catch ex As OverflowException
+            tbHex.Text = ""
+            Exit Sub
+        End Try
         ' "X" gives uppercase hex without leading zeros: 255 gives "FF".
         tbHex.Text = longVal.ToString("X")
     End Sub
