@@ -56,6 +56,7 @@ Partial Public Class frmVisualGlyph
 
         RetVal = checkGlyphString(HieroGlyphs, Delimiters, NumberOfBytes)
         If RetVal = False Then
+            CreateGlyphGroup = False
         Else
             ' NumberOfBytes is the index of the last sign, so the count is one more. A value of -1
             ' means the string held no sign and the group is refused.
@@ -98,6 +99,7 @@ Partial Public Class frmVisualGlyph
                 ' in directions 10, 11, 14 and 15, and the width in 12 and 13. The other extent is
                 ' taken from the largest sign.
                 Cursor = getGlyphMetric(Font.Name, Font.Size, 35, 0, False)
+                Font.Dispose()
 
                 Select Case Glyph.CurrentWritingDirection
                     Case 10 ' Left to right
@@ -106,6 +108,7 @@ Partial Public Class frmVisualGlyph
                             FontName = modVisualGlyph.Signs.FontNames(indexFont)
                             Font = New Font(modVisualGlyph.Signs.FontNames(indexFont), Glyph.FontSize, modVisualGlyph.getFontStyleFromFontName(FontName))
                             BlackBox = getGlyphMetric(Font.Name, Font.Size, modVisualGlyph.Signs.FontPosition(indexFont), 0, False)
+                            Font.Dispose()
                             If BlackBox.Width > modVisualGlyph.Signs.maxWidth Then
                                 modVisualGlyph.Signs.maxWidth = BlackBox.Width
                             End If
@@ -156,6 +159,7 @@ Partial Public Class frmVisualGlyph
                                     nudSetCursor.Value = nextRowColIndex01
                                     SuppressEventSetCursor = False
                                 Else
+                                    CreateGlyphGroup = False
                                     Exit Function
                                 End If
                                 setCursorToNextRowColumn(nextRowColIndex01)
@@ -199,6 +203,7 @@ Partial Public Class frmVisualGlyph
                             FontName = modVisualGlyph.Signs.FontNames(indexFont)
                             Font = New Font(modVisualGlyph.Signs.FontNames(indexFont), Glyph.FontSize, modVisualGlyph.getFontStyleFromFontName(FontName))
                             BlackBox = getGlyphMetric(Font.Name, Font.Size, modVisualGlyph.Signs.FontPosition(indexFont), 0, False)
+                            Font.Dispose()
                             If BlackBox.Width > modVisualGlyph.Signs.maxWidth Then
                                 modVisualGlyph.Signs.maxWidth = BlackBox.Width
                             End If
@@ -234,6 +239,7 @@ Partial Public Class frmVisualGlyph
                                     nudSetCursor.Value = nextRowColIndex01
                                     SuppressEventSetCursor = False
                                 Else
+                                    CreateGlyphGroup = False
                                     Exit Function
                                 End If
                                 setCursorToNextRowColumn(nextRowColIndex01)
@@ -246,7 +252,7 @@ Partial Public Class frmVisualGlyph
                         ElseIf checkOK = rbNewlineManuel.Checked Then
                             ' This is the mirror of the right-edge band. The cursor is parked just
                             ' inside the left edge, and PageBoarderLeft stops the later advance.
-                            If newX + Options.SignSpace < 0 Then
+                            If newX - Options.SignSpace < 0 Then
                                 DragObjects(modVisualGlyph.pbDrawIndex).Objects(0).Rectangle.X = CursorHeight + 2
                                 PageBoarderLeft = True
                             End If
@@ -266,6 +272,7 @@ Partial Public Class frmVisualGlyph
                             FontName = modVisualGlyph.Signs.FontNames(indexFont)
                             Font = New Font(modVisualGlyph.Signs.FontNames(indexFont), Glyph.FontSize, modVisualGlyph.getFontStyleFromFontName(FontName))
                             BlackBox = getGlyphMetric(Font.Name, Font.Size, modVisualGlyph.Signs.FontPosition(indexFont), 0, False)
+                            Font.Dispose()
                             If BlackBox.Height > modVisualGlyph.Signs.maxHeight Then
                                 modVisualGlyph.Signs.maxHeight = BlackBox.Height
                             End If
@@ -298,6 +305,7 @@ Partial Public Class frmVisualGlyph
                                     nudSetCursor.Value = nextRowColIndex01
                                     SuppressEventSetCursor = False
                                 Else
+                                    CreateGlyphGroup = False
                                     Exit Function
                                 End If
                                 setCursorToNextRowColumn(nextRowColIndex01)
@@ -328,6 +336,7 @@ Partial Public Class frmVisualGlyph
                             FontName = modVisualGlyph.Signs.FontNames(indexFont)
                             Font = New Font(modVisualGlyph.Signs.FontNames(indexFont), Glyph.FontSize, modVisualGlyph.getFontStyleFromFontName(FontName))
                             BlackBox = getGlyphMetric(Font.Name, Font.Size, modVisualGlyph.Signs.FontPosition(indexFont), 0, False)
+                            Font.Dispose()
                             If BlackBox.Height > modVisualGlyph.Signs.maxHeight Then
                                 modVisualGlyph.Signs.maxHeight = BlackBox.Height
                             End If
@@ -364,6 +373,7 @@ Partial Public Class frmVisualGlyph
                                     nudSetCursor.Value = nextRowColIndex01
                                     SuppressEventSetCursor = False
                                 Else
+                                    CreateGlyphGroup = False
                                     Exit Function
                                 End If
                                 setCursorToNextRowColumn(nextRowColIndex01)
@@ -395,6 +405,7 @@ Partial Public Class frmVisualGlyph
                             FontName = modVisualGlyph.Signs.FontNames(indexFont)
                             Font = New Font(modVisualGlyph.Signs.FontNames(indexFont), Glyph.FontSize, modVisualGlyph.getFontStyleFromFontName(FontName))
                             BlackBox = getGlyphMetric(Font.Name, Font.Size, modVisualGlyph.Signs.FontPosition(indexFont), 0, False)
+                            Font.Dispose()
                             If BlackBox.Width > modVisualGlyph.Signs.maxWidth Then
                                 modVisualGlyph.Signs.maxWidth = BlackBox.Width
                             End If
@@ -447,6 +458,7 @@ Partial Public Class frmVisualGlyph
                             FontName = modVisualGlyph.Signs.FontNames(indexFont)
                             Font = New Font(modVisualGlyph.Signs.FontNames(indexFont), Glyph.FontSize, modVisualGlyph.getFontStyleFromFontName(FontName))
                             BlackBox = getGlyphMetric(Font.Name, Font.Size, modVisualGlyph.Signs.FontPosition(indexFont), 0, False)
+                            Font.Dispose()
                             If BlackBox.Width > modVisualGlyph.Signs.maxWidth Then
                                 modVisualGlyph.Signs.maxWidth = BlackBox.Width
                             End If
@@ -545,7 +557,7 @@ Partial Public Class frmVisualGlyph
 
                     Case 15 ' down to up mirrored
                         RetVal = WriteVertikalRotate90Mirror()
-                        If RetVal = True Then
+                        If PageBoarderBottom = False AndAlso RetVal = True Then
                             modCursor.setCursorVertical90(modVisualGlyph.Signs.maxWidth, modVisualGlyph.Signs.maxWidth)
                         End If
 
