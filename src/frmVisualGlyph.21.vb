@@ -304,16 +304,16 @@ Partial Public Class frmVisualGlyph
             FileName = .SelectedFileName
         End With
         If frmDrawVectorGlyph.Cancel = True Then
-            frmDrawVectorGlyph.Dispose() : frmThumbnail.Dispose() : Exit Sub
+            frmDrawVectorGlyph.Dispose() : frmThumbnail.Dispose() : showFrmHieroglyphs() : Exit Sub
         End If
         frmDrawVectorGlyph.Dispose()
 
         vectorGlyphPointer = getVectorGlyphPointer(FileName)
-        BoundingRectangle = VectorGlyph(vectorGlyphPointer).BoundingRectangle
         ' -1 means the edited glyph is not in VectorGlyph; then nothing on the page is updated.
         Select Case vectorGlyphPointer
             Case -1
             Case Else
+                BoundingRectangle = VectorGlyph(vectorGlyphPointer).BoundingRectangle
                 GlyphString = VectorGlyph(vectorGlyphPointer).VectorGlyphString
                 With txtVectorGlyphFileName
                     .Visible = True : .Text = FileName
