@@ -117,12 +117,11 @@ Partial Public Class frmVisualGlyph
         Dim tmpRectF As RectangleF
         Dim tmpRes As Boolean = False 'initialize tmpRes
 
-        index = SelectedObjects.Pointer(0)
-
-        If SelectedObjects.Pointer Is Nothing Then
+        If SelectedObjects.Pointer Is Nothing OrElse SelectedObjects.Pointer(0) = -1 Then
             'if no object is selected no first or last polygon drag point can be found
             Exit Function
         Else
+            index = SelectedObjects.Pointer(0)
             'Get the Text1 of the current object and split it
             i = 0 'initialize helper variable for first or last point in tmpArr2
             Dim Text1 As String = ScreenObjects(pbDrawIndex).Objects(index).Text1
@@ -541,6 +540,8 @@ Partial Public Class frmVisualGlyph
             'print objects of the first page from screen to the pages array
             If (PrinterProperties.Range = vgPrintRange.All) Then
                 'If the option print all pages is selected, the data page should be the current page
+                showFrmHieroglyphs()
+                frmPrint.Dispose()
                 tbInputGlyphFoot.Focus()
                 Exit Sub
             Else
