@@ -239,11 +239,15 @@ Partial Public Class frmVisualGlyph
         End If
         ppd.FindForm.Text = "Preview"
 
+        Static bPreviewSized As Boolean
         Dim r As Rectangle
         r = ppd.Bounds
 
         ' Opens the preview at twice its default width and height.
-        ppd.Bounds = New System.Drawing.Rectangle(r.X, r.Y, r.Width * 2, r.Height * 2)
+        If bPreviewSized = False Then
+            ppd.Bounds = New System.Drawing.Rectangle(r.X, r.Y, r.Width * 2, r.Height * 2)
+            bPreviewSized = True
+        End If
 
         Dim SaveScreenObject0, SaveScreenObject1 As arrScreenObjects
         ' Slots 0 and 1 are put back after the dialog closes, so the editor resumes with the
@@ -356,8 +360,8 @@ Partial Public Class frmVisualGlyph
             rectBoundingRect.Y = origin.Y + oldGlyphMetric.Y
 
             origin.X = origin.X - NEWmarginLeft
-            origin.Y = origin.Y + NEWmarginLeft
-            rectBoundingRect.X = rectBoundingRect.X - NEWmarginTop
+            origin.Y = origin.Y + NEWmarginTop
+            rectBoundingRect.X = rectBoundingRect.X - NEWmarginLeft
             rectBoundingRect.Y = rectBoundingRect.Y + NEWmarginTop
 
             rectBoundingRect.Width = oldGlyphMetric.Width
@@ -366,6 +370,7 @@ Partial Public Class frmVisualGlyph
             ' written to the object yet, so it stays unchanged.
             If rectBoundingRect.Y < 0 Then
                 Beep()
+                g.Dispose()
                 Return False
             End If
             .Glyph = Glyph
@@ -384,6 +389,7 @@ Partial Public Class frmVisualGlyph
             ' Keeps the selection frame in step with the new bounds.
             DragObjects(pbDrawIndex).Objects(1).Rectangle = .BoundingRectangle
         End With
+        g.Dispose()
         Return True
 
     End Function
@@ -427,6 +433,7 @@ Partial Public Class frmVisualGlyph
             rectBoundingRect.Height = oldGlyphMetric.Height
             If rectBoundingRect.Y < 0 Then
                 Beep()
+                g.Dispose()
                 Return False
             End If
             .Glyph = Glyph
@@ -442,6 +449,7 @@ Partial Public Class frmVisualGlyph
             DragObjects(pbDrawIndex).Objects(1).Rectangle = .BoundingRectangle
 
         End With
+        g.Dispose()
         Return True
     End Function
 #End Region
@@ -513,6 +521,7 @@ Partial Public Class frmVisualGlyph
             Exit Sub
         End If
 
+        PageCounterToStackBeforeEdit(10004)
         PageCounter.FontSize = CInt(cbPagecountFontSize.Text)
         CalculatePageCounterFormat()
         pbPreViewPagecount.Invalidate()
@@ -524,6 +533,7 @@ Partial Public Class frmVisualGlyph
             End If
             modObjects.FileSaved = False
         End If
+        PageCounterToStackAfterEdit(10004)
 
     End Sub
     Private Sub cbPagecountFontStyle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbPagecountFontStyle.SelectedIndexChanged
@@ -681,6 +691,7 @@ Partial Public Class frmVisualGlyph
             pbDraw(1).Left = pbDraw(0).Left + pbDraw(0).Width
             pbDraw(1).Invalidate()
         End If
+        modObjects.FileSaved = False
         tbInputGlyphFoot.Focus()
         PageCounterToStackAfterEdit(10004)
 
