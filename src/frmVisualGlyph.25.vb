@@ -237,14 +237,14 @@ Partial Class frmVisualGlyph
 
         ' Setting VerticalScroll.Value outside Minimum..Maximum throws, so the new value is
         ' clamped before it is assigned.
-        iScroll = pnlWritingArea.VerticalScroll.Value + e.Delta
+        iScroll = pnlWritingArea.VerticalScroll.Value - e.Delta
         If iScroll < pnlWritingArea.VerticalScroll.Minimum Then
             pnlWritingArea.VerticalScroll.Value = 0
         ElseIf iScroll > pnlWritingArea.VerticalScroll.Maximum Then
             pnlWritingArea.VerticalScroll.Value = pnlWritingArea.VerticalScroll.Maximum
         Else
             sv = pnlWritingArea.VerticalScroll
-            sv.Value += e.Delta
+            sv.Value -= e.Delta
         End If
 
 
