@@ -37,6 +37,7 @@ Partial Public Class frmVisualGlyph
         End With
 
         SizeMMToPixel = ConvertMMToGraphicsUnit(g)
+        g.Dispose()
         ' One screen pixel expressed in millimetres. At 4 pixels per millimetre this gives 0.25.
         penWidthScreen = 1 / SizeMMToPixel.Width
 
