@@ -92,7 +92,7 @@ Partial Public Class frmVisualGlyph
 
                     ' State -1 marks the drag frame as inactive (page switching sets it), so
                     ' resizing keys do nothing until something is selected again.
-                    If DragObjects(pbDrawIndex).Objects(1).State = -1 Then Exit Sub
+                    If DragObjects(pbDrawIndex).Objects(1).State = -1 OrElse iArrPointer = -1 Then Exit Sub
                     Select Case ScreenObjects(pbDrawIndex).Objects(iArrPointer).Type
                         Case 1, 2, 3, 4
 
@@ -150,7 +150,7 @@ Partial Public Class frmVisualGlyph
                     Exit Sub
 
                 ElseIf KeyCodeAlt = My.Computer.Keyboard.AltKeyDown Then
-                    If DragObjects(pbDrawIndex).Objects(1).State = -1 Then Exit Sub
+                    If DragObjects(pbDrawIndex).Objects(1).State = -1 OrElse iArrPointer = -1 Then Exit Sub
                     Select Case ScreenObjects(pbDrawIndex).Objects(iArrPointer).Type
                         ' Types 1 to 4 ignore Alt+arrow keys.
                         Case 1, 2, 4, 3
@@ -225,6 +225,7 @@ Partial Public Class frmVisualGlyph
 
                             ' A single selection shows its own bounding rectangle. A multiple
                             ' selection shows the drag frame that spans it.
+                            If iArrPointer = -1 Then Exit Sub
                             Dim RectanglesPointerLength As Integer = SelectedObjects.Pointer.Length
                             If RectanglesPointerLength = 1 Then
                                 ShowObjectPosition(ScreenObjects(pbDrawIndex).Objects(iArrPointer).BoundingRectangle)
