@@ -119,7 +119,9 @@ Partial Public Class frmVisualGlyph
                             With ScreenObjects(pbDrawIndex).Objects(iSeledObj)
                                 strText = .Text1
                                 lineWidth = .LineWidth
-                                outerRectC = getOuterBoundsBeziers(pbDraw(pbDrawIndex).CreateGraphics, strText)
+                                Using g As Graphics = pbDraw(pbDrawIndex).CreateGraphics
+                                    outerRectC = getOuterBoundsBeziers(g, strText)
+                                End Using
                                 rectA = RectFtoRect(getBoundingRectanglePolygon(DragObjects(pbDrawIndex).AnchorPoints))
                                 ' Exact bounds are built from three inputs: the segment text, an
                                 ' integer rectangle around the anchors, and outer bounds measured
