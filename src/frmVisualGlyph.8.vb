@@ -3,6 +3,7 @@ Imports System.Drawing.Drawing2D
 Imports Microsoft.VisualBasic.ApplicationServices
 Imports System.Runtime.InteropServices
 Imports System.Drawing.Text
+Imports System.Globalization
 Imports System.Threading.Thread
 Imports VisualGlyphPlus.modVisualGlyph
 Imports VisualGlyphPlus.frmPageSetup
@@ -54,14 +55,14 @@ Partial Public Class frmVisualGlyph
         Dim ContinueAreadData As String = BezierData(BezierData.Length - 1)
 
         Dim Punkte() As String = ContinueAreadData.Split(",")
-        Dim startX As Single = Punkte(Punkte.Length - 2)
-        Dim startY As Single = Punkte(Punkte.Length - 1)
+        Dim startX As Single = Single.Parse(Punkte(Punkte.Length - 2), CultureInfo.InvariantCulture)
+        Dim startY As Single = Single.Parse(Punkte(Punkte.Length - 1), CultureInfo.InvariantCulture)
 
         Dim b1X As Single = startX + ((e_x - startX) / 3)
         Dim b1Y As Single = startY + ((e_y - startY) / 3)
         Dim b2X As Single = startX + ((e_x - startX) / 3) * 2
         Dim b2Y As Single = startY + ((e_y - startY) / 3) * 2
-        Dim BezierPoints As String = startX & "," & startY & "," & b1X & "," & b1Y & "," & b2X & "," & b2Y & "," & e_x & "," & e_y
+        Dim BezierPoints As String = String.Join(",", New String() {startX.ToString(CultureInfo.InvariantCulture), startY.ToString(CultureInfo.InvariantCulture), b1X.ToString(CultureInfo.InvariantCulture), b1Y.ToString(CultureInfo.InvariantCulture), b2X.ToString(CultureInfo.InvariantCulture), b2Y.ToString(CultureInfo.InvariantCulture), e_x.ToString(CultureInfo.InvariantCulture), e_y.ToString(CultureInfo.InvariantCulture)})
 
         ' A last segment of only "x,y" is a lone start point, so the new segment replaces the
         ' whole string instead of being appended.
@@ -82,21 +83,21 @@ Partial Public Class frmVisualGlyph
         'StartX StartY
         Dim FirstPunkt As String = BezierData(0)
         Dim FirsPunkte() As String = FirstPunkt.Split(",")
-        Dim FirstX As Single = FirsPunkte(0)
-        Dim FirstY As Single = FirsPunkte(1)
+        Dim FirstX As Single = Single.Parse(FirsPunkte(0), CultureInfo.InvariantCulture)
+        Dim FirstY As Single = Single.Parse(FirsPunkte(1), CultureInfo.InvariantCulture)
 
         'Drag Points
         Dim ContinueAreadData As String = BezierData(BezierData.Length - 1)
 
         Dim Punkte() As String = ContinueAreadData.Split(",")
-        Dim startX As Single = Punkte(Punkte.Length - 2)
-        Dim startY As Single = Punkte(Punkte.Length - 1)
+        Dim startX As Single = Single.Parse(Punkte(Punkte.Length - 2), CultureInfo.InvariantCulture)
+        Dim startY As Single = Single.Parse(Punkte(Punkte.Length - 1), CultureInfo.InvariantCulture)
 
         Dim b1X As Single = startX + ((FirstX - startX) / 3)
         Dim b1Y As Single = startY + ((FirstY - startY) / 3)
         Dim b2X As Single = startX + ((FirstX - startX) / 3) * 2
         Dim b2Y As Single = startY + ((FirstY - startY) / 3) * 2
-        Dim BezierPoints As String = startX & "," & startY & "," & b1X & "," & b1Y & "," & b2X & "," & b2Y & "," & FirstX & "," & FirstY
+        Dim BezierPoints As String = String.Join(",", New String() {startX.ToString(CultureInfo.InvariantCulture), startY.ToString(CultureInfo.InvariantCulture), b1X.ToString(CultureInfo.InvariantCulture), b1Y.ToString(CultureInfo.InvariantCulture), b2X.ToString(CultureInfo.InvariantCulture), b2Y.ToString(CultureInfo.InvariantCulture), FirstX.ToString(CultureInfo.InvariantCulture), FirstY.ToString(CultureInfo.InvariantCulture)})
 
         If Punkte.Length = 2 Then
             ClosedAreaData = BezierPoints
@@ -125,16 +126,16 @@ Partial Public Class frmVisualGlyph
         Dim startX, startY, endx, endy, b1X, b1y, b2x, b2y As Single
         Dim TwoBezierPoints As String
 
-        startX = Punkte(0)
-        startY = Punkte(1)
-        endx = Punkte(6)
-        endy = Punkte(7)
+        startX = Single.Parse(Punkte(0), CultureInfo.InvariantCulture)
+        startY = Single.Parse(Punkte(1), CultureInfo.InvariantCulture)
+        endx = Single.Parse(Punkte(6), CultureInfo.InvariantCulture)
+        endy = Single.Parse(Punkte(7), CultureInfo.InvariantCulture)
 
         b1X = startX + ((endx - startX) / 3)
         b1y = startY + ((endy - startY) / 3)
         b2x = startX + ((endx - startX) / 3) * 2
         b2y = startY + ((endy - startY) / 3) * 2
-        TwoBezierPoints = startX & "," & startY & "," & b1X & "," & b1y & "," & b2x & "," & b2y & "," & endx & "," & endy
+        TwoBezierPoints = String.Join(",", New String() {startX.ToString(CultureInfo.InvariantCulture), startY.ToString(CultureInfo.InvariantCulture), b1X.ToString(CultureInfo.InvariantCulture), b1y.ToString(CultureInfo.InvariantCulture), b2x.ToString(CultureInfo.InvariantCulture), b2y.ToString(CultureInfo.InvariantCulture), endx.ToString(CultureInfo.InvariantCulture), endy.ToString(CultureInfo.InvariantCulture)})
 
         Return TwoBezierPoints
     End Function
@@ -161,20 +162,20 @@ Partial Public Class frmVisualGlyph
             If IsNothing(ScreenObjects(pbDrawIndex).Objects) Then Exit Sub
             ' -1 in the first slot means nothing is selected.
             If SelectedObjects.Pointer(0) = -1 Then Exit Sub
-            If IsNothing(Blackbox) Then
+            If Blackbox.IsEmpty Then
                 p = DragObjects(pbDrawIndex).Objects(1).Rectangle
             Else
                 p = Blackbox
             End If
         End If
-        If Not IsNothing(Blackbox) Then
+        If Not Blackbox.IsEmpty Then
             lblObjectXY.Text = "x/y: " & CInt(p.X) & "/" & CInt(p.Y)
             lblObjectSize.Text = "w/h: " & CInt(p.Width) & "/" & CInt(p.Height)
 
             frmFootBar.lblObjectXY.Text = "x/y: " & CInt(p.X) & "/" & CInt(p.Y)
             frmFootBar.lblObjectSize.Text = "w/h: " & CInt(p.Width) & "/" & CInt(p.Height)
         Else
-            If IsNothing(Blackbox) = JustCleared Then ClearObjectPosition()
+            If Blackbox.IsEmpty = JustCleared Then ClearObjectPosition()
         End If
     End Sub
     ''' <summary>
