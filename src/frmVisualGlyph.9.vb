@@ -101,6 +101,8 @@ Partial Public Class frmVisualGlyph
 
             Dim clr As Color
             clr = bmp.GetPixel(0, 0)
+            g.Dispose()
+            bmp.Dispose()
             lblRGB.Text = "RGB: " & clr.R & " / " & clr.G & " / " & clr.B
         End If
 
@@ -177,6 +179,7 @@ Partial Public Class frmVisualGlyph
                         Case ent_Objects.Drawing
                             'resizing the drawing Object
                             With ScreenObjects(pbDrawIndex).Objects(intIndexMySelectedObject)
+                                myRectangle = myRect
                                 myRectangle.Width = myRectangle.Width + 2
                                 DragObjects(pbDrawIndex).Objects(iDrawSelectionFrame).Rectangle = myRectangle
                                 .BlackBox = myRectangle
@@ -247,7 +250,7 @@ Partial Public Class frmVisualGlyph
                     rectInvalidate = CType(getRectInvalidateFromRect(myRect), RectangleF)
                 End With
 
-                Call ShowObjectPosition(RectForGrip)
+                Call ShowObjectPosition(myRect)
 
                 pbDraw(pbDrawIndex).Invalidate(RectFtoRect(rectInvalidate))
 
@@ -384,6 +387,7 @@ Partial Public Class frmVisualGlyph
                 Call pbDraw(pbDrawIndex).Invalidate(RectFtoRect(rectInvalidate))
 
             Case ent_MouseAction.Mouse_DragObjectLineObject
+                rectInvalidate = CType(getRectInvalidateFromRect(DragObjects(pbDrawIndex).Objects(iDraggingObject).Rectangle), RectangleF)
                 'START SNAP TO GRID
                 If Page.SnapToGrid Then
                     ' Same snap as for Text1: nearest grid point plus one grid width, with the
@@ -404,6 +408,7 @@ Partial Public Class frmVisualGlyph
                     .Rectangle.X = .Rectangle.X + MouseXY.xDiff
                     .Rectangle.Y = .Rectangle.Y + MouseXY.yDiff
                 End With
+                rectInvalidate = RectangleF.Union(rectInvalidate, CType(getRectInvalidateFromRect(DragObjects(pbDrawIndex).Objects(iDraggingObject).Rectangle), RectangleF))
                 pbDraw(pbDrawIndex).Invalidate(RectFtoRect(rectInvalidate))
 
             Case ent_MouseAction.Mouse_DragPoint
@@ -504,11 +509,12 @@ Partial Public Class frmVisualGlyph
                                     ' The black box follows only while the circle is
                                     ' unrotated. The bounding rectangle follows at any angle.
                                     If .Angle = 0 Then
-                                        .BlackBox.Width = .BlackBox.Width + xDiff
-                                        .BlackBox.Height = .BlackBox.Height + yDiff
+                                        .BlackBox.Width = .BlackBox.Width + MouseXY.xDiff
+                                        .BlackBox.Height = .BlackBox.Height + MouseXY.yDiff
                                     End If
-                                    .BoundingRectangle.Width = .BoundingRectangle.Width + xDiff
-                                    .BoundingRectangle.Height = .BoundingRectangle.Height + yDiff
+                                    .BoundingRectangle.Width = .BoundingRectangle.Width + MouseXY.xDiff
+                                    .BoundingRectangle.Height = .BoundingRectangle.Height + MouseXY.yDiff
+                                    rectForObjectSize = .BoundingRectangle
                                 End With
                                 With DragObjects(pbDrawIndex)
                                     .Objects(iDrawSelectionFrame).State = 0
@@ -534,6 +540,7 @@ Partial Public Class frmVisualGlyph
                         'changing the corner radius with its grip
                         intIndexMySelectedObject = SelectedObjects.Pointer(0)
                         If ScreenObjects(pbDrawIndex).Objects(intIndexMySelectedObject).Type = ent_Objects.Rounded_Rectangle Then
+                            rectInvalidate = CType(getRectInvalidateFromRect(ScreenObjects(pbDrawIndex).Objects(intIndexMySelectedObject).BoundingRectangle), RectangleF)
                             pbDraw(pbDrawIndex).Invalidate(RectFtoRect(rectInvalidate))
                             intIndexMySelectedObject = SelectedObjects.Pointer(0)
                             ' For a rounded rectangle, Text1 holds only the corner radius as a
@@ -734,7 +741,9 @@ Partial Public Class frmVisualGlyph
                                 ' The bounds are computed from the whole string after both
                                 ' parts were edited, so they cover the neighbouring part as
                                 ' well.
-                                myRectangle = getOuterBoundsBeziers(pbDraw(pbDrawIndex).CreateGraphics, objectString)
+                                Using grBounds As Graphics = pbDraw(pbDrawIndex).CreateGraphics
+                                    myRectangle = getOuterBoundsBeziers(grBounds, objectString)
+                                End Using
                                 ScreenObjects(pbDrawIndex).Objects(intIndexMySelectedObject).BlackBox = myRectangle
 
                                 DragObjects(pbDrawIndex).Objects(iDrawSelectionFrame).Rectangle = myRectangle
@@ -748,7 +757,7 @@ Partial Public Class frmVisualGlyph
                                 ' current part.
                                 DragObjects(pbDrawIndex).AnchorPoints(DragObjects(pbDrawIndex).AnchorPointsPointer) = ActivePoint
 
-                                Call ShowObjectPosition(RectForGrip)
+                                Call ShowObjectPosition(myRectangle)
                                 pbDraw(pbDrawIndex).Invalidate()
 
                             Case ent_Objects.Bezier_Area_with_Lines
@@ -821,7 +830,9 @@ Partial Public Class frmVisualGlyph
 
                                 End If
                                 ScreenObjects(pbDrawIndex).Objects(intIndexMySelectedObject).Text1 = objectString
-                                myRectangle = getOuterBoundsBeziers(pbDraw(pbDrawIndex).CreateGraphics, objectString)
+                                Using grBounds As Graphics = pbDraw(pbDrawIndex).CreateGraphics
+                                    myRectangle = getOuterBoundsBeziers(grBounds, objectString)
+                                End Using
                                 myRectangle = getPositiveRectangle(myRectangle)
 
                                 ScreenObjects(pbDrawIndex).Objects(intIndexMySelectedObject).BlackBox = myRectangle
@@ -930,7 +941,9 @@ Partial Public Class frmVisualGlyph
 
                         ScreenObjects(pbDrawIndex).Objects(intIndexMySelectedObject).Text1 = objectString
 
-                        myRectangle = getOuterBoundsBeziers(pbDraw(pbDrawIndex).CreateGraphics, objectString)
+                        Using grBounds As Graphics = pbDraw(pbDrawIndex).CreateGraphics
+                            myRectangle = getOuterBoundsBeziers(grBounds, objectString)
+                        End Using
                         DragObjects(pbDrawIndex).Objects(iDrawSelectionFrame).Rectangle = myRectangle
                         ScreenObjects(pbDrawIndex).Objects(intIndexMySelectedObject).BoundingRectangle = myRectangle
                         DragObjects(pbDrawIndex).Objects(iDrawSelectionFrame).State = -1
