@@ -213,6 +213,7 @@ Partial Public Class frmVisualGlyph
             .Text2 = frmText.Fontname
             .FontStyle = frmText.Fontstyle
             .FontSize = CSng(frmText.Fontsize)
+            modObjects.FileSaved = False
             ' The angle comes from TextProperties, not from frmText, so editing the text keeps the
             ' angle already set there.
             RotationAngle = TextProperties.RotationAngle
@@ -579,6 +580,7 @@ Partial Public Class frmVisualGlyph
 
         Dim bStartReading As Boolean
         Dim sFile As StreamReader = File.OpenText(PathAndFileName)
+        Try
         ' The header is read first. Rubric.Number, Page.Format and the font height are used only
         ' after it, and the page strings follow in the same stream.
         bStartReading = ReadHeader(sFile)
@@ -600,7 +602,9 @@ Partial Public Class frmVisualGlyph
             Return False
         End If
 
-        sFile.Close()
+        Finally
+            sFile.Close()
+        End Try
         iArrPagesPointer = 0
         Dim intNumberOfPages As Integer = Page.NumberOfFirstPages
         ' Up to two first pages: start at the first data page and draw the margins. With more,
