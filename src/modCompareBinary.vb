@@ -85,9 +85,9 @@ Module modCompareBinary
                                     With arrSignList(i1).GroupDefinition(j1)
                                         If iNumericValue >= .SubRangeFrom And iNumericValue <= .SubRangeTo Then
                                             FontName = .FontNumber
-                                            ' With a list SubRangeFrom of 1, FontPosFrom of 100
+                                            ' With a group SubRangeFrom of 1, FontPosFrom of 100
                                             ' and number 5, the position is 100 + 5 - 1 = 104.
-                                            FontPosition = .FontPosFrom + iNumericValue - arrSignList(i1).SubRangeFrom
+                                            FontPosition = .FontPosFrom + iNumericValue - .SubRangeFrom
                                             Found = True
                                             Exit For
                                         End If
