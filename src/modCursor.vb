@@ -163,7 +163,7 @@ Module modCursor
             If Page.DoublePage = True Then
                 SetCursorToNewRowCol(1, 1)
             End If
-            setRedCursor(1)
+            setRedCursor(0)
 
             .pnlWritingArea.HorizontalScroll.Value = 0
 
