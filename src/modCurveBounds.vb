@@ -34,6 +34,7 @@ Partial Module modCurveBounds
             bmpWidth = BmpSize.Width
             bmpHeight = BmpSize.Height
             'create the GDI+ Bitmap to fill polygon for getting exact boundaries (with LockBits recipe)
+            If bmpBytes IsNot Nothing Then bmpBytes.Dispose()
             bmpBytes = New Bitmap(BmpSize.Width, BmpSize.Height)
             Dim g As Graphics = Graphics.FromImage(bmpBytes)
             g.PageUnit = GraphicsUnit.Pixel
@@ -153,6 +154,7 @@ Partial Module modCurveBounds
         bmpWidth = CInt(BoundingRectangle.Width)
         bmpHeight = CInt(BoundingRectangle.Height)
         'create the GDI+ Bitmap to fill polygon for getting exact boundaries (with LockBits recipe)
+        If bmpBytes IsNot Nothing Then bmpBytes.Dispose()
         bmpBytes = New Bitmap(bmpWidth, bmpHeight)
         Dim g As Graphics = Graphics.FromImage(bmpBytes)
         g.PageUnit = GraphicsUnit.Pixel
@@ -174,6 +176,7 @@ Partial Module modCurveBounds
                 g.FillPath(Brushes.Black, myPath)
         End Select
         g.ResetTransform()
+        g.Dispose()
 
         ' If no empty row or column is found, iyTop stays -1, ixLeft and ixRight stay 0, and
         ' iyBottom stays bmpHeight. Row scans test the whole row, so black anywhere in it counts.
@@ -271,7 +274,7 @@ Partial Module modCurveBounds
 
     ''' <summary>
     ''' Text1 holds ';'-separated segments of eight comma-separated integers: start, two control
-    ''' points, end. A shorter entry throws, and nothing here catches it. The closed path is filled
+    ''' points, end. An entry of exactly two numbers ends the list; any other shorter entry throws, and nothing here catches it. The closed path is filled
     ''' and outlined 1 px into a bitmap of OuterRectangle's size plus 2, shifted so that
     ''' OuterRectangle's corner lands at bitmap (0, 0). Scans then move outward from InnerRectangle.
     ''' </summary>
@@ -297,6 +300,7 @@ Partial Module modCurveBounds
         bmpWidth = CInt(OuterRectangle.Width) + 2
         bmpHeight = CInt(OuterRectangle.Height) + 2
         'create the GDI+ Bitmap to fill polygon for getting exact boundaries (with LockBits recipe)
+        If bmpBytes IsNot Nothing Then bmpBytes.Dispose()
         bmpBytes = New Bitmap(bmpWidth, bmpHeight)
         Dim g As Graphics = Graphics.FromImage(bmpBytes)
         g.PageUnit = GraphicsUnit.Pixel
@@ -306,6 +310,7 @@ Partial Module modCurveBounds
         arrString1 = Text1.Split(CChar(";"))
         For i As Integer = 0 To arrString1.Length - 1
             arrString2 = arrString1(i).Split(CChar(","))
+            If arrString2.Length = 2 Then Exit For
             For ix As Integer = 0 To 3
                 arrPoints(ix).X = CInt(arrString2(ix * 2))
                 arrPoints(ix).Y = CInt(arrString2(ix * 2 + 1))
@@ -318,6 +323,7 @@ Partial Module modCurveBounds
 
 
         g.ResetTransform()
+        g.Dispose()
         ' InnerRectangle is passed by value, so this shift into bitmap coordinates does not reach
         ' the caller.
         InnerRectangle.X -= CInt(OuterRectangle.X) 'get from location in screen to location in bitmap
@@ -440,6 +446,7 @@ Partial Module modCurveBounds
             bmpWidth = frmVisualGlyph.pbDraw0.Width
             bmpHeight = frmVisualGlyph.pbDraw0.Height
             'create the GDI+ Bitmap to fill polygon for getting exact boundaries (with LockBits recipe)
+            If bmpBytes IsNot Nothing Then bmpBytes.Dispose()
             bmpBytes = New Bitmap(bmpWidth, bmpHeight)
             Dim g As Graphics = Graphics.FromImage(bmpBytes)
             g.PageUnit = GraphicsUnit.Pixel
@@ -457,6 +464,9 @@ Partial Module modCurveBounds
             myPen.LineJoin = System.Drawing.Drawing2D.LineJoin.Round
             g.DrawPath(myPen, myPath)
             Dim myBitmap As New Bitmap(CInt(g.VisibleClipBounds.Width), CInt(g.VisibleClipBounds.Height))
+            myBitmap.Dispose()
+            myPen.Dispose()
+            g.Dispose()
             myPath.Dispose()
 
             LockBitmap()
@@ -467,7 +477,7 @@ Partial Module modCurveBounds
             iyTop = PosRect.Y
             ' VB fixes For bounds when the loop starts, so assigning iyTop inside does not change
             ' the range.
-            For y = iyTop To iyTop - difference Step -1
+            For y = iyTop To Math.Max(iyTop - difference, 0) Step -1
                 iPixel = y * NumberOfCols
                 bhasColor = False
                 For x = 0 To NumberOfCols - 2 * SkipPixels Step SkipPixels
@@ -502,7 +512,7 @@ Partial Module modCurveBounds
             'test left border
             ixLeft = CInt(PosRect.X)
             Rad = ixLeft 'get starting value from rectangle
-            Dist = ixLeft - difference
+            Dist = Math.Max(ixLeft - difference, 0)
             For x = Rad To Dist Step -1
                 bhasColor = False
                 For y = 0 To NumberOfRows - 2 * SkipPixels Step SkipPixels
@@ -547,8 +557,8 @@ Partial Module modCurveBounds
             Return CType(PosRectangle, RectangleF)
 
         Catch ex As Exception
-            ' Any exception returns (1, 1, 1, 1). This includes a scan that reaches a row above
-            ' the top, a column left of 0, or a row below the bottom of the bitmap.
+            ' Any exception returns (1, 1, 1, 1). This includes a scan that reaches a row below
+            ' the bottom of the bitmap.
             Dim PosRectangle As New Rectangle(1, 1, 1, 1)
             Return CType(PosRectangle, RectangleF)
 
@@ -774,12 +784,15 @@ Partial Module modCurveBounds
                         myPath.AddCurve(PolygonPoints)
                         Dim rgn As New Region(myPath)
                         BoundingRectangle2 = rgn.GetBounds(g)
+                        rgn.Dispose()
                     Case Else
                         myPath.AddClosedCurve(PolygonPoints)
                         Dim rgn As New Region(myPath)
                         BoundingRectangle2 = rgn.GetBounds(g)
+                        rgn.Dispose()
 
                 End Select
+                myPath.Dispose()
                 Return RectFtoRect(BoundingRectangle2)
         End Select
 
@@ -1005,7 +1018,9 @@ Partial Module modCurveBounds
                 objStr = ScreenObjects(pbDrawIndex).Objects(SelectedObjectPointer).Text1
                 linewidth = ScreenObjects(pbDrawIndex).Objects(SelectedObjectPointer).LineWidth
                 Dim frameOuter As RectangleF
-                frameOuter = getOuterBoundsBeziers(pbDraw(pbDrawIndex).CreateGraphics(), objStr)
+                Using gBounds As Graphics = pbDraw(pbDrawIndex).CreateGraphics()
+                    frameOuter = getOuterBoundsBeziers(gBounds, objStr)
+                End Using
                 Dim arrPoints() As PointF = getPolygonPointsFromText1(SelectedObjectPointer, objStr)
                 Dim frameInner As Rectangle = RectFtoRect(getBoundingRectanglePolygon(arrPoints))
                 Return getExactBoundsBeziers(objStr, frameInner, frameOuter, linewidth)
@@ -1023,7 +1038,9 @@ Partial Module modCurveBounds
                 linewidth = ScreenObjects(pbDrawIndex).Objects(SelectedObjectPointer).LineWidth
                 objStr = ScreenObjects(pbDrawIndex).Objects(SelectedObjectPointer).Text1
                 Dim frameOuter As RectangleF
-                frameOuter = getOuterBoundsBeziers(pbDraw(pbDrawIndex).CreateGraphics(), objStr)
+                Using gBounds As Graphics = pbDraw(pbDrawIndex).CreateGraphics()
+                    frameOuter = getOuterBoundsBeziers(gBounds, objStr)
+                End Using
                 Dim frameInner As Rectangle = RectFtoRect(getBoundingRectanglePolygon(DragObjects(pbDrawIndex).AnchorPoints))
                 ' Besides returning the frame, this branch writes it into the object's BlackBox
                 ' and BoundingRectangle and into drag object 1, so calling the function changes
