@@ -2,6 +2,8 @@ Option Compare Text
 Option Strict Off
 Option Explicit On
 
+Imports System.Globalization
+
 ''' <summary>
 ''' Every routine in this module works on the shared ArrayListTextItem, GlyphGroup and
 ''' FormattedTextBackground fields. Parsing another string replaces the list for every caller.
@@ -191,6 +193,8 @@ Module modFormattedText
                         Case Else
                             measurement = g.MeasureString(Sign, GlyphFont, g.PageUnit, StringFormat.GenericTypographic)
                     End Select
+                    GlyphFont.Dispose()
+                    fontFamily.Dispose()
                     If TextItem.Type = modFormattedText.vgHyphen Then
                         ' A hyphen takes no room on the line unless calculateLines ends a line on
                         ' it.
@@ -222,6 +226,7 @@ Module modFormattedText
         '(e.g. Line and page no., date, time, language code and the field names)
         'So all these items are added to the first space.
         'A trailing space is also added to the first space
+        If ArrayListTextItem.Count = 0 Then Exit Sub
         TextItem = ArrayListTextItem(iTextItem - 1)
         If TextItem.Type = modFormattedText.vgSign Then
             ' The appended space is a copy of the last sign and carries its metrics until the next
@@ -284,7 +289,7 @@ Module modFormattedText
                             TextItem.HighestAscentInLine = AscentTextItem
                             TextItem.HighestSignInLine = LineSignHeight
                             'Calculate the yLinePosition in order to draw the signs on one base line
-                            TextItem.yPosition = LineOffset + AscentTextItem - TextItem.SignAscent
+                            TextItem.yPosition = LineOffset
                             ArrayListTextItem(LineAscentTextItem) = TextItem
                     End Select
                 Next LineAscentTextItem
@@ -319,11 +324,11 @@ Module modFormattedText
                         'Collect the LineSignHeight with the biggest LineSignHeight of the actual line
                         If TextItem.SignHeight > LineSignHeight Then LineSignHeight = TextItem.SignHeight
 
-                        ' The position already includes this item's width, and the test adds that
-                        ' width a second time. Example: a rectangle 100 wide, a position of 95
-                        ' after adding an 8-wide sign, gives 95 + 8 = 103 > 100, so the line
-                        ' breaks here. A vgCr item always breaks through NewLine.
-                        If (signPosition + TextItem.SignWidth > rectF.Width) Or NewLine = True Then
+                        ' The position already includes this item's width, so it is the item's
+                        ' right edge. Example: a rectangle 100 wide, a position of 95
+                        ' after adding an 8-wide sign, gives 95 <= 100, so the sign stays on
+                        ' the line. A vgCr item always breaks through NewLine.
+                        If (signPosition > rectF.Width) Or NewLine = True Then
                             NewLine = False
                             ' The backward walk starts at the item that overflowed, not at the
                             ' wrap point. Items already placed past the wrap point also receive
@@ -452,6 +457,8 @@ Module modFormattedText
                             style = FontStyle.Italic
                         End If
                     End If
+                    fontFamily.Dispose()
+                    GlyphFont.Dispose()
                     GlyphFont = New Font(FontName, FontSize, style, g.PageUnit)
                     ' Layout positions are relative to the layout rectangle. Its origin is added
                     ' only here.
@@ -483,11 +490,11 @@ Module modFormattedText
                     For i = 1 To GlyphUnits.Length - 1
                         GlyphElements = GlyphUnits(i).Split(","c)
                         GlyphFontName = GlyphElements(0)
-                        GlyphFontSize = CSng(GlyphElements(1))
+                        GlyphFontSize = Single.Parse(GlyphElements(1), CultureInfo.InvariantCulture)
                         GlyphSign = ChrW(CInt(GlyphElements(2)))
-                        signDy = CSng(GlyphElements(3))
-                        signHeight = CSng(GlyphElements(4))
-                        signWidth = CSng(GlyphElements(5))
+                        signDy = Single.Parse(GlyphElements(3), CultureInfo.InvariantCulture)
+                        signHeight = Single.Parse(GlyphElements(4), CultureInfo.InvariantCulture)
+                        signWidth = Single.Parse(GlyphElements(5), CultureInfo.InvariantCulture)
 
                         GroupFont = New Font(GlyphFontName, GlyphFontSize, FontStyle.Regular, g.PageUnit)
                         ' y grows downward, and LocationXY.Y counts upward from the group's
@@ -496,6 +503,7 @@ Module modFormattedText
                         yBaseLine = Cy + lineAscent 'GlyphFontAscent
                         g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
                         g.DrawString(GlyphSign, GroupFont, Brushes.Black, New PointF(Cx + signDy, yBaseLine - signAscent - signHeight), StringFormat.GenericTypographic)
+                        GroupFont.Dispose()
                     Next i
 
                 Case modFormattedText.vgFontName
@@ -510,6 +518,7 @@ Module modFormattedText
                 Case modFormattedText.vgCr
             End Select
         Next iTextItem
+        GlyphFont.Dispose()
     End Sub
 
     '***************************************************************************
@@ -567,10 +576,10 @@ Module modFormattedText
         signPositionFrom = FormattedTextBackground.SignPositionFrom
         signPositionTo = FormattedTextBackground.SignPositionTo
         ' The bounds are ordered, and the end becomes the index of the last selected item.
-        ' Example: From 8, To 3 gives the items 2 to 7. From 3, To 8 gives 3 to 7.
+        ' Example: From 8, To 3 gives the items 3 to 7. From 3, To 8 gives 3 to 7.
         If signPositionTo < signPositionFrom Then
             i = signPositionFrom
-            signPositionFrom = signPositionTo - 1
+            signPositionFrom = signPositionTo
             signPositionTo = i - 1
         Else
             signPositionTo = FormattedTextBackground.SignPositionTo - 1
@@ -621,6 +630,7 @@ Module modFormattedText
                 'This case should not happens
 
         End Select
+        signBrush.Dispose()
 
     End Sub
 
@@ -661,13 +671,13 @@ Module modFormattedText
                     zzCollector.Append(lastValidDelimiter)
                     lastValidDelimiter = vgSubItemDelimiter
                     zzCollector.Append("hg" & vgTagTypeDelimiter)
-                    ' The numbers are written with the current culture. ConvertTextstringToArray
-                    ' reads them back with CSng, which uses the same culture.
-                    zzCollector.Append(TextItem.SignAscent.ToString)
+                    ' The numbers are written with the invariant culture, as
+                    ' ConvertTextstringToArray reads them back.
+                    zzCollector.Append(TextItem.SignAscent.ToString(CultureInfo.InvariantCulture))
                     zzCollector.Append(",")
-                    zzCollector.Append(TextItem.SignHeight.ToString)
+                    zzCollector.Append(TextItem.SignHeight.ToString(CultureInfo.InvariantCulture))
                     zzCollector.Append(",")
-                    zzCollector.Append(TextItem.SignWidth.ToString)
+                    zzCollector.Append(TextItem.SignWidth.ToString(CultureInfo.InvariantCulture))
                     zzCollector.Append(";")
                     zzCollector.Append(TextItem.Item)
                 Case modFormattedText.vgFontName
@@ -762,9 +772,9 @@ Module modFormattedText
                         Case 6
                             TextScaleMetricToUnitsFromTo = SizePixelToMM
                     End Select
-                    TextItem.SignAscent = CSng(GlyphElement(0)) * TextScaleMetricToUnitsFromTo.Height
-                    TextItem.SignHeight = CSng(GlyphElement(1)) * TextScaleMetricToUnitsFromTo.Height
-                    TextItem.SignWidth = CSng(GlyphElement(2)) * TextScaleMetricToUnitsFromTo.Width
+                    TextItem.SignAscent = Single.Parse(GlyphElement(0), CultureInfo.InvariantCulture) * TextScaleMetricToUnitsFromTo.Height
+                    TextItem.SignHeight = Single.Parse(GlyphElement(1), CultureInfo.InvariantCulture) * TextScaleMetricToUnitsFromTo.Height
+                    TextItem.SignWidth = Single.Parse(GlyphElement(2), CultureInfo.InvariantCulture) * TextScaleMetricToUnitsFromTo.Width
                     ' The item starts with the hieroglyph string and ";". Hi is empty for the
                     ' first unit, so no double ";" appears.
                     TextItem.Item = GlyphUnits(1) & ";"
@@ -773,11 +783,11 @@ Module modFormattedText
                     For ia = 2 To GlyphUnits.Length - 1
                         GlyphElement = GlyphUnits(ia).Split(New Char() {","c})
                         ' Font name and character code are copied. The four numbers are scaled by
-                        ' the height factor and written back with the current culture.
-                        TextItem.Item = TextItem.Item & Hi & GlyphElement(0) & "," & CSng(GlyphElement(1)) * TextScaleMetricToUnitsFromTo.Height _
-                            & "," & GlyphElement(2) & "," & CSng(GlyphElement(3)) * TextScaleMetricToUnitsFromTo.Height _
-                            & "," & CSng(GlyphElement(4)) * TextScaleMetricToUnitsFromTo.Height _
-                            & "," & CSng(GlyphElement(5)) * TextScaleMetricToUnitsFromTo.Height
+                        ' the height factor and written back with the invariant culture.
+                        TextItem.Item = TextItem.Item & Hi & GlyphElement(0) & "," & ScaleInvariant(GlyphElement(1), TextScaleMetricToUnitsFromTo.Height) _
+                            & "," & GlyphElement(2) & "," & ScaleInvariant(GlyphElement(3), TextScaleMetricToUnitsFromTo.Height) _
+                            & "," & ScaleInvariant(GlyphElement(4), TextScaleMetricToUnitsFromTo.Height) _
+                            & "," & ScaleInvariant(GlyphElement(5), TextScaleMetricToUnitsFromTo.Height)
                         Hi = ";"
                     Next ia
                     ArrayListTextItem.Add(TextItem)
@@ -807,11 +817,17 @@ Module modFormattedText
                     ArrayListTextItem.Add(TextItem)
 
                 Case "Hy"
-                    TextItem.Type = modFormattedText.vgSign
+                    TextItem.Type = modFormattedText.vgHyphen
+                    TextItem.Item = "-"
                     ArrayListTextItem.Add(TextItem)
             End Select
         Next iTextItem
     End Sub
+
+    '***************************************************************************
+    Private Function ScaleInvariant(ByVal value As String, ByVal factor As Single) As String
+        Return (Single.Parse(value, CultureInfo.InvariantCulture) * factor).ToString(CultureInfo.InvariantCulture)
+    End Function
 
     '***************************************************************************
     Public Function getBlackBox(ByVal newFont As Font, ByVal Sign As String) As RectangleF
@@ -822,6 +838,8 @@ Module modFormattedText
         ' The bounds are those of the outline at the origin, in the units of newFont.Size.
         GrPth.StartFigure() : GrPth.AddString(Sign, FontFmly, newFont.Style, newFont.Size, New Point(0, 0), StringFormat.GenericTypographic)
         getBlackBox = GrPth.GetBounds
+        GrPth.Dispose()
+        FontFmly.Dispose()
 
     End Function
 
@@ -899,10 +917,9 @@ Module modFormattedText
                             With arrSignList(iLevel2).GroupDefinition(iLevel3)
                                 If gValue >= .SubRangeFrom And gValue <= .SubRangeTo Then
                                     signSubFont = .FontNumber
-                                    ' The offset counts from the prefix entry's SubRangeFrom, not
-                                    ' the sub-range's own. Example: SubRangeFrom 1, FontPosFrom
+                                    ' The offset counts from the sub-range's own SubRangeFrom. Example: SubRangeFrom 1, FontPosFrom
                                     ' 100 and value 5 give position 104.
-                                    signPosInFont = .FontPosFrom + (gValue - arrSignList(iLevel2).SubRangeFrom)
+                                    signPosInFont = .FontPosFrom + (gValue - .SubRangeFrom)
                                     Found = True
                                     Exit For
                                 End If
@@ -1085,11 +1102,11 @@ Module modFormattedText
                 ' so it must not hold ";" or ",".
                 signGroup &= sHi _
                     & GlyphGroup.Glyph(i).FontName & "," _
-                    & CStr(GlyphGroup.FontSize) & "," _
+                    & GlyphGroup.FontSize.ToString(CultureInfo.InvariantCulture) & "," _
                     & CStr(GlyphGroup.Glyph(i).FontPosition) & "," _
-                    & CStr(GlyphGroup.Glyph(i).LocationXY.X) & "," _
-                    & CStr(GlyphGroup.Glyph(i).LocationXY.Y) & "," _
-                    & CStr(GlyphGroup.Glyph(i).BlackBox.Height)
+                    & GlyphGroup.Glyph(i).LocationXY.X.ToString(CultureInfo.InvariantCulture) & "," _
+                    & GlyphGroup.Glyph(i).LocationXY.Y.ToString(CultureInfo.InvariantCulture) & "," _
+                    & GlyphGroup.Glyph(i).BlackBox.Height.ToString(CultureInfo.InvariantCulture)
                 sHi = ";"
             Next
             HieroGlyphs = HieroGlyphs.Replace(" ", "")
@@ -1372,7 +1389,7 @@ Module modFormattedText
             TextItem = ArrayListTextItem(i)
             beginItem = TextItem.xPosition.ToString()
             ' Short values are padded to 8 characters so the columns line up.
-            If beginItem.Length < 8 Then beginItem = Mid(beginItem & "00000000", 1, 8)
+            If beginItem.Length < 8 Then beginItem = beginItem.PadRight(8)
             Debug.Print(i & " - " & TextItem.Type & " - " & TextItem.Item _
                 & " -LNr: " & TextItem.LineNumber _
                 & vbTab & " -xPos: " & beginItem _
