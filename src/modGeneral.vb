@@ -250,7 +250,7 @@ Module modGeneral
     Public Function MyCsng(ByVal Value As String) As Single
         ' Commas become dots before CSng, so "1,5" and "1.5" reach it as the same text.
         Value = Replace(Value, ",", ".")
-        MyCsng = CSng(Value)
+        MyCsng = Single.Parse(Value, System.Globalization.CultureInfo.InvariantCulture)
     End Function
 
 End Module
