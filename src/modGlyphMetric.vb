@@ -45,15 +45,17 @@ Module modGlyphMetric
         Dim ZoomFactor As Integer
 
         ' Enlarges drawing to about 250. For example, FontSize 12 gives 21 and draws at 252. A
-        ' FontSize of 500 or more rounds to 0, which gives the Font a size of 0.
-        ZoomFactor = CInt(250 / FontSize)
+        ' FontSize of 500 or more would round to 0, so the factor is kept at 1 or more.
+        ZoomFactor = Math.Max(1, CInt(250 / FontSize))
 
         Dim f As Font = New Font(FontName, FontSize * ZoomFactor, getFontStyleFromFontName(FontName))
         Szf = g0.MeasureString(s, f)
+        g0.Dispose()
 
         Dim h As Single = Szf.Height
         Dim w As Single = Szf.Width
 
+        If bmpBytes IsNot Nothing Then bmpBytes.Dispose()
         bmpBytes = New Bitmap(CInt(w), CInt(h))
         Dim g As Graphics = Graphics.FromImage(bmpBytes)
         g.PageUnit = GraphicsUnit.Pixel
@@ -121,6 +123,7 @@ Module modGlyphMetric
 
         getGlyphMetric = res
         g.Dispose()
+        f.Dispose()
     End Function
 
     Public Sub LockBitmap()
@@ -156,10 +159,12 @@ Module modGlyphMetric
         Dim Szf As New System.Drawing.SizeF
 
         Szf = g0.MeasureString(Str, f)
+        g0.Dispose()
 
         Dim h As Single = Szf.Height
         Dim w As Single = Szf.Width
 
+        If bmpBytes IsNot Nothing Then bmpBytes.Dispose()
         bmpBytes = New Bitmap(CInt(w), CInt(h))
         Dim g As Graphics = Graphics.FromImage(bmpBytes)
         g.PageUnit = GraphicsUnit.Pixel
