@@ -137,6 +137,7 @@ Module modHieroGlyphs
         End If
         Line = ""
 
+        Try
         Do While reader.EndOfStream = False
 
             Line = reader.ReadLine
@@ -159,6 +160,9 @@ Module modHieroGlyphs
             End Select
 
         Loop
+        Finally
+            reader.Close()
+        End Try
 
         Result = CreateSignArrays
         If Result = "" Then
@@ -192,8 +196,16 @@ Module modHieroGlyphs
             CreateSignArrays = "Error Reading File <" & FileNameGlyphDefinitions & "> (Fonts not found)"
             Exit Function
         End If
+        If Result > 0 Then
+            CreateSignArrays = "Error Reading File <" & FileNameGlyphDefinitions & ">" & vbNewLine & "Line: " & arrGlyphDefinitions(Result)
+            Exit Function
+        End If
 
         Result = CreateSignListArray()
+        If Result = -1 Then
+            CreateSignArrays = "Error Reading File <" & FileNameGlyphDefinitions & "> (SignList not found)"
+            Exit Function
+        End If
         ' A positive result is the index of the failing line, at least 1 because it follows the
         ' section header, so 0 means success.
         If Result <> 0 Then
@@ -202,9 +214,13 @@ Module modHieroGlyphs
         End If
 
         Result = CreatePhoneticValuesArray()
-        ' Only a missing [PhoneticValues] section stops before "OK", leaving the result empty; a
-        ' failing line index still yields "OK".
+        ' A missing [PhoneticValues] section stops before "OK", leaving the result empty; a
+        ' failing line index reports that line.
         If Result = -1 Then Exit Function
+        If Result > 0 Then
+            CreateSignArrays = "Error Reading File <" & FileNameGlyphDefinitions & ">" & vbNewLine & "Line: " & arrGlyphDefinitions(Result)
+            Exit Function
+        End If
 
         CreateSignArrays = "OK"
 
@@ -252,7 +268,7 @@ Module modHieroGlyphs
                     Case Is = "Title"
                         ' A Title line must have exactly three fields.
                         If splitLine.Length <> 3 Then
-                            CreateSignListArray = i - 1
+                            CreateSignListArray = i
                             Exit For
                         End If
 
@@ -418,13 +434,18 @@ Module modHieroGlyphs
             Line = arrGlyphDefinitions(x)
             FindChar = Mid(Line, 1, 1)
             If FindChar = "[" Then Exit For        ' we reached new section definition - stop searching
-            SplitFont = Line.Split(CChar("="))
+            Try
+                SplitFont = Line.Split(CChar("="))
 
-            ArrLen = CInt(SplitFont(0))
-            If ArrLen >= arrFontNames.Length Then ReDim Preserve arrFontNames(ArrLen)
+                ArrLen = CInt(SplitFont(0))
+                If ArrLen >= arrFontNames.Length Then ReDim Preserve arrFontNames(ArrLen)
 
-            arrFontNames(ArrLen).iFontName = CInt(SplitFont(0))
-            arrFontNames(ArrLen).FontName = SplitFont(1)
+                arrFontNames(ArrLen).iFontName = CInt(SplitFont(0))
+                arrFontNames(ArrLen).FontName = SplitFont(1)
+            Catch ex As Exception
+                CreateFontNameArray = x
+                Exit Function
+            End Try
 
         Next
 
