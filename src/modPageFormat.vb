@@ -275,6 +275,8 @@ Module modPageFormat
                             DoublePageNumber = arrPagesPointer.Length - 1 'Number of double pages
                             LastPageNumber = modVisualGlyph.PageCounter.InitialPageNumber + DoublePageNumber * 2 'Page number of last page
                         Case 2
+                            DoublePageNumber = arrPagesPointer.Length - 1 'Number of double pages
+                            LastPageNumber = modVisualGlyph.PageCounter.InitialPageNumber + DoublePageNumber * 2 'Page number of last page
                     End Select
             End Select
         End With
@@ -292,7 +294,13 @@ Module modPageFormat
 
         ' CInt throws InvalidCastException on text such as "" or "abc". It rounds "2.5" to 2,
         ' because halves go to the even neighbour.
-        UserPage = CInt(tbCurrentPage)
+        Try
+            UserPage = CInt(tbCurrentPage)
+        Catch ex As InvalidCastException
+            Return False
+        Catch ex As OverflowException
+            Return False
+        End Try
         If UserPage < modVisualGlyph.PageCounter.InitialPageNumber Then
             bPage = False
             Return bPage
@@ -400,10 +408,9 @@ Module modPageFormat
                             iPage = CurrentUserPage Mod 2
 
                             LastNumber = CurrentUserPage - iPage
-                            ' CInt rounds halves to the even neighbour, and an odd start number
-                            ' always produces a .5 here. Page 5 with start 1 gives 2 - 0.5 = 1.5,
-                            ' which becomes 2.
-                            iArrPagesPointer = CInt((LastNumber / 2) - (iFirstNumber / 2))
+                            ' Each index holds two pages counted from the start number. Page 5
+                            ' with start 1 gives (5 - 1) \ 2 = 2.
+                            iArrPagesPointer = (CurrentUserPage - iFirstNumber) \ 2
                         Case Else
                             'iArrPages is zero: iPage = iFirstNumber. Else Sub CurrentPageNumber was exited
                             iPage = CurrentUserPage - iFirstNumber
