@@ -153,6 +153,8 @@ Module modPrint
             Case Else
                 If PrinterProperties.Range = vgPrintSelection Then
 
+                    strMarginObjects0 = ""
+                    strMarginObjects1 = ""
                 Else
                     'Page margin objects
                     ArrMarginObjectsToString(strObjects, vgLeftPage, SizePixelToMM)
@@ -294,6 +296,7 @@ Module modPrint
             marginPen.Width = 0.25  'Set the width of the pen (affects Width)
 
             g.DrawRectangle(marginPen, MarginRectF.X, MarginRectF.Y, MarginRectF.Width, MarginRectF.Height)
+            marginPen.Dispose()
         End If
     End Sub
 
@@ -346,6 +349,7 @@ Module modPrint
                         g.DrawLine(RowColPen, MarginRectF.X, Ypos, MarginRectF.X + MarginRectF.Width, Ypos)
                     Next
             End Select
+            RowColPen.Dispose()
 
         End With
 
@@ -403,7 +407,7 @@ Module modPrint
         'ArrCount means border of arraycount
         ArrCount = stringHelp.Length - 1
 
-        ReDim PrintObjects(ArrCount)
+        ReDim PrintObjects(ArrCount - 1)
         ' Each record is expected to end with "¬", so the piece after the last separator is not
         ' converted.
         For Count = 0 To ArrCount - 1
