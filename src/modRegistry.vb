@@ -6,11 +6,11 @@ Module modRegistry
     ''' </summary>
     Public Function WriteToRegistry(ByVal Key As String, ByVal Value As String) As Boolean
         Try
-            Dim crkSoftware As Microsoft.Win32.RegistryKey
-            Dim crkKey As Microsoft.Win32.RegistryKey
-            crkSoftware = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software", True)
-            crkKey = crkSoftware.CreateSubKey("VisualGlyphPlus")
-            crkKey.SetValue(Key, CType(Value, String))
+            Using crkSoftware As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software", True)
+                Using crkKey As Microsoft.Win32.RegistryKey = crkSoftware.CreateSubKey("VisualGlyphPlus")
+                    crkKey.SetValue(Key, CType(Value, String))
+                End Using
+            End Using
             WriteToRegistry = True
         Catch ex As Exception
             WriteToRegistry = False
@@ -19,11 +19,11 @@ Module modRegistry
 
     Public Function ReadFromRegistry(ByVal Key As String) As String
         Try
-            Dim crkKey As Microsoft.Win32.RegistryKey
-            crkKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VisualGlyphPlus", False)
-            ' A missing key or value makes GetValue or OpenSubKey return Nothing, so ToString
-            ' throws and the catch returns "". A stored empty value gives the same "".
-            ReadFromRegistry = crkKey.GetValue(Key).ToString
+            Using crkKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VisualGlyphPlus", False)
+                ' A missing key or value makes GetValue or OpenSubKey return Nothing, so ToString
+                ' throws and the catch returns "". A stored empty value gives the same "".
+                ReadFromRegistry = crkKey.GetValue(Key).ToString
+            End Using
         Catch ex As Exception
             ReadFromRegistry = ""
         End Try
@@ -39,14 +39,17 @@ Module modRegistry
                 'Create Extension-Key
                 crkExtension = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Classes\.vgPlus")
                 crkExtension.SetValue("", "VisualGlyphPlus", Microsoft.Win32.RegistryValueKind.String)
+                crkExtension.Close()
                 'Create Value-Key
                 crkExtension = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Classes\VisualGlyphPlus")
                 crkExtension.SetValue("", ".vgPlus File Association")
+                crkExtension.Close()
                 'Create Icon-Key
                 crkExtension = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Classes\VisualGlyphPlus\DefaultIcon")
                 ' ",0" selects the first icon resource in the executable.
                 crkExtension.SetValue("", Application.ExecutablePath & ",0")
             End If
+            If crkExtension IsNot Nothing Then crkExtension.Close()
 
         Catch ex As Exception
         End Try
