@@ -46,6 +46,7 @@ Partial Module modVisualGlyph
             distance = distance + Gap + p.Width
 
             If distance > rectf.Width + rectf.Height Then
+                p.Dispose()
                 Exit Sub
             End If
 
@@ -90,7 +91,7 @@ Partial Module modVisualGlyph
         Dim TempRect As RectangleF
         TempRect = RectF
 
-        If RectF.Width > 0 AndAlso RectF.Height > 0 Then
+        If RectF.Width >= 0 AndAlso RectF.Height > 0 Then
         ElseIf RectF.Width > 0 AndAlso RectF.Height <= 0 Then
             TempRect.Height = RectF.Height * -1
             TempRect.Y = RectF.Y + RectF.Height
@@ -300,6 +301,7 @@ Partial Module modVisualGlyph
         Dim AP() As PointF
 
         If Objects Is Nothing Then Exit Sub
+        Dim RulerFont As New Font(DefaultFontName, 7)
         ' Ruler labels are one step of 10 * SizeMMToPixel.Width apart, with a short tick half a
         ' step in.
         AnchorPointsWidth = CInt(10.0! * SizeMMToPixel.Width)
@@ -334,8 +336,10 @@ Partial Module modVisualGlyph
 
                     Select Case .Type
                         Case structDragObjects.enumObjectType.Cursor
+                            brush.Dispose()
                             brush = New SolidBrush(Color.FromArgb(.BackColor))
                             g.FillRectangle(brush, .Rectangle.X, .Rectangle.Y, Options.CursorWidth, Options.CursorWidth)
+                            p.Dispose()
                             p = New Pen(Color.FromArgb(.BorderColor))
                             g.DrawRectangle(p, .Rectangle.X, .Rectangle.Y, Options.CursorWidth, Options.CursorWidth)
 
@@ -381,6 +385,7 @@ Partial Module modVisualGlyph
                                 ' the bottom edge.
                                 FlatBrush = New Drawing2D.LinearGradientBrush(.Rectangle, ColorEnd, ColorTop, Drawing2D.LinearGradientMode.Vertical)
                                 g.FillRectangle(FlatBrush, .Rectangle)
+                                FlatBrush.Dispose()
 
                                 g.DrawRectangle(Pens.Gray, .Rectangle.X, .Rectangle.Y, .Rectangle.Width, .Rectangle.Height)
 
@@ -399,7 +404,7 @@ Partial Module modVisualGlyph
                                     If n > 9 Then
                                         point.X = point.X - 3
                                     End If
-                                    g.DrawString(n.ToString, New Font(DefaultFontName, 7), Brushes.Black, point)
+                                    g.DrawString(n.ToString, RulerFont, Brushes.Black, point)
                                 Next
                             End If
                         Case structDragObjects.enumObjectType.RulerVertical
@@ -409,27 +414,30 @@ Partial Module modVisualGlyph
                                 ColorEnd = Color.FromArgb(255, 255, 255, 255)
                                 FlatBrush = New Drawing2D.LinearGradientBrush(.Rectangle, ColorEnd, ColorTop, Drawing2D.LinearGradientMode.Horizontal)
                                 g.FillRectangle(FlatBrush, .Rectangle)
+                                FlatBrush.Dispose()
 
                                 g.DrawRectangle(Pens.Gray, .Rectangle.X, .Rectangle.Y, .Rectangle.Width, .Rectangle.Height)
                                 n = -1
 
                                 For j = 0 To .Rectangle.Height Step AnchorPointsWidth
                                     n = n + 1
-                                    point = New PointF(.Rectangle.Left + .Rectangle.Width - 1, j)
-                                    g.DrawLine(Pens.LightGray, New PointF(.Rectangle.Left + 12, j), point)
-                                    g.DrawLine(Pens.LightGray, New PointF(.Rectangle.Left + 12, .Rectangle.Top + AnchorPointsStartPos + j), New PointF(.Rectangle.Left + 14, AnchorPointsStartPos + j))
+                                    point = New PointF(.Rectangle.Left + .Rectangle.Width - 1, .Rectangle.Top + j)
+                                    g.DrawLine(Pens.LightGray, New PointF(.Rectangle.Left + 12, .Rectangle.Top + j), point)
+                                    g.DrawLine(Pens.LightGray, New PointF(.Rectangle.Left + 12, .Rectangle.Top + AnchorPointsStartPos + j), New PointF(.Rectangle.Left + 14, .Rectangle.Top + AnchorPointsStartPos + j))
                                     If n < 10 Then
                                         point.X = point.X - 10
                                     Else
                                         point.X = point.X - 14
                                     End If
                                     point.Y = point.Y - 5
-                                    g.DrawString(n.ToString, New Font(DefaultFontName, 7), Brushes.Black, point)
+                                    g.DrawString(n.ToString, RulerFont, Brushes.Black, point)
                                 Next
 
                             End If
 
                     End Select
+                    p.Dispose()
+                    brush.Dispose()
                 End If
             End With
         Next
@@ -479,9 +487,13 @@ Partial Module modVisualGlyph
                 rectF.Height = AnchorPointsHalf
                 g.FillRectangle(AnchorPointBrush, rectF)
                 g.DrawRectangle(p, rectF.X, rectF.Y, rectF.Width, rectF.Height)
+                AnchorPointBrush.Dispose()
             End If
         End If
 
+        p.Dispose()
+        SelectionBrush.Dispose()
+        RulerFont.Dispose()
         g.ResetTransform()
     End Sub
 
