@@ -149,6 +149,7 @@ Partial Module modVisualGlyph
             Case "++"   '//////////////////// three signs in vertikal
                 Signs.maxHeight = Signs.BlackBox(0).Height
                 If Signs.maxHeight < Signs.BlackBox(1).Height Then Signs.maxHeight = Signs.BlackBox(1).Height
+                If Signs.maxHeight < Signs.BlackBox(2).Height Then Signs.maxHeight = Signs.BlackBox(2).Height
                 AddNewHieroglyph(NewGlyph, 2)
                 maxWidthplus = Signs.BlackBox(0).Width + Signs.BlackBox(1).Width + Signs.BlackBox(2).Width
                 If maxWidthplus > Signs.maxWidth Then
@@ -422,6 +423,7 @@ Partial Module modVisualGlyph
                     .Objects(ScreenObjectsIndex(0)).GlyphPosition.X = .Objects(ScreenObjectsIndex(0)).GlyphPosition.X - Signs.maxHeight + maxminus
                     .Objects(ScreenObjectsIndex(1)).GlyphPosition.Y = (.Objects(ScreenObjectsIndex(1)).GlyphPosition.Y + maxWidthplus) - Signs.BlackBox(1).Width
                     .Objects(ScreenObjectsIndex(1)).GlyphPosition.X = .Objects(ScreenObjectsIndex(1)).GlyphPosition.X - Signs.maxHeight + maxminus
+                    .Objects(ScreenObjectsIndex(2)).GlyphPosition.Y = (.Objects(ScreenObjectsIndex(2)).GlyphPosition.Y + (Signs.maxWidth / 2)) - Signs.BlackBox(2).Width / 2
                 End With
             Case Else
                 GeneralMessage("E03.07.02", "Invalid delimiters (/ +)")
