@@ -196,6 +196,7 @@ Partial Module modVisualGlyph
                         End If
                 End Select
         End Select
+        g.Dispose()
     End Sub
 
 
@@ -205,10 +206,13 @@ Partial Module modVisualGlyph
         ' pen.
         Select Case Page.MarginType
             Case -1
+                myPen.Dispose()
                 Exit Sub
             Case 1
+                myPen.Dispose()
                 myPen = New System.Drawing.Pen(System.Drawing.Color.Black)
             Case 2
+                myPen.Dispose()
                 myPen = New System.Drawing.Pen(Page.PageFrameColor)
                 myPen.DashStyle = Drawing2D.DashStyle.Dot
         End Select
@@ -218,6 +222,7 @@ Partial Module modVisualGlyph
         ' pixels.
         g.SmoothingMode = Drawing2D.SmoothingMode.None
         g.DrawRectangle(myPen, MarginRect.X, MarginRect.Y, MarginRect.Width, MarginRect.Height)
+        myPen.Dispose()
     End Sub
 
     ''' <summary>
@@ -448,6 +453,7 @@ Partial Module modVisualGlyph
                 g.DrawImage(mImage, ImageSizeMM)
             Next
         Next
+        If Page.BackgroundImagePath <> "" Then mImage.Dispose()
     End Sub
 
     Public Sub DrawPageCounterToScreen(ByVal g As Graphics, ByVal LeftRightPage As Integer)
@@ -494,6 +500,7 @@ Partial Module modVisualGlyph
                 End If
         End Select
         g.DrawString(pagecounteroutput, FontPageCounter, Brushes.Black, PageCounterPoint)
+        FontPageCounter.Dispose()
     End Sub
 
     Public Sub DrawPageCounterToPrinter(ByVal g As Graphics, ByVal arrPagesPointer As Integer, ByVal LeftRightPage As Integer)
@@ -546,6 +553,7 @@ Partial Module modVisualGlyph
         PageCounterPoint.X = PageCounterPoint.X * SizePixelToMM.Width
         PageCounterPoint.Y = PageCounterPoint.Y * SizePixelToMM.Height
         g.DrawString(pagecounteroutput, FontPageCounter, Brushes.Black, PageCounterPoint)
+        FontPageCounter.Dispose()
     End Sub
 
 End Module
