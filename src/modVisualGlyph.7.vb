@@ -123,7 +123,7 @@ Module modVisualGlyph
         Dim FontSize As Single = FontData(1)
         Dim FontStyle As FontStyle = getFontstyle(FontData(2))
 
-        If VisualEffectType = -1 Then Exit Sub
+        If VisualEffectType = -1 Then gPath.Dispose() : Exit Sub
         myFont = New Font(FontName, FontSize, FontStyle)
 
         g.TextRenderingHint = TextRenderingHint.AntiAliasGridFit
@@ -166,22 +166,29 @@ Module modVisualGlyph
 
                 myBrush = getBrush(BrushString2, TextBoundingRectangle)
                 g.DrawString(txt, myFont, myBrush, TextBoundingRectangle)
+                myBrush.Dispose()
 
             Case vgOutline
 
-                gPath.AddString(txt, myFont.FontFamily, FontStyle, FontSize, New PointF(TextBoundingRectangle.X, TextBoundingRectangle.Y), StringFormat.GenericDefault)
+                gPath.AddString(txt, myFont.FontFamily, FontStyle, myFont.GetHeight(g) * myFont.FontFamily.GetEmHeight(FontStyle) / myFont.FontFamily.GetLineSpacing(FontStyle), New PointF(TextBoundingRectangle.X, TextBoundingRectangle.Y), StringFormat.GenericDefault)
 
                 myBrush = getBrush(EffectBrushString, TextBoundingRectangle)
 
                 Dim Pen1 As New Pen(myBrush, EffectBrushWidth)
                 g.Clip = New Region(TextBoundingRectangle)
                 g.DrawPath(Pen1, gPath)
+                Pen1.Dispose()
+                myBrush.Dispose()
 
                 myBrush = getBrush(BrushString2, TextBoundingRectangle)
                 g.FillPath(myBrush, gPath)
+                myBrush.Dispose()
                 g.ResetClip()
 
         End Select
+
+        myFont.Dispose()
+        gPath.Dispose()
 
     End Sub
 
@@ -215,6 +222,9 @@ Module modVisualGlyph
         Next
 
         g.DrawEllipse(pngPen, RectPie)
+
+        myBrush.Dispose()
+        pngPen.Dispose()
 
     End Sub
 
@@ -604,14 +614,14 @@ Module modVisualGlyph
     Public Function getRotatedRectanglePoints(ByVal BlackBox As RectangleF, ByVal Angle As Single) As PointF()
 
         Dim Diagonal As Single
-        Dim atn As Integer
+        Dim atn As Double
         Dim AngleInRadians As Double
         Dim SinList, CosList As Double
         Dim Rotationpoint As PointF
         Dim pntObj(3) As PointF
 
         ' half of the diagonal
-        Diagonal = CInt(Sqrt(BlackBox.Width ^ 2 + BlackBox.Height ^ 2) / 2)
+        Diagonal = Sqrt(BlackBox.Width ^ 2 + BlackBox.Height ^ 2) / 2
 
         ' angle
         atn = Atan(BlackBox.Height / BlackBox.Width) / PI * 180
@@ -725,6 +735,8 @@ Module modVisualGlyph
 
         End Select
 
+        picGr.Dispose()
+
         ' export the image to the clipboard
         Clipboard.SetImage(OneBmpPage)
 
@@ -826,7 +838,7 @@ Module modVisualGlyph
 
         If Trim(FontName) = "" Then Exit Function
 
-        Dim myFontFamily As New FontFamily(FontName)
+        Using myFontFamily As New FontFamily(FontName)
 
         If myFontFamily.IsStyleAvailable(FontStyle.Regular) Then getFontStyleFromFontName = FontStyle.Regular : Exit Function
 
@@ -834,6 +846,7 @@ Module modVisualGlyph
         If myFontFamily.IsStyleAvailable(FontStyle.Bold) Then getFontStyleFromFontName = FontStyle.Bold : Exit Function
         If myFontFamily.IsStyleAvailable(FontStyle.Strikeout) Then getFontStyleFromFontName = FontStyle.Strikeout : Exit Function
         If myFontFamily.IsStyleAvailable(FontStyle.Underline) Then getFontStyleFromFontName = FontStyle.Underline : Exit Function
+        End Using
 
     End Function
 
