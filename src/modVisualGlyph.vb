@@ -288,6 +288,8 @@ Partial Module modVisualGlyph
                     ' State and Type -1, so later passes skip it, and the loop moves on. A larger
                     ' failed object gets an error rectangle and no further objects are drawn.
                     If .BoundingRectangle.Width < 5 Or .BoundingRectangle.Height < 5 Then
+                        g.ResetTransform()
+                        g.Restore(gs)
                         .State = -1
                         .Type = -1
                         Exit Try
