@@ -33,6 +33,32 @@ Public Class BitmapEditorTests
         End Try
     End Sub
 
+    ''' <summary>Runs btnNewGlyph_Click, hands the modal editor it opens to act and then cancels it;
+    ''' what act throws is thrown here.</summary>
+    Private Shared Sub InNewEditor(main As frmVisualGlyph, act As Action(Of frmDrawBitmap))
+        Dim Failure As Exception = Nothing
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each ed As frmDrawBitmap In Application.OpenForms.OfType(Of frmDrawBitmap).ToArray()
+                                   If Not ed.Visible Then Continue For
+                                   t.Stop()
+                                   Try
+                                       act(ed)
+                                   Catch ex As Exception
+                                       Failure = ex
+                                   End Try
+                                   Invoke(ed, "btnCancel_Click")
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            Invoke(main, "btnNewGlyph_Click")
+        Finally
+            t.Stop()
+        End Try
+        If Failure IsNot Nothing Then Throw New Exception("The editor failed", Failure)
+    End Sub
+
     ''' <summary>An empty page saved by SaveFile in a new folder; returns the folder.</summary>
     Private Shared Function SavedEmptyDocument() As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), "vgBitmapTests_" & Guid.NewGuid().ToString("N"))
@@ -84,6 +110,22 @@ Public Class BitmapEditorTests
         Invoke(f, "btnDrawGlyph_Click")
         Drag(f, "pbDraw0", 400, 200, 460, 250)
         Assert.Equal("Bitmap2.png", ScreenObjects(0).Objects(1).Text2)
+    End Sub
+
+    <Fact>
+    Public Sub A_horizontal_fill_dragged_up_from_below_the_canvas_fills_down_to_the_bottom_row()
+        Dim f As frmVisualGlyph = MainForm()
+        SavedEmptyDocument()
+        Dim BottomRow As Color = Color.White
+        InNewEditor(f, Sub(ed)
+                           Dim h As Integer = ed.picDraw.Height
+                           Invoke(ed, "btnFillHorizontal_Click")
+                           Invoke(ed, "picDraw_MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 100, h - 20, 0))
+                           Invoke(ed, "picDraw_MouseMove", New MouseEventArgs(MouseButtons.Left, 0, 100, h + 10, 0))
+                           Invoke(ed, "picDraw_MouseMove", New MouseEventArgs(MouseButtons.Left, 0, 100, h - 20, 0))
+                           BottomRow = CType(ed.picDraw.BackgroundImage, Bitmap).GetPixel(100, h - 1)
+                       End Sub)
+        Assert.NotEqual(Color.White.ToArgb, BottomRow.ToArgb)
     End Sub
 
 End Class

@@ -190,4 +190,24 @@ Public Class CanvasTests
         Assert.Equal({0}, SelectedObjects.Pointer)
     End Sub
 
+    <Fact>
+    Public Sub A_click_near_the_left_edge_of_a_picture_in_the_brush_grid_picks_that_picture()
+        MainForm()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "vgBrushTests_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        CreateSubfolders(dir)
+        For i As Integer = 1 To 3
+            Using bmp As New Bitmap(10, 10)
+                bmp.Save(IO.Path.Combine(dir, DirName_BitmapBrushes, "Brush" & i & ".png"), Imaging.ImageFormat.Png)
+            End Using
+        Next
+        Using d As New frmBrushes(), bmp As New Bitmap(d.pbUserDefined.Width, d.pbUserDefined.Height), g As Graphics = Graphics.FromImage(bmp)
+            Invoke(d, "pbUserDefined_Paint", New PaintEventArgs(g, New Rectangle(0, 0, bmp.Width, bmp.Height)))
+            ' The cells step 49 pixels, so the third picture is drawn from x = 98.
+            Invoke(d, "pbUserDefined_MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 99, 10, 0))
+            Dim Names(,) As String = CType(GetType(frmBrushes).GetField("arrFileNames", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(d), String(,))
+            Assert.Equal(Names(0, 2), d.UserDefinedBrushProperties.bmpFileName)
+        End Using
+    End Sub
+
 End Class
