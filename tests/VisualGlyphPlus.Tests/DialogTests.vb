@@ -126,4 +126,21 @@ Public Class DialogTests
         Assert.False(f.VisualGlyphActivated)
     End Sub
 
+    <Fact>
+    Public Sub The_background_colour_preview_shows_the_black_glyph_on_the_colour()
+        MainForm()
+        Dim GlyphPixels As Integer = 0
+        Using d As New frmColor(), bmp As New Bitmap(d.pbPreviewColor.Width, d.pbPreviewColor.Height), g As Graphics = Graphics.FromImage(bmp)
+            d.ForeBackGroundColor = "BackGround" : d.CurrentColor = Color.Red
+            Invoke(d, "pbPreviewColor_Paint", New PaintEventArgs(g, New Rectangle(0, 0, bmp.Width, bmp.Height)))
+            ' Inside the coloured area, 10 pixels in from each side.
+            For x As Integer = 10 To bmp.Width - 11
+                For y As Integer = 10 To bmp.Height - 11
+                    If bmp.GetPixel(x, y).ToArgb = Color.Black.ToArgb Then GlyphPixels += 1
+                Next
+            Next
+        End Using
+        Assert.True(GlyphPixels > 0)
+    End Sub
+
 End Class
