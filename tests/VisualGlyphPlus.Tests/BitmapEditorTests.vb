@@ -128,4 +128,20 @@ Public Class BitmapEditorTests
         Assert.NotEqual(Color.White.ToArgb, BottomRow.ToArgb)
     End Sub
 
+    <Fact>
+    Public Sub The_saved_frame_pads_two_pixels_left_and_takes_a_drawing_up_to_the_right_edge()
+        Dim ed As New frmDrawBitmap
+        Dim frame As Rectangle
+        Using bmp As New Bitmap(20, 20)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+            End Using
+            bmp.SetPixel(5, 5, Color.Black) : bmp.SetPixel(19, 8, Color.Black)
+            frame = CType(GetType(frmDrawBitmap).GetMethod("getBoundingFrame", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(ed, {bmp}), Rectangle)
+        End Using
+        Assert.Equal(3, frame.X)
+        Assert.Equal(3, frame.Y)
+        ed.Dispose()
+    End Sub
+
 End Class

@@ -137,4 +137,22 @@ Public Class VectorEditorTests
         d.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub DeletingAPointAfterACurveRefitsThatCurveThoughTheLastSegmentIsALine()
+        Dim f As New frmDrawVectorGlyph
+        ReDim Contours(0) : ReDim Contours(0).LineBezier(4)
+        Dim pts() As PointF = {New PointF(0, 0), New PointF(100, 0), New PointF(100, 100), New PointF(40, 150), New PointF(0, 100)}
+        For i As Integer = 0 To 4
+            Contours(0).LineBezier(i).Type = "L" : Contours(0).LineBezier(i).P1 = pts(i)
+        Next
+        Contours(0).LineBezier(1).Type = "B"
+        Contours(0).LineBezier(1).P2 = New PointF(150, 30) : Contours(0).LineBezier(1).P3 = New PointF(150, 70)
+        Selected.ContourIndex = 0
+        f.GetType().GetMethod("DeleteSelectedDragPoint", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {2})
+        ' The curve now ends at (40,150), so its control points lie on the way there.
+        Assert.Equal(4, Contours(0).LineBezier.Length)
+        Assert.Equal(New PointF(60, 100), Contours(0).LineBezier(1).P3)
+        f.Dispose()
+    End Sub
+
 End Class
