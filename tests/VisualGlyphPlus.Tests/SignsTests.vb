@@ -141,4 +141,28 @@ Public Class SignsTests
         Assert.Equal("0", ScreenObjects(0).Objects(0).Text1)
     End Sub
 
+    <Fact>
+    Public Sub Closing_the_rotation_window_keeps_the_edit_font_size()
+        Dim f As frmVisualGlyph = NewDocument()
+        TypeCodes(f, "A1")
+        f.nudEditFontSize.Value = 40
+        f.cmsEditGlyphs.Show(f.pbDraw0, Point.Empty)
+        AnswerDialogs(Sub() f.mnuGlyphsRotate.PerformClick(), Sub(dlg) dlg.Close())
+        f.cmsEditGlyphs.Close()
+        Assert.Equal(40D, f.nudEditFontSize.Value)
+    End Sub
+
+    <Fact>
+    Public Sub Deleting_again_after_the_last_row_went_deletes_nothing()
+        MainForm()
+        Dim o As New frmOftenUsedSigns
+        o.dgv.Tag = "A1,G17,N35,D21"
+        o.Show()
+        Invoke(o, "dgv_CellMouseDown", New DataGridViewCellMouseEventArgs(0, 1, 5, 5, New MouseEventArgs(MouseButtons.None, 1, 5, 5, 0)))
+        Invoke(o, "btnDeleteSign_Click")
+        Invoke(o, "btnDeleteSign_Click")
+        Assert.Equal("A1,G17,N35", o.dgv.Tag.ToString)
+        o.Dispose()
+    End Sub
+
 End Class

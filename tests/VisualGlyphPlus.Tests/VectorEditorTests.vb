@@ -155,4 +155,22 @@ Public Class VectorEditorTests
         f.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub FilledContoursDialogHitsTheMirroredContour()
+        arrFontNames(0).FontName = "DejaVu Sans"
+        ReDim ScreenObjects(pbDrawIndex).Objects(0)
+        ScreenObjects(pbDrawIndex).Objects(0).Glyph = AscW("P")
+        ScreenObjects(pbDrawIndex).Objects(0).iFontName = 0
+        Dim d As New frmEditFontContours
+        d.iCurrentObject = 0 : d.OuterContours = ""
+        d.Show()
+        ContourProperties.Mirror = True
+        Dim p As PointF = MirrorContours(Contours, ContourProperties.OriginalBoundingRect)(1).LineBezier(0).P1
+        MouseAt(d, "pbDraw_MouseDown", CInt(p.X), CInt(p.Y))
+        ContourProperties.Mirror = False
+        Invoke(d, "btnApply_Click")
+        Assert.Equal("1", d.OuterContours)
+        d.Dispose()
+    End Sub
+
 End Class
