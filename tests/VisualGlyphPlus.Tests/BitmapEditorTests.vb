@@ -144,4 +144,25 @@ Public Class BitmapEditorTests
         ed.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Apply_after_scrolling_takes_the_marked_first_thumbnail_of_the_new_page()
+        MainForm()
+        UserFilePathes.PathBitmaps = Path.Combine(Path.GetTempPath(), "vgThumbnailTests_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(UserFilePathes.PathBitmaps)
+        For i As Integer = 0 To 19
+            Using bmp As New Bitmap(8, 8)
+                bmp.Save(Path.Combine(UserFilePathes.PathBitmaps, "B" & i & ".png"), Imaging.ImageFormat.Png)
+            End Using
+        Next
+        Using frm As New frmThumbnail With {.BitmapOrVectorGraphic = "Bitmap", .PathImagesOrGlyphs = UserFilePathes.PathBitmaps}
+            frm.Show()
+            Invoke(frm, "pb_Click", Sender:=frm.Controls("pbThumbnail_3"))
+            frm.vsb.Value = 1 : frm.vsb.Value = 2
+            Dim First As String = frm.Controls("pbThumbnail_0").Tag.ToString
+            Assert.NotEqual(frm.Controls("pbThumbnail_3").Tag.ToString, First)
+            Invoke(frm, "btnApply_Click")
+            Assert.Equal(Path.GetFileName(First), frm.SelectedFileName)
+        End Using
+    End Sub
+
 End Class

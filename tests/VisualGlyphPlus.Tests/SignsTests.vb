@@ -165,4 +165,13 @@ Public Class SignsTests
         o.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub A_hex_code_too_long_for_an_integer_empties_the_decimal_box()
+        Dim f As frmVisualGlyph = NewDocument()
+        f.tbHex.Text = "1F" : Invoke(f, "tbHex_KeyUp", New KeyEventArgs(Keys.F))
+        Assert.Equal("31", f.tbDec.Text)
+        f.tbHex.Text = "123456789" : Invoke(f, "tbHex_KeyUp", New KeyEventArgs(Keys.D9))
+        Assert.Equal("", f.tbDec.Text)
+    End Sub
+
 End Class

@@ -90,4 +90,16 @@ Public Class TextsChartsImagesTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Text_effects_keep_their_font_style_when_opened_again()
+        Dim f As frmVisualGlyph = SignsTests.NewDocument()
+        TextEffectsPreview.FontString = "DejaVu Sans,48,Bold"
+        AnswerDialogs(Sub() Invoke(f, "btnTextEffects_Click"),
+                      Sub(d)
+                          CType(d, frmTextEffects).tbInputText.Text = "Maat"
+                          Invoke(d, "btnApply_Click")
+                      End Sub)
+        Assert.Equal("DejaVu Sans,48,Bold", TextEffectsPreview.FontString)
+    End Sub
+
 End Class
