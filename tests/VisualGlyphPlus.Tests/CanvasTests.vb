@@ -210,4 +210,15 @@ Public Class CanvasTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Rolling_the_wheel_forward_scrolls_the_page_up()
+        Dim f = MainForm()
+        Dim sv As VScrollProperties = f.pnlWritingArea.VerticalScroll
+        sv.Value = sv.Maximum \ 2
+        Dim Before As Integer = sv.Value
+        Invoke(f, "frmVisualGlyph_MouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))
+        Assert.True(sv.Value < Before)
+        sv.Value = 0
+    End Sub
+
 End Class

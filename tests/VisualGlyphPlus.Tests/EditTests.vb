@@ -128,4 +128,16 @@ Public Class EditTests
         FootBar.Hide()
     End Sub
 
+    <Fact>
+    Public Sub Undo_takes_back_a_new_page_counter_font_size()
+        Dim f As frmVisualGlyph = SignsTests.NewDocument()
+        Dim Size As Integer = PageCounter.FontSize
+        ' An opened file may leave the one-shot flag set that skips the next size change.
+        f.SuppressEvent = False
+        f.cbPagecountFontSize.Text = CStr(Size + 2)
+        Assert.Equal(Size + 2, PageCounter.FontSize)
+        Invoke(f, "btnUndo_Click")
+        Assert.Equal(Size, PageCounter.FontSize)
+    End Sub
+
 End Class

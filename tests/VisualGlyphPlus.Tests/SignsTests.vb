@@ -59,6 +59,26 @@ Public Class SignsTests
     End Sub
 
     <Fact>
+    Public Sub A_group_missing_its_last_sign_is_refused_and_stays_in_the_input_box()
+        Dim f As frmVisualGlyph = NewDocument()
+        Dim Said As List(Of String) = AnswerDialogs(Sub() TypeCodes(f, "A1/"), Nothing)
+        Assert.Contains(Said, Function(m) m.Contains("Invalid Input <A1/>"))
+        Assert.Equal("A1/", f.tbInputGlyphFoot.Text)
+    End Sub
+
+    <Fact>
+    Public Sub A_larger_font_size_keeps_the_frame_on_the_ink_of_the_sign()
+        Dim f As frmVisualGlyph = NewDocument()
+        TypeCodes(f, "A1")
+        f.ChangeFontsizeMultiSelected(30)
+        With ScreenObjects(0).Objects(0)
+            Assert.Equal(52, .FontSize)
+            Assert.InRange(.BoundingRectangle.X, .GlyphPosition.X + .BlackBox.X - 0.5F, .GlyphPosition.X + .BlackBox.X + 0.5F)
+            Assert.InRange(.BoundingRectangle.Y, .GlyphPosition.Y + .BlackBox.Y - 0.5F, .GlyphPosition.Y + .BlackBox.Y + 0.5F)
+        End With
+    End Sub
+
+    <Fact>
     Public Sub Right_to_left_mirrors_the_next_sign_and_moves_the_cursor_left()
         Dim f As frmVisualGlyph = NewDocument()
         f.btnRightToLeft_Click(Nothing, Nothing)
