@@ -180,4 +180,19 @@ Public Class DrawTests
         Assert.Equal("0,1", getOuterContours("DejaVu Sans", AscW("i")))
     End Sub
 
+    <Fact>
+    Public Sub PolygonAtTheTopLeftCornerGetsItsOwnFrame()
+        NewPage()
+        Dim Frame As RectangleF = getExactBoundsPolygon({New PointF(2, 2), New PointF(60, 2), New PointF(60, 40), New PointF(2, 40)}, 8)
+        Assert.InRange(Frame.Width, 58, 75)
+        Assert.InRange(Frame.Height, 38, 55)
+    End Sub
+
+    <Fact>
+    Public Sub BezierFrameEndsAtAnEntryOfOnePoint()
+        NewPage()
+        Dim Frame As RectangleF = getExactBoundsBeziers("10,10,20,0,30,0,40,10;40,10", New Rectangle(10, 10, 30, 1), New RectangleF(10, 0, 30, 10), 1)
+        Assert.InRange(Frame.Width, 25, 40)
+    End Sub
+
 End Class

@@ -140,4 +140,14 @@ Public Class EditTests
         Assert.Equal(Size, PageCounter.FontSize)
     End Sub
 
+    <Fact>
+    Public Sub An_arrow_key_in_the_page_number_box_with_nothing_selected_does_nothing()
+        Dim f As frmVisualGlyph = SignsTests.NewDocument()
+        f.Activate() : f.tbCurrentPage.Focus()
+        Application.DoEvents()
+        Assert.True(f.tbCurrentPage.Focused)
+        Assert.Equal(-1, SelectedObjects.Pointer(0))
+        Invoke(f, "frmVisualGlyph_KeyUp", New KeyEventArgs(Keys.Left))
+    End Sub
+
 End Class

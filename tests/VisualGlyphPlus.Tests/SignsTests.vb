@@ -194,4 +194,26 @@ Public Class SignsTests
         Assert.Equal("", f.tbDec.Text)
     End Sub
 
+    <Fact>
+    Public Sub A_sign_in_the_second_range_of_its_group_is_counted_from_that_range()
+        Dim f As frmVisualGlyph = NewDocument()
+        Dim Saved() As structGGSignList = arrSignList
+        Dim Group As New structGGSignList With {.GGPrefix = "Tst", .Hierarchy = "Tst", .GroupTitle = "Test", .SubRangeFrom = 1}
+        ' Numbers 1-2 at E000-E001, then 3-5 at E010-E012, as the loader numbers two ranges.
+        Group.GroupDefinition = {New structGroupDefinition With {.FontNumber = 1, .SubRangeFrom = 1, .SubRangeTo = 2, .FontPosFrom = &HE000, .FontPosTo = &HE001},
+                                 New structGroupDefinition With {.FontNumber = 1, .SubRangeFrom = 3, .SubRangeTo = 5, .FontPosFrom = &HE010, .FontPosTo = &HE012}}
+        arrSignList = Saved.Concat({Group}).ToArray()
+        Try
+            Assert.Equal(&HE010, TypeCodes(f, "Tst3").Single().Glyph)
+        Finally
+            arrSignList = Saved
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_sign_of_size_500_is_measured()
+        MainForm()
+        Assert.True(getGlyphMetric("vgPlus01", 500, &HE000, 0, False).Height > 100)
+    End Sub
+
 End Class
