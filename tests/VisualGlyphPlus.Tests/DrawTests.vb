@@ -195,4 +195,20 @@ Public Class DrawTests
         Assert.InRange(Frame.Width, 25, 40)
     End Sub
 
+    <Fact>
+    Public Sub BezierSegmentsKeepEightNumbersUnderADecimalComma()
+        Dim f As frmVisualGlyph = MainForm()
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            For Each Name As String In {"getBezierPoints", "calculateTwoBezierDragpoints"}
+                Dim m As Reflection.MethodInfo = GetType(frmVisualGlyph).GetMethod(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                Dim Args() As Object = If(Name = "getBezierPoints", New Object() {"0,0", 10.0F, 5.0F}, New Object() {"0,0,0,0,0,0,10,5"})
+                Assert.Equal("0,0,3.333333,1.666667,6.666667,3.333333,10,5", CStr(m.Invoke(f, Args)))
+            Next
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+    End Sub
+
 End Class
