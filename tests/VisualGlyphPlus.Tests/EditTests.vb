@@ -150,4 +150,17 @@ Public Class EditTests
         Invoke(f, "frmVisualGlyph_KeyUp", New KeyEventArgs(Keys.Left))
     End Sub
 
+    <Fact>
+    Public Sub An_empty_page_number_is_refused_and_double_pages_3_and_4_are_the_second_spread()
+        MainForm()
+        Assert.False(checkPagenumberFromUserInput(""))
+        Dim KeepDouble As Boolean = Page.DoublePage, KeepFirst As Integer = Page.NumberOfFirstPages, KeepStart As Integer = PageCounter.InitialPageNumber
+        Try
+            Page.DoublePage = True : Page.NumberOfFirstPages = 0 : PageCounter.InitialPageNumber = 1
+            Assert.Equal({0, 1, 1}, {get_iArrPagesPointer(2), get_iArrPagesPointer(3), get_iArrPagesPointer(4)})
+        Finally
+            Page.DoublePage = KeepDouble : Page.NumberOfFirstPages = KeepFirst : PageCounter.InitialPageNumber = KeepStart
+        End Try
+    End Sub
+
 End Class

@@ -47,6 +47,21 @@ Public Class TextsChartsImagesTests
     End Sub
 
     <Fact>
+    Public Sub An_empty_formatted_text_and_a_selection_back_to_its_start_are_drawn()
+        MainForm()
+        Using bmp As New Bitmap(200, 100), g As Graphics = Graphics.FromImage(bmp)
+            g.PageUnit = GraphicsUnit.Pixel
+            ConvertTextstringToArray("", 2)
+            calculateSignMetric(g)
+            ConvertTextstringToArray("tx" & vgTagTypeDelimiter & "abc", 2)
+            calculateSignMetric(g)
+            calculateLines(g, New RectangleF(0, 0, 200, 100))
+            FormattedTextBackground.SignPositionFrom = 3 : FormattedTextBackground.SignPositionTo = 0
+            DrawSelectedArea(g, New SizeF(200, 100))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub A_chart_is_placed_with_its_parts()
         Dim f As frmVisualGlyph = SignsTests.NewDocument()
         AnswerDialogs(Sub() Invoke(f, "btnCreateChart_Click"),
