@@ -1,6 +1,6 @@
 Imports System.IO
 
-' The bitmap glyph editor (job 17). It needs a saved document, which sits behind the activation
+' The bitmap glyph editor. It needs a saved document, which sits behind the activation
 ' check, so the document is written by SaveFile and the editor is opened by btnNewGlyph_Click.
 Public Class BitmapEditorTests
 

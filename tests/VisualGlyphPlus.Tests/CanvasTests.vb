@@ -1,5 +1,5 @@
 
-' The page canvas (issue 5; jobs 6, 8-12 and placing 13-16): the tools' buttons, then presses,
+' The page canvas: the tools' buttons, then presses,
 ' moves and releases on pbDraw0 through the form's own handlers.
 Public Class CanvasTests
 

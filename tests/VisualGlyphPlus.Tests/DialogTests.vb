@@ -1,6 +1,6 @@
 Imports System.IO
 
-' Options (29), page format (21), SVG export (26), clipboard (24), activation and admin (31). The
+' Options, page format, SVG export, clipboard, activation and admin. The
 ' gated buttons stay disabled in the test version, so those tests call the handlers' own code.
 Public Class DialogTests
 

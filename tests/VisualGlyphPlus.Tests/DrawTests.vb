@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Drawing.Drawing2D
 
-' Drawing the page objects (issue 6): brushes, shapes, signs, arrow lines, vector and bitmap
+' Drawing the page objects: brushes, shapes, signs, arrow lines, vector and bitmap
 ' glyphs, through the program's own routines.
 Public Class DrawTests
 

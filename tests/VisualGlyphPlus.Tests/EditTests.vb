@@ -1,4 +1,4 @@
-' Undo and redo, the internal clipboard, drawing order, pages and zoom (issue 9), through the main
+' Undo and redo, the internal clipboard, drawing order, pages and zoom, through the main
 ' window's own handlers on a new document.
 Public Class EditTests
 

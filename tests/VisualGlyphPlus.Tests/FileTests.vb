@@ -1,6 +1,6 @@
 Imports System.IO
 
-' Documents (job 27) and object export/import (job 25). The gated buttons stay disabled in the
+' Documents and object export/import. The gated buttons stay disabled in the
 ' test version, so the tests call the handlers' own code: SaveFile, ReadFile and the export and
 ' import handlers of the main window.
 Public Class FileTests

@@ -1,7 +1,7 @@
 Imports System.Drawing.Printing
 Imports System.Reflection
 
-' Print preview and print (28), printing a sign group (5). The printed pages are caught with a
+' Print preview and print, printing a sign group. The printed pages are caught with a
 ' PreviewPrintController on the program's PrintDocument, so they can be looked at.
 Public Class PrintTests
 

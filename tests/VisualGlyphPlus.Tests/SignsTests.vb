@@ -1,4 +1,4 @@
-' Sign entry, writing directions, new-sign settings and editing a placed sign (issue 7), through
+' Sign entry, writing directions, new-sign settings and editing a placed sign, through
 ' the main window's own handlers on a new document.
 Public Class SignsTests
 

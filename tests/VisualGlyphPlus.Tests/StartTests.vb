@@ -1,6 +1,6 @@
 Imports System.IO
 
-' The start (job 1) and help (job 32): the main window as My.MyApplication opens it, the sign
+' The start and help: the main window as My.MyApplication opens it, the sign
 ' definitions Load reads, and the help file F1 opens.
 Public Class StartTests
 

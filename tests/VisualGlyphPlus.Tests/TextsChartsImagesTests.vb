@@ -1,6 +1,6 @@
 Imports System.IO
 
-' Text effects, formatted text and charts (jobs 14, 15) and images (job 16): each is made through
+' Text effects, formatted text and charts and images: each is made through
 ' its button on the main window, then its Draw button is enabled and places it on the page.
 Public Class TextsChartsImagesTests
 
