@@ -714,10 +714,10 @@ next1Char:  ' next Character
 
     Private Sub tsbHTML_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbHTML.Click
         ' CREATE HTML
-        Dim sdf As String = CreateGGSSelectedItems()
+        Dim FileNameBase As String = CreateGGSSelectedItems()
         ' CreateGGSSelectedItems must run first. It fills GGSSelectedItems, which the export
         ' reads, and it returns the file name.
-        Dim ok As Boolean = CreateHTMLFile(sdf, "htm")
+        Dim ok As Boolean = CreateHTMLFile(FileNameBase, "htm")
 
     End Sub
 
@@ -728,8 +728,8 @@ next1Char:  ' next Character
     Private Sub tsbWord_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbWord.Click
         ' CREATE HTML ONLY FOR WORD
         If FontType = "CF" Then Exit Sub
-        Dim sdf As String = CreateGGSSelectedItems()
-        Dim ok As Boolean = CreateHTMLFile(sdf, "doc")
+        Dim FileNameBase As String = CreateGGSSelectedItems()
+        Dim ok As Boolean = CreateHTMLFile(FileNameBase, "doc")
 
     End Sub
 
@@ -868,10 +868,10 @@ next1Char:  ' next Character
         Dim t As Single = pd1.DefaultPageSettings.HardMarginY / 100 * 25.4
         g.TranslateTransform(-l, -t)
 
-        Dim ttt() As String = Split(tv.Tag.ToString, ",")
-        Dim vgName As String = ttt(0)
-        Dim SelectedFontName As String = ttt(1)
-        Dim iFontSize As Integer = CInt(ttt(4))
+        Dim TagFields() As String = Split(tv.Tag.ToString, ",")
+        Dim vgName As String = TagFields(0)
+        Dim SelectedFontName As String = TagFields(1)
+        Dim iFontSize As Integer = CInt(TagFields(4))
         Dim PrintString As String
 
         Dim ActualX As Single = 25
@@ -892,7 +892,7 @@ next1Char:  ' next Character
         Dim iRL As Integer = 0
         Dim iNumRows As Integer = 0
         ' Rows of 12 signs, each with its sigle below it.
-        For i As Integer = CInt(ttt(2)) To CInt(ttt(3))
+        For i As Integer = CInt(TagFields(2)) To CInt(TagFields(3))
             With SelectedGlyphArray(i)
                 Me.PrintString(g, ChrW(.FontPosition), vgFont, ActualX + iRL * 15, ActualY + iNumRows * 20)
                 Me.PrintString(g, .Sigle & .SubRangeFrom + i, ArialSmall, ActualX + iRL * 15, ActualY + iNumRows * 20 + 13)

@@ -159,8 +159,8 @@ Public Class frmOptions
     Private Sub picSignSpacing_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles picSignSpacing.Paint
         Dim gr As Graphics = e.Graphics
 
-        Dim yPosKuespis As Integer = 0
-        Dim xPosKuespis As Integer = 0
+        Dim yPosSigns As Integer = 0
+        Dim xPosReed As Integer = 0
         Dim glyph1 As String = "d"
         Dim glyph2 As String = "e"
         ' The spacing is a percentage of the 72 pt font height. For example, 18% gives 72 / 100 *
@@ -169,8 +169,8 @@ Public Class frmOptions
         Dim additionalSpace As Integer = GlyphFontHeight / 100 * tbSignSpacing.Value
 
         gr.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
-        gr.DrawString(glyph1, GlyphFont, System.Drawing.Brushes.Black, xPosKuespis, yPosKuespis)
-        gr.DrawString(glyph2, GlyphFont, System.Drawing.Brushes.Black, Owl.LeftPositionOfOwl + additionalSpace, yPosKuespis)
+        gr.DrawString(glyph1, GlyphFont, System.Drawing.Brushes.Black, xPosReed, yPosSigns)
+        gr.DrawString(glyph2, GlyphFont, System.Drawing.Brushes.Black, Owl.LeftPositionOfOwl + additionalSpace, yPosSigns)
     End Sub
 
     Private Sub tbSignSpacing_Scroll(sender As System.Object, e As System.EventArgs) Handles tbSignSpacing.Scroll

@@ -329,7 +329,7 @@ Partial Public Class frmVisualGlyph
 #Region "Editing a GGroup"
 
     Sub CreateEditGlyphGroup(ByVal GGSigle As String)
-        Dim wspType As Integer
+        Dim SelectedPointer As Integer
 
 
         If DragObjects(pbDrawIndex).Objects(1).State = -1 Then
@@ -338,13 +338,13 @@ Partial Public Class frmVisualGlyph
         End If
 
         With SelectedObjects
-            wspType = .Pointer(0)
+            SelectedPointer = .Pointer(0)
             ' Exactly one selected object is required.
             If .Pointer.Length <> 1 Then
                 GeneralMessage("E02.21.02", "Select ONE Hieroglyph")
                 Exit Sub
             End If
-            If Not isGlyph(wspType) Then
+            If Not isGlyph(SelectedPointer) Then
                 GeneralMessage("E02.21.03", "Select a Hieroglyph")
                 Exit Sub
             End If
@@ -353,9 +353,9 @@ Partial Public Class frmVisualGlyph
                 tbEditGlyph.Focus()
                 Exit Sub
             End If
-            wspType = .Pointer(0)
+            SelectedPointer = .Pointer(0)
 
-            With ScreenObjects(pbDrawIndex).Objects(wspType)
+            With ScreenObjects(pbDrawIndex).Objects(SelectedPointer)
 
                 ' The type is checked again here, so only types 1 to 4 reach ChangeGlyphValue.
                 Select Case .Type

@@ -642,12 +642,12 @@ Module modFormattedText
         Dim TextItem As structTextItem
         Dim iTextItem As Integer
         Dim newItem As Boolean
-        Dim zzCollector As System.Text.StringBuilder
-        zzCollector = New System.Text.StringBuilder()
+        Dim TextBuilder As System.Text.StringBuilder
+        TextBuilder = New System.Text.StringBuilder()
         Dim lastValidDelimiter As String
         Dim GlyphGroupHeight As Single
 
-        zzCollector.Clear()
+        TextBuilder.Clear()
         lastValidDelimiter = ""
         newItem = True
         ' A run of consecutive vgSign items is written as one tx item. Any other item ends the
@@ -660,54 +660,54 @@ Module modFormattedText
                         newItem = False
                         ' lastValidDelimiter is empty before the first item, so the string never
                         ' starts with °.
-                        zzCollector.Append(lastValidDelimiter)
-                        zzCollector.Append("tx" & vgTagTypeDelimiter)
+                        TextBuilder.Append(lastValidDelimiter)
+                        TextBuilder.Append("tx" & vgTagTypeDelimiter)
                         lastValidDelimiter = vgSubItemDelimiter
                     End If
                     ' A sign equal to ° or ¤ would split the item when the string is parsed again.
-                    zzCollector.Append(TextItem.Item)
+                    TextBuilder.Append(TextItem.Item)
                 Case modFormattedText.vgGlyphGroup
                     newItem = True
-                    zzCollector.Append(lastValidDelimiter)
+                    TextBuilder.Append(lastValidDelimiter)
                     lastValidDelimiter = vgSubItemDelimiter
-                    zzCollector.Append("hg" & vgTagTypeDelimiter)
+                    TextBuilder.Append("hg" & vgTagTypeDelimiter)
                     ' The numbers are written with the invariant culture, as
                     ' ConvertTextstringToArray reads them back.
-                    zzCollector.Append(TextItem.SignAscent.ToString(CultureInfo.InvariantCulture))
-                    zzCollector.Append(",")
-                    zzCollector.Append(TextItem.SignHeight.ToString(CultureInfo.InvariantCulture))
-                    zzCollector.Append(",")
-                    zzCollector.Append(TextItem.SignWidth.ToString(CultureInfo.InvariantCulture))
-                    zzCollector.Append(";")
-                    zzCollector.Append(TextItem.Item)
+                    TextBuilder.Append(TextItem.SignAscent.ToString(CultureInfo.InvariantCulture))
+                    TextBuilder.Append(",")
+                    TextBuilder.Append(TextItem.SignHeight.ToString(CultureInfo.InvariantCulture))
+                    TextBuilder.Append(",")
+                    TextBuilder.Append(TextItem.SignWidth.ToString(CultureInfo.InvariantCulture))
+                    TextBuilder.Append(";")
+                    TextBuilder.Append(TextItem.Item)
                 Case modFormattedText.vgFontName
                     newItem = True
-                    zzCollector.Append(lastValidDelimiter)
+                    TextBuilder.Append(lastValidDelimiter)
                     lastValidDelimiter = vgSubItemDelimiter
-                    zzCollector.Append("fn" & vgTagTypeDelimiter)
-                    zzCollector.Append(TextItem.Item)
+                    TextBuilder.Append("fn" & vgTagTypeDelimiter)
+                    TextBuilder.Append(TextItem.Item)
                 Case modFormattedText.vgFontSize
                     newItem = True
-                    zzCollector.Append(lastValidDelimiter)
+                    TextBuilder.Append(lastValidDelimiter)
                     lastValidDelimiter = vgSubItemDelimiter
-                    zzCollector.Append("fs" & vgTagTypeDelimiter)
-                    zzCollector.Append(TextItem.Item)
+                    TextBuilder.Append("fs" & vgTagTypeDelimiter)
+                    TextBuilder.Append(TextItem.Item)
                 Case modFormattedText.vgFontStyle
                     newItem = True
-                    zzCollector.Append(lastValidDelimiter)
+                    TextBuilder.Append(lastValidDelimiter)
                     lastValidDelimiter = vgSubItemDelimiter
-                    zzCollector.Append("st" & vgTagTypeDelimiter)
-                    zzCollector.Append(TextItem.Item)
+                    TextBuilder.Append("st" & vgTagTypeDelimiter)
+                    TextBuilder.Append(TextItem.Item)
                 Case modFormattedText.vgCr
                     newItem = True
-                    zzCollector.Append(lastValidDelimiter)
+                    TextBuilder.Append(lastValidDelimiter)
                     lastValidDelimiter = vgSubItemDelimiter
-                    zzCollector.Append("Cr" & vgTagTypeDelimiter)
-                    zzCollector.Append(TextItem.Item)
+                    TextBuilder.Append("Cr" & vgTagTypeDelimiter)
+                    TextBuilder.Append(TextItem.Item)
                 Case modFormattedText.vgHyphen
             End Select
         Next iTextItem
-        FormattedTextBackground.FormattedTextString = zzCollector.ToString()
+        FormattedTextBackground.FormattedTextString = TextBuilder.ToString()
     End Sub
 
     '***************************************************************************

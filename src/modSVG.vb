@@ -45,7 +45,7 @@ Partial Module modSVG
     ''' into a path. One path is written per glyph.
     ''' </summary>
     Public Sub SelectedObjectsToSvgObjects(ByVal SelectionFrameF As RectangleF)
-        Dim FontName As String, Gleef As Integer, FontSz As Single
+        Dim FontName As String, GlyphCode As Integer, FontSz As Single
         Dim SelectionDeteted As Boolean = False
         Dim myFont As System.Drawing.Font
         Dim i, indexName, Index As Integer
@@ -89,7 +89,7 @@ Partial Module modSVG
                 'Save polygons
                 If .Type = 1 Then
                     indexName = .iFontName
-                    Gleef = .Glyph
+                    GlyphCode = .Glyph
                     FontSz = .FontSize
                     FontName = arrFontNames(indexName).FontName
 
@@ -98,7 +98,7 @@ Partial Module modSVG
                     ' size.
                     myFont = New Font(FontName, FontSz, getFontStyleFromFontName(FontName), GraphicsUnit.Pixel)
 
-                    FontSignToVectorGraphic(myFont, ChrW(Gleef), drawLoc, True, svgBoundingRectF.Width, svgBoundingRectF.Height)
+                    FontSignToVectorGraphic(myFont, ChrW(GlyphCode), drawLoc, True, svgBoundingRectF.Width, svgBoundingRectF.Height)
                     ' This runs before mirroring, so ContourLeft and ContourWidth describe the
                     ' unmirrored glyph.
                     getContourLeftandWidth()
