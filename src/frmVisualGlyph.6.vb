@@ -13,15 +13,13 @@ Partial Public Class frmVisualGlyph
     ''' </summary>
     Private Sub PrepareContextMenu(ByRef e As System.Windows.Forms.MouseEventArgs)
 
-        Const TrueValue As Boolean = True
-        Const FalseValue As Boolean = False
-        mnuObjects01.Visible = FalseValue
-        mnuObjects02.Visible = FalseValue
-        mnuObjects03.Visible = FalseValue
-        mnuObjects04.Visible = FalseValue
-        mnuObjects05.Visible = FalseValue
-        mnuObjects06.Visible = FalseValue
-        mnuObjects07.Visible = FalseValue
+        mnuObjects01.Visible = False
+        mnuObjects02.Visible = False
+        mnuObjects03.Visible = False
+        mnuObjects04.Visible = False
+        mnuObjects05.Visible = False
+        mnuObjects06.Visible = False
+        mnuObjects07.Visible = False
         ' The mnuObjects items are shared by all object types and get new captions per type. Every
         ' call therefore hides them all first and puts back the "Delete" caption. A branch only
         ' needs to show the items it uses, and items it leaves alone stay hidden even if their
@@ -77,9 +75,9 @@ Partial Public Class frmVisualGlyph
 
                 Select Case boItems_OneType
                     Case False
-                        mnuMultiSelectedFontsize.Visible = FalseValue
-                        mnuMultiSelectedGlyphStyle.Visible = FalseValue
-                        mnuMultiSelectedMirror.Visible = FalseValue
+                        mnuMultiSelectedFontsize.Visible = False
+                        mnuMultiSelectedGlyphStyle.Visible = False
+                        mnuMultiSelectedMirror.Visible = False
                         cmsMultiSelectedObjects.Show(pbDraw(pbDrawIndex), New System.Drawing.Point(e.X, e.Y))
 
                     Case True
@@ -93,15 +91,15 @@ Partial Public Class frmVisualGlyph
                                 ' open general menu if one type and
                                 ' all selected items are vector symbols
                                 '------------------------------------------
-                                mnuMultiSelectedFontsize.Visible = TrueValue
-                                mnuMultiSelectedGlyphStyle.Visible = TrueValue
-                                mnuMultiSelectedMirror.Visible = TrueValue
+                                mnuMultiSelectedFontsize.Visible = True
+                                mnuMultiSelectedGlyphStyle.Visible = True
+                                mnuMultiSelectedMirror.Visible = True
                                 cmsMultiSelectedObjects.Show(pbDraw(pbDrawIndex), New System.Drawing.Point(e.X, e.Y))
 
                             Case True
-                                mnuMultiSelectedFontsize.Visible = FalseValue
-                                mnuMultiSelectedGlyphStyle.Visible = FalseValue
-                                mnuMultiSelectedMirror.Visible = FalseValue
+                                mnuMultiSelectedFontsize.Visible = False
+                                mnuMultiSelectedGlyphStyle.Visible = False
+                                mnuMultiSelectedMirror.Visible = False
                                 cmsMultiSelectedObjects.Show(pbDraw(pbDrawIndex), New System.Drawing.Point(e.X, e.Y))
 
                         End Select
@@ -122,8 +120,8 @@ Partial Public Class frmVisualGlyph
                     ' shows it.
                     Case Is = ObjectTypes.Obj_Line
 
-                        mnuObjects01.Visible = TrueValue
-                        mnuGlyphsLineWidth.Visible = FalseValue
+                        mnuObjects01.Visible = True
+                        mnuGlyphsLineWidth.Visible = False
                         cmsEditGlyphs.Show(pbDraw(pbDrawIndex), New System.Drawing.Point(e.X, e.Y))
 
 
@@ -131,17 +129,17 @@ Partial Public Class frmVisualGlyph
                         ObjectTypes.Obj_Squiggle, _
                         ObjectTypes.Obj_Polygon
 
-                        mnuObjects01.Visible = TrueValue
-                        mnuGlyphsLineWidth.Visible = TrueValue
+                        mnuObjects01.Visible = True
+                        mnuGlyphsLineWidth.Visible = True
                         cmsEditGlyphs.Show(pbDraw(pbDrawIndex), New System.Drawing.Point(e.X, e.Y))
 
                     Case Is = ObjectTypes.Obj_Oval
 
-                        mnuObjects01.Visible = TrueValue
-                        mnuObjects02.Visible = TrueValue
-                        mnuObjects03.Visible = TrueValue
-                        mnuObjects04.Visible = TrueValue
-                        mnuObjects05.Visible = TrueValue
+                        mnuObjects01.Visible = True
+                        mnuObjects02.Visible = True
+                        mnuObjects03.Visible = True
+                        mnuObjects04.Visible = True
+                        mnuObjects05.Visible = True
 
                         mnuObjects02.Text = "Border"
                         mnuObjects03.Text = "Filling"
@@ -153,14 +151,14 @@ Partial Public Class frmVisualGlyph
                          ObjectTypes.Obj_RoundRectangle, _
                          ObjectTypes.Obj_Pie
 
-                        mnuObjects01.Visible = TrueValue
-                        mnuObjects02.Visible = TrueValue
-                        mnuObjects03.Visible = TrueValue
+                        mnuObjects01.Visible = True
+                        mnuObjects02.Visible = True
+                        mnuObjects03.Visible = True
 
                         mnuObjects02.Text = "Border"
                         mnuObjects03.Text = "Filling"
                         mnuObjects04.Text = "Rows / Cols"
-                        mnuObjects04.Visible = TrueValue
+                        mnuObjects04.Visible = True
                         cmsEditObjects.Show(pbDraw(pbDrawIndex), New System.Drawing.Point(e.X, e.Y))
 
                     ' Only Delete and Rows / Cols are shown here; the Border and Filling items
@@ -169,15 +167,15 @@ Partial Public Class frmVisualGlyph
                          ObjectTypes.Obj_SharpEdgesRectangle, _
                          ObjectTypes.Obj_RoundEdgesCorner
 
-                        mnuObjects01.Visible = TrueValue
+                        mnuObjects01.Visible = True
                         mnuObjects04.Text = "Rows / Cols"
-                        mnuObjects04.Visible = TrueValue
+                        mnuObjects04.Visible = True
                         cmsEditObjects.Show(pbDraw(pbDrawIndex), New System.Drawing.Point(e.X, e.Y))
 
                     Case ObjectTypes.Obj_Pool, _
                          ObjectTypes.Obj_Eraser
 
-                        mnuObjects01.Visible = TrueValue
+                        mnuObjects01.Visible = True
                         cmsEditObjects.Show(pbDraw(pbDrawIndex), New System.Drawing.Point(e.X, e.Y))
 
                     ' This To range matches every type value from TypeWheel01 through TypeWheel08
@@ -188,9 +186,9 @@ Partial Public Class frmVisualGlyph
                          ObjectTypes.Obj_FreeShape, _
                          ObjectTypes.Obj_BezierCurve3Points
 
-                        mnuObjects01.Visible = TrueValue
-                        mnuObjects02.Visible = TrueValue
-                        mnuObjects03.Visible = TrueValue
+                        mnuObjects01.Visible = True
+                        mnuObjects02.Visible = True
+                        mnuObjects03.Visible = True
 
                         mnuObjects02.Text = "Border"
                         mnuObjects03.Text = "Filling"
@@ -206,8 +204,8 @@ Partial Public Class frmVisualGlyph
                          ObjectTypes.Obj_BezierLine, _
                          ObjectTypes.Obj_DimensionLine
 
-                        mnuObjects01.Visible = TrueValue
-                        mnuObjects02.Visible = TrueValue
+                        mnuObjects01.Visible = True
+                        mnuObjects02.Visible = True
 
                         mnuObjects02.Text = "Border"
                         ' Only the three arrow types get the Arrow Head item. For the other line
@@ -219,20 +217,20 @@ Partial Public Class frmVisualGlyph
                                 ObjectTypes.Obj_BendedArrow
 
                                 mnuObjects03.Text = "Arrow Head"
-                                mnuObjects03.Visible = TrueValue
+                                mnuObjects03.Visible = True
                         End Select
                         cmsEditObjects.Show(pbDraw(pbDrawIndex), New System.Drawing.Point(e.X, e.Y))
 
 
                     Case ObjectTypes.Obj_ComplexGlyph
 
-                        mnuObjects01.Visible = TrueValue
-                        mnuObjects02.Visible = TrueValue
-                        mnuObjects03.Visible = TrueValue
-                        mnuObjects04.Visible = TrueValue
-                        mnuObjects05.Visible = TrueValue
-                        mnuObjects06.Visible = TrueValue
-                        mnuObjects07.Visible = TrueValue
+                        mnuObjects01.Visible = True
+                        mnuObjects02.Visible = True
+                        mnuObjects03.Visible = True
+                        mnuObjects04.Visible = True
+                        mnuObjects05.Visible = True
+                        mnuObjects06.Visible = True
+                        mnuObjects07.Visible = True
 
                         mnuObjects02.Text = "Border"
                         mnuObjects03.Text = "Filling"
@@ -249,8 +247,8 @@ Partial Public Class frmVisualGlyph
 
                     Case ObjectTypes.Obj_FormattedText
 
-                        mnuObjects01.Visible = TrueValue
-                        mnuObjects02.Visible = TrueValue
+                        mnuObjects01.Visible = True
+                        mnuObjects02.Visible = True
                         mnuObjects01.Text = "Delete"
                         mnuObjects02.Text = "Edit Formatted Text"
 
@@ -258,8 +256,8 @@ Partial Public Class frmVisualGlyph
 
                     Case ObjectTypes.Obj_Text
 
-                        mnuObjects01.Visible = TrueValue
-                        mnuObjects02.Visible = TrueValue
+                        mnuObjects01.Visible = True
+                        mnuObjects02.Visible = True
                         mnuObjects01.Text = "Delete"
                         mnuObjects02.Text = "Edit Text Effects"
 
@@ -267,8 +265,8 @@ Partial Public Class frmVisualGlyph
 
                     Case ObjectTypes.Obj_Chart
 
-                        mnuObjects01.Visible = TrueValue
-                        mnuObjects02.Visible = TrueValue
+                        mnuObjects01.Visible = True
+                        mnuObjects02.Visible = True
                         mnuObjects01.Text = "Delete"
                         mnuObjects02.Text = "Edit Chart"
                         cmsEditObjects.Show(pbDraw(pbDrawIndex), New System.Drawing.Point(e.X, e.Y))
@@ -288,9 +286,9 @@ Partial Public Class frmVisualGlyph
                             Exit Sub
                         End If
 
-                        mnuObjects01.Visible = TrueValue
-                        mnuObjects02.Visible = TrueValue
-                        mnuObjects03.Visible = TrueValue
+                        mnuObjects01.Visible = True
+                        mnuObjects02.Visible = True
+                        mnuObjects03.Visible = True
 
                         mnuObjects01.Text = "Delete"
                         mnuObjects02.Text = "Alpha"
@@ -309,8 +307,8 @@ Partial Public Class frmVisualGlyph
                             Exit Sub
                         End If
 
-                        mnuObjects01.Visible = TrueValue
-                        mnuObjects02.Visible = TrueValue
+                        mnuObjects01.Visible = True
+                        mnuObjects02.Visible = True
 
                         mnuObjects01.Text = "Delete"
                         mnuObjects02.Text = "Transparency"
@@ -327,8 +325,8 @@ Partial Public Class frmVisualGlyph
                             Exit Sub
                         End If
 
-                        mnuObjects01.Visible = TrueValue
-                        mnuObjects02.Visible = TrueValue
+                        mnuObjects01.Visible = True
+                        mnuObjects02.Visible = True
 
                         mnuObjects01.Text = "Delete"
                         mnuObjects02.Text = "Edit Vector Glyph"
@@ -338,7 +336,7 @@ Partial Public Class frmVisualGlyph
                     Case ObjectTypes.Obj_EdgeRadius, _
                          ObjectTypes.Obj_MeasureAngle
 
-                        mnuObjects01.Visible = TrueValue
+                        mnuObjects01.Visible = True
                         mnuObjects01.Text = "Delete"
                         cmsEditObjects.Show(pbDraw(pbDrawIndex), New System.Drawing.Point(e.X, e.Y))
                         pbDraw(pbDrawIndex).Invalidate()
@@ -347,7 +345,7 @@ Partial Public Class frmVisualGlyph
                          ObjectTypes.Obj_LineArrow, _
                          ObjectTypes.Obj_CustomShape
 
-                        mnuObjects01.Visible = TrueValue
+                        mnuObjects01.Visible = True
                         mnuObjects01.Text = "Delete"
                         cmsEditObjects.Show(pbDraw(pbDrawIndex), New System.Drawing.Point(e.X, e.Y))
                         pbDraw(pbDrawIndex).Invalidate()

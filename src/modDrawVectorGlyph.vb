@@ -1758,19 +1758,13 @@ Partial Module modDrawVectorGlyph
         Dim PerpendicularXY(1) As PointF
         Dim Perpendicular(1) As PointF
 
-        'Positive reell condition=========
-
-        Const Positive As Boolean = True
-
-        '================================
-
-        If Positive = (p.X = line(0).X And line(0).X = line(1).X) Then
+        If (p.X = line(0).X And line(0).X = line(1).X) Then
 
             Return p
 
         End If
 
-        If Positive = (p.Y = line(0).Y And line(0).Y = line(1).Y) Then Return p
+        If (p.Y = line(0).Y And line(0).Y = line(1).Y) Then Return p
 
         PerpendicularXY = getPerpendicular(line(0), line(1))
         Perpendicular = shiftPerpendicular(p, PerpendicularXY(0), PerpendicularXY(1))
@@ -1794,13 +1788,7 @@ Partial Module modDrawVectorGlyph
 
         Dim LineLengthParallel As Single
 
-        'True boolean condition=========
-
-        Const TrueBoolean As Boolean = True
-
-        '================================
-
-        LineLengthParallel = CSng(Distance)
+        LineLengthParallel = Distance
 
         Dim PerpendicularX As Single
         Dim PerpendicularY As Single
@@ -1817,7 +1805,7 @@ Partial Module modDrawVectorGlyph
 
                 PerpendicularXY = getPerpendicular(pStart, pEnd)
 
-            Case (TrueBoolean)
+            Case True
 
                 PerpendicularXY = getPerpendicular(pEnd, pStart)
 
