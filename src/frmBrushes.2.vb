@@ -394,7 +394,7 @@ Partial Public Class frmBrushes
 
         ' Same rounding as in setTbSolidBrush; the gray slider shows the plain mean of the three
         ' channels.
-        Dim Gray As Integer = (CInt(Red) + Green + Blue) / 3
+        Dim Gray As Integer = (Red + Green + Blue) / 3
 
         tbSolidBrushGray.Value = Gray
         lblSolidBrushGray.Text = Gray.ToString

@@ -718,7 +718,7 @@ Public Class frmFormattedText
                 Exit Sub
             End If
 
-            insertTagBeforeAndAfterSelection(4, CStr(cbFontSize.Text))
+            insertTagBeforeAndAfterSelection(4, cbFontSize.Text)
             Call calculateSignMetric(gPbDraw)
             Call calculateLines(gPbDraw, New Rectangle(0, 0, pbDraw.Width, pbDraw.Height))
             modFormattedText.FormattedTextBackground.ShowCursor = True
@@ -790,7 +790,7 @@ Public Class frmFormattedText
             If aktuellerTyp = TagType Then
                 ' nach dem Aufsuchen des vorherigen Tags kommt der gleiche Typ noch einmal, Tag wird ersetzt, da Dubletten vermieden werden sollen
                 textItem2.Item = TagContent
-                modFormattedText.ArrayListTextItem(SignPositionFrom - vorEinfuege) = CType(textItem2, Object)
+                modFormattedText.ArrayListTextItem(SignPositionFrom - vorEinfuege) = textItem2
 
 
             Else    ' Tausch bzw. Einfügen
@@ -921,7 +921,7 @@ Public Class frmFormattedText
                         Exit For
                     Case 2
                         'glyph only
-                        arrHieroglyphs = (CType(structTextItem.Item, String)).Split(CType(";", Char))
+                        arrHieroglyphs = structTextItem.Item.Split(CType(";", Char))
                         hieroglyphs = arrHieroglyphs(0)
 
                         structTextItem = ResizeGlyphGroupLeftToRight(gPbDraw, hieroglyphs, newFontSize)
@@ -946,7 +946,7 @@ Public Class frmFormattedText
             suppressEvent = False
 
         Else
-            insertTagBeforeAndAfterSelection(3, CStr(cbFontNames.Text))
+            insertTagBeforeAndAfterSelection(3, cbFontNames.Text)
             picFontSigns.Invalidate()
         End If
     End Sub

@@ -252,7 +252,7 @@ Public Class frmThumbnail
                         Dim bmLocal As Bitmap = CType(bm.Clone, Bitmap)
                         bmLocal.MakeTransparent()
                         Dim oldImage As Image = pbArrThumbnails(pbIndex).BackgroundImage
-                        pbArrThumbnails(pbIndex).BackgroundImage = CType(bmLocal, Image)
+                        pbArrThumbnails(pbIndex).BackgroundImage = bmLocal
                         If oldImage IsNot Nothing Then oldImage.Dispose()
                         pbArrThumbnails(pbIndex).Visible = True
 

@@ -510,7 +510,7 @@ Partial Module modCurveBounds
             Next
 
             'test left border
-            ixLeft = CInt(PosRect.X)
+            ixLeft = PosRect.X
             Rad = ixLeft 'get starting value from rectangle
             Dist = Math.Max(ixLeft - difference, 0)
             For x = Rad To Dist Step -1
@@ -529,7 +529,7 @@ Partial Module modCurveBounds
             Next
 
             'test right border
-            ixRight = CInt(PosRect.X) + CInt(PosRect.Width)
+            ixRight = PosRect.X + PosRect.Width
             Rad = ixRight 'get starting value from rectangle
             Dist = ixRight + difference
             For x = Rad To Dist
@@ -581,7 +581,7 @@ Partial Module modCurveBounds
         bmpBounds = New Rectangle(0, 0, bmpWidth, bmpHeight)
 
         'Load bmp into Bitmap Data
-        bmpByteArray = CType(bmpBytes.LockBits(bmpBounds, System.Drawing.Imaging.ImageLockMode.ReadWrite, System.Drawing.Imaging.PixelFormat.Format24bppRgb), System.Drawing.Imaging.BitmapData)
+        bmpByteArray = bmpBytes.LockBits(bmpBounds, System.Drawing.Imaging.ImageLockMode.ReadWrite, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
 
         'Set the Global number of cols and rows
         NumberOfCols = bmpByteArray.Stride

@@ -8,7 +8,7 @@ Module modRegistry
         Try
             Using crkSoftware As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software", True)
                 Using crkKey As Microsoft.Win32.RegistryKey = crkSoftware.CreateSubKey("VisualGlyphPlus")
-                    crkKey.SetValue(Key, CType(Value, String))
+                    crkKey.SetValue(Key, Value)
                 End Using
             End Using
             WriteToRegistry = True
