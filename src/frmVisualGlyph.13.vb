@@ -410,7 +410,7 @@ Partial Public Class frmVisualGlyph
         With frmEditProperties
             .Left = Me.mnuMultiSelectedFontsize.GetCurrentParent.Left
             .Top = Me.mnuMultiSelectedFontsize.GetCurrentParent.Top
-            .EditObject = vgMarginObject
+            .EditObject = 10
             .Fontsize = 1
             .rbEditDesignNone.Checked = True
             .ShowDialog()

@@ -8,9 +8,9 @@ Partial Public Class frmVisualGlyph
   Inherits System.Windows.Forms.Form
 
   Public Sub InitializeWritingDirection()
-    ' Writing directions are stored offset by vgMarginObject, so 0 to 5 map to the six buttons.
+    ' Writing directions are stored offset by vgLeftToRight, so 0 to 5 map to the six buttons.
     ' Any other value does nothing.
-    Select Case Glyph.CurrentWritingDirection - vgMarginObject
+    Select Case Glyph.CurrentWritingDirection - vgLeftToRight
       Case 0
         ' The click handlers are called with Nothing, so they must not use sender or e.
         btnLeftToRight_Click(Nothing, Nothing)
@@ -51,7 +51,7 @@ Partial Public Class frmVisualGlyph
       .btnVertikal90.ForeColor = Color.DarkGray
       .btnVertikalRotate90Mirror.ForeColor = Color.DarkGray
 
-      Select Case Glyph.CurrentWritingDirection - vgMarginObject
+      Select Case Glyph.CurrentWritingDirection - vgLeftToRight
         ' Directions 0 to 3 use automatic line breaks, and the two vertical ones use manual
         ' breaks.
         Case 0

@@ -238,7 +238,7 @@ Partial Public Class frmVisualGlyph
     ''' </summary>
     Private Sub pbPreviewCartouche_Paint(sender As Object, e As PaintEventArgs) Handles pbCartouchePreview.Paint
 
-        Dim M As Integer = vgMarginObject
+        Dim M As Integer = 10
         Dim GP As New GraphicsPath
         Dim GPC As New GraphicsPath
         Dim B As Brush = Nothing

@@ -42,9 +42,9 @@ Partial Public Class frmVisualGlyph
             ' The gray has equal R, G and B, so R alone decides contrast: below 128 the label is
             ' white, otherwise black.
             If c.R < 128 Then
-                g.DrawString("Apply", f, Brushes.White, New Point(45, vgPageObject))
+                g.DrawString("Apply", f, Brushes.White, New Point(45, 11))
             Else
-                g.DrawString("Apply", f, Brushes.Black, New Point(45, vgPageObject))
+                g.DrawString("Apply", f, Brushes.Black, New Point(45, 11))
             End If
             f.Dispose()
             b.Dispose()
@@ -615,9 +615,9 @@ Partial Public Class frmVisualGlyph
     End Sub
     Private Sub pbChart_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pbChart.Paint
         If chart.Percent Is Nothing Then Exit Sub
-        ' The rectangle is inset 5 pixels on each side, and vgMarginObject (10) is the two margins
+        ' The rectangle is inset 5 pixels on each side, and 10 is the two margins
         ' together. The rectangle is written back into chart on every paint.
-        Dim r As New Rectangle(5, 5, pbChart.Width - vgMarginObject, pbChart.Height - vgMarginObject)
+        Dim r As New Rectangle(5, 5, pbChart.Width - 10, pbChart.Height - 10)
         chart.BoundingRectangle = r
         DrawChart(e.Graphics, chart, "Screen", 1)
     End Sub

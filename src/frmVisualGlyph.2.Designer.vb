@@ -11,7 +11,7 @@ Partial Class frmVisualGlyph
         Me.btnGuidelinesTable.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
         Me.btnGuidelinesTable.Font = New System.Drawing.Font("vgPlus01", 24.0!)
         Me.btnGuidelinesTable.ForeColor = System.Drawing.Color.DeepSkyBlue
-        Me.btnGuidelinesTable.Location = New System.Drawing.Point(vgMarginObject, 19)
+        Me.btnGuidelinesTable.Location = New System.Drawing.Point(10, 19)
         Me.btnGuidelinesTable.Name = "btnGuidelinesTable"
         Me.btnGuidelinesTable.Size = New System.Drawing.Size(35, 35)
         Me.btnGuidelinesTable.TabIndex = 2
@@ -270,7 +270,7 @@ Partial Class frmVisualGlyph
         Me.btnClipBoardBitmap.Location = New System.Drawing.Point(64, 14)
         Me.btnClipBoardBitmap.Name = "btnClipBoardBitmap"
         Me.btnClipBoardBitmap.Size = New System.Drawing.Size(25, 25)
-        Me.btnClipBoardBitmap.TabIndex = vgMarginObject
+        Me.btnClipBoardBitmap.TabIndex = 10
         Me.ToolTips.SetToolTip(Me.btnClipBoardBitmap, "Copy as Bitmap")
         Me.btnClipBoardBitmap.UseVisualStyleBackColor = True
         Me.btnClipBoardToWord.AutoSize = True
@@ -315,7 +315,7 @@ Partial Class frmVisualGlyph
         Me.btnClipToBoardWordClip.Location = New System.Drawing.Point(35, 14)
         Me.btnClipToBoardWordClip.Name = "btnClipToBoardWordClip"
         Me.btnClipToBoardWordClip.Size = New System.Drawing.Size(27, 26)
-        Me.btnClipToBoardWordClip.TabIndex = vgPageObject
+        Me.btnClipToBoardWordClip.TabIndex = 11
         Me.ToolTips.SetToolTip(Me.btnClipToBoardWordClip, "Copy as Vector Graphics (All Visible Objects in Frame)")
         Me.btnClipToBoardWordClip.UseVisualStyleBackColor = True
         Me.btnImageSelect.BackColor = System.Drawing.Color.Transparent
@@ -464,7 +464,7 @@ Partial Class frmVisualGlyph
         Me.btnGlyphPropLeftRightClick.UseVisualStyleBackColor = True
         Me.btnResetVectorGlyph.AutoSize = True
         Me.btnResetVectorGlyph.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnResetVectorGlyph.Location = New System.Drawing.Point(5, vgMarginObject)
+        Me.btnResetVectorGlyph.Location = New System.Drawing.Point(5, 10)
         Me.btnResetVectorGlyph.Name = "btnResetVectorGlyph"
         Me.btnResetVectorGlyph.Size = New System.Drawing.Size(122, 23)
         Me.btnResetVectorGlyph.TabIndex = 44
@@ -663,14 +663,14 @@ Partial Class frmVisualGlyph
         Me.btnRotate180.Location = New System.Drawing.Point(67, 19)
         Me.btnRotate180.Name = "btnRotate180"
         Me.btnRotate180.Size = New System.Drawing.Size(37, 27)
-        Me.btnRotate180.TabIndex = vgMarginObject
+        Me.btnRotate180.TabIndex = 10
         Me.btnRotate180.Text = "180"
         Me.btnRotate180.UseVisualStyleBackColor = True
         Me.btnRotate270.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnRotate270.Location = New System.Drawing.Point(105, 19)
         Me.btnRotate270.Name = "btnRotate270"
         Me.btnRotate270.Size = New System.Drawing.Size(37, 27)
-        Me.btnRotate270.TabIndex = vgPageObject
+        Me.btnRotate270.TabIndex = 11
         Me.btnRotate270.Text = "270"
         Me.btnRotate270.UseVisualStyleBackColor = True
         Me.tbRotationAngle.AutoSize = False
@@ -678,7 +678,7 @@ Partial Class frmVisualGlyph
         Me.tbRotationAngle.LargeChange = 1
         Me.tbRotationAngle.Location = New System.Drawing.Point(8, 50)
         Me.tbRotationAngle.Maximum = 360
-        Me.tbRotationAngle.MinimumSize = New System.Drawing.Size(vgMarginObject, vgMarginObject)
+        Me.tbRotationAngle.MinimumSize = New System.Drawing.Size(10, 10)
         Me.tbRotationAngle.Name = "tbRotationAngle"
         Me.tbRotationAngle.Size = New System.Drawing.Size(141, 23)
         Me.tbRotationAngle.TabIndex = 14
@@ -687,7 +687,7 @@ Partial Class frmVisualGlyph
         Me.btnMirrorFalse.BackColor = System.Drawing.Color.Transparent
         Me.btnMirrorFalse.Font = New System.Drawing.Font("vgPlus01", 24.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnMirrorFalse.ForeColor = System.Drawing.Color.Black
-        Me.btnMirrorFalse.Location = New System.Drawing.Point(vgPageObject, 18)
+        Me.btnMirrorFalse.Location = New System.Drawing.Point(11, 18)
         Me.btnMirrorFalse.Name = "btnMirrorFalse"
         Me.btnMirrorFalse.Size = New System.Drawing.Size(55, 40)
         Me.btnMirrorFalse.TabIndex = 27
@@ -718,7 +718,7 @@ Partial Class frmVisualGlyph
         Me.grbFontSize.Text = "Font Size"
         Me.nudFontSize.Location = New System.Drawing.Point(51, 20)
         Me.nudFontSize.Maximum = New Decimal(New Integer() {250, 0, 0, 0})
-        Me.nudFontSize.Minimum = New Decimal(New Integer() {vgMarginObject, 0, 0, 0})
+        Me.nudFontSize.Minimum = New Decimal(New Integer() {10, 0, 0, 0})
         Me.nudFontSize.Name = "nudFontSize"
         Me.nudFontSize.Size = New System.Drawing.Size(49, 20)
         Me.nudFontSize.TabIndex = 19

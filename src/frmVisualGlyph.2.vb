@@ -40,7 +40,7 @@ Partial Public Class frmVisualGlyph
         Me.grpComplexShapes.Controls.Add(Me.btnShapesClosedCurve)
         Me.grpComplexShapes.Controls.Add(Me.btnShapesPolygon)
         Me.grpComplexShapes.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.grpComplexShapes.Location = New System.Drawing.Point(vgPageObject, 222)
+        Me.grpComplexShapes.Location = New System.Drawing.Point(11, 222)
         Me.grpComplexShapes.Name = "grpComplexShapes"
         Me.grpComplexShapes.Size = New System.Drawing.Size(132, 60)
 
@@ -96,7 +96,7 @@ Partial Public Class frmVisualGlyph
         Me.gbTableFrame.Controls.Add(Me.nudTableCols)
         Me.gbTableFrame.Controls.Add(Me.nudTableRows)
         Me.gbTableFrame.Controls.Add(Me.btnShapeTable)
-        Me.gbTableFrame.Location = New System.Drawing.Point(vgPageObject, 284)
+        Me.gbTableFrame.Location = New System.Drawing.Point(11, 284)
         Me.gbTableFrame.Name = "gbTableFrame"
         Me.gbTableFrame.Size = New System.Drawing.Size(132, 119)
 
@@ -188,7 +188,7 @@ Partial Public Class frmVisualGlyph
         'gbShapeFrame
         '
         Me.gbShapeFrame.Controls.Add(Me.btnShapesLineProperties)
-        Me.gbShapeFrame.Location = New System.Drawing.Point(vgPageObject, 404)
+        Me.gbShapeFrame.Location = New System.Drawing.Point(11, 404)
         Me.gbShapeFrame.Name = "gbShapeFrame"
         Me.gbShapeFrame.Size = New System.Drawing.Size(132, 51)
 
@@ -351,7 +351,7 @@ Partial Public Class frmVisualGlyph
         '
         Me.btnResetDrawGlyph.AutoSize = True
         Me.btnResetDrawGlyph.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnResetDrawGlyph.Location = New System.Drawing.Point(8, vgPageObject)
+        Me.btnResetDrawGlyph.Location = New System.Drawing.Point(8, 11)
         Me.btnResetDrawGlyph.Name = "btnResetDrawGlyph"
         Me.btnResetDrawGlyph.Size = New System.Drawing.Size(112, 35)
         Me.btnResetDrawGlyph.TabIndex = 57
@@ -788,7 +788,7 @@ Partial Public Class frmVisualGlyph
         Me.btnGuidelinesHorizontal.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
         Me.btnGuidelinesHorizontal.Font = New System.Drawing.Font("vgPlus01", 20.25!)
         Me.btnGuidelinesHorizontal.ForeColor = System.Drawing.Color.SteelBlue
-        Me.btnGuidelinesHorizontal.Location = New System.Drawing.Point(vgMarginObject, 20)
+        Me.btnGuidelinesHorizontal.Location = New System.Drawing.Point(10, 20)
         Me.btnGuidelinesHorizontal.Name = "btnGuidelinesHorizontal"
         Me.btnGuidelinesHorizontal.Size = New System.Drawing.Size(37, 37)
         Me.btnGuidelinesHorizontal.TabIndex = 42
@@ -844,7 +844,7 @@ Partial Public Class frmVisualGlyph
         Me.btnGuidelineRectangle.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
         Me.btnGuidelineRectangle.Font = New System.Drawing.Font("vgPlus01", 20.25!)
         Me.btnGuidelineRectangle.ForeColor = System.Drawing.Color.SteelBlue
-        Me.btnGuidelineRectangle.Location = New System.Drawing.Point(vgMarginObject, 63)
+        Me.btnGuidelineRectangle.Location = New System.Drawing.Point(10, 63)
         Me.btnGuidelineRectangle.Name = "btnGuidelineRectangle"
         Me.btnGuidelineRectangle.Size = New System.Drawing.Size(37, 37)
         Me.btnGuidelineRectangle.TabIndex = 36
@@ -921,12 +921,12 @@ Partial Public Class frmVisualGlyph
         Me.tbRubricGray.BackColor = System.Drawing.Color.White
         Me.tbRubricGray.Location = New System.Drawing.Point(7, 74)
         Me.tbRubricGray.Maximum = 255
-        Me.tbRubricGray.MinimumSize = New System.Drawing.Size(vgMarginObject, vgMarginObject)
+        Me.tbRubricGray.MinimumSize = New System.Drawing.Size(10, 10)
         Me.tbRubricGray.Name = "tbRubricGray"
         Me.tbRubricGray.Size = New System.Drawing.Size(115, 20)
         Me.tbRubricGray.TabIndex = 56
         Me.tbRubricGray.Tag = "190"
-        Me.tbRubricGray.TickFrequency = vgMarginObject
+        Me.tbRubricGray.TickFrequency = 10
         Me.tbRubricGray.TickStyle = System.Windows.Forms.TickStyle.None
         Me.ToolTips.SetToolTip(Me.tbRubricGray, "Change Gray")
         Me.tbRubricGray.Value = 190

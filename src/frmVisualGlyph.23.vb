@@ -231,8 +231,8 @@ Partial Public Class frmVisualGlyph
         CType(ppd.Controls.Item(1), ToolStrip).Items(6).Visible = False     'Zoom
         CType(ppd.Controls.Item(1), ToolStrip).Items(7).Visible = False     'Zoom
         CType(ppd.Controls.Item(1), ToolStrip).Items(9).Text = "Close"
-        CType(ppd.Controls.Item(1), ToolStrip).Items(vgMarginObject).Visible = False    'margins
-        CType(ppd.Controls.Item(1), ToolStrip).Items(vgPageObject).Visible = False      'page
+        CType(ppd.Controls.Item(1), ToolStrip).Items(10).Visible = False    'margins
+        CType(ppd.Controls.Item(1), ToolStrip).Items(11).Visible = False      'page
         Else
             ' Mono's preview has a ToolBar first; its first button prints, and printing is gated.
             CType(ppd.Controls.Item(0), ToolBar).Buttons(0).Visible = False

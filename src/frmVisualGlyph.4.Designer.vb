@@ -32,7 +32,7 @@ Partial Class frmVisualGlyph
         'gbéLines
         '
         Me.gbéLines.Controls.Add(Me.btnResetLines)
-        Me.gbéLines.Location = New System.Drawing.Point(vgPageObject, 23)
+        Me.gbéLines.Location = New System.Drawing.Point(11, 23)
         Me.gbéLines.Name = "gbéLines"
         Me.gbéLines.Size = New System.Drawing.Size(132, 62)
         Me.gbéLines.TabIndex = 61
@@ -54,7 +54,7 @@ Partial Class frmVisualGlyph
         'gbLineFrame
         '
         Me.gbLineFrame.Controls.Add(Me.btnLinesProperties)
-        Me.gbLineFrame.Location = New System.Drawing.Point(vgPageObject, 428)
+        Me.gbLineFrame.Location = New System.Drawing.Point(11, 428)
         Me.gbLineFrame.Name = "gbLineFrame"
         Me.gbLineFrame.Size = New System.Drawing.Size(132, 56)
         Me.gbLineFrame.TabIndex = 60
@@ -76,7 +76,7 @@ Partial Class frmVisualGlyph
         Me.grpLines.Controls.Add(Me.gbLinesComplex)
         Me.grpLines.Controls.Add(Me.gbLinesSLSimple)
         Me.grpLines.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.grpLines.Location = New System.Drawing.Point(vgPageObject, 85)
+        Me.grpLines.Location = New System.Drawing.Point(11, 85)
         Me.grpLines.Name = "grpLines"
         Me.grpLines.Size = New System.Drawing.Size(132, 180)
         Me.grpLines.TabIndex = 43
@@ -125,7 +125,7 @@ Partial Class frmVisualGlyph
         Me.grbLineColor.Controls.Add(Me.gbLinesSimple)
         Me.grbLineColor.Controls.Add(Me.grbPolyCurves)
         Me.grbLineColor.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.grbLineColor.Location = New System.Drawing.Point(vgPageObject, 266)
+        Me.grbLineColor.Location = New System.Drawing.Point(11, 266)
         Me.grbLineColor.Name = "grbLineColor"
         Me.grbLineColor.Size = New System.Drawing.Size(132, 160)
         Me.grbLineColor.TabIndex = 40
@@ -149,7 +149,7 @@ Partial Class frmVisualGlyph
         Me.grbPolyCurves.BackColor = System.Drawing.Color.Transparent
         Me.grbPolyCurves.Controls.Add(Me.btnLinesCurves)
         Me.grbPolyCurves.Controls.Add(Me.btnLinesBeziers)
-        Me.grbPolyCurves.Location = New System.Drawing.Point(vgMarginObject, 88)
+        Me.grbPolyCurves.Location = New System.Drawing.Point(10, 88)
         Me.grbPolyCurves.Name = "grbPolyCurves"
         Me.grbPolyCurves.Size = New System.Drawing.Size(113, 61)
         Me.grbPolyCurves.TabIndex = 47
@@ -160,7 +160,7 @@ Partial Class frmVisualGlyph
         '
         Me.lblLinesPreview.BackColor = System.Drawing.Color.Gainsboro
         Me.lblLinesPreview.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblLinesPreview.Location = New System.Drawing.Point(vgPageObject, 507)
+        Me.lblLinesPreview.Location = New System.Drawing.Point(11, 507)
         Me.lblLinesPreview.Name = "lblLinesPreview"
         Me.lblLinesPreview.Size = New System.Drawing.Size(132, 18)
         Me.lblLinesPreview.TabIndex = 57
@@ -170,7 +170,7 @@ Partial Class frmVisualGlyph
         'pbLinesPreview
         '
         Me.pbLinesPreview.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.pbLinesPreview.Location = New System.Drawing.Point(vgPageObject, 524)
+        Me.pbLinesPreview.Location = New System.Drawing.Point(11, 524)
         Me.pbLinesPreview.Name = "pbLinesPreview"
         Me.pbLinesPreview.Size = New System.Drawing.Size(132, 106)
         Me.pbLinesPreview.TabIndex = 56
@@ -287,7 +287,7 @@ Partial Class frmVisualGlyph
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(vgPageObject, 67)
+        Me.Label6.Location = New System.Drawing.Point(11, 67)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(38, 13)
         Me.Label6.TabIndex = 5
@@ -385,7 +385,7 @@ Partial Class frmVisualGlyph
         Me.Label5.Location = New System.Drawing.Point(8, 68)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(48, 13)
-        Me.Label5.TabIndex = vgMarginObject
+        Me.Label5.TabIndex = 10
         Me.Label5.Text = "Corner:"
         '
         'lblCartoucheCorner
@@ -408,7 +408,7 @@ Partial Class frmVisualGlyph
         Me.tbCartoucheCornerRadius.LargeChange = 1
         Me.tbCartoucheCornerRadius.Location = New System.Drawing.Point(2, 89)
         Me.tbCartoucheCornerRadius.Maximum = 100
-        Me.tbCartoucheCornerRadius.Minimum = vgMarginObject
+        Me.tbCartoucheCornerRadius.Minimum = 10
         Me.tbCartoucheCornerRadius.Name = "tbCartoucheCornerRadius"
         Me.tbCartoucheCornerRadius.Size = New System.Drawing.Size(127, 23)
         Me.tbCartoucheCornerRadius.TabIndex = 9
@@ -670,7 +670,7 @@ Partial Class frmVisualGlyph
         Me.tbAlpha.BackColor = System.Drawing.Color.White
         Me.tbAlpha.Location = New System.Drawing.Point(6, 19)
         Me.tbAlpha.Maximum = 100
-        Me.tbAlpha.Minimum = vgMarginObject
+        Me.tbAlpha.Minimum = 10
         Me.tbAlpha.Name = "tbAlpha"
         Me.tbAlpha.Size = New System.Drawing.Size(119, 28)
         Me.tbAlpha.TabIndex = 126
@@ -788,7 +788,7 @@ Partial Class frmVisualGlyph
         'txtGlyphEditorFileName
         '
         Me.txtGlyphEditorFileName.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtGlyphEditorFileName.Location = New System.Drawing.Point(vgMarginObject, 403)
+        Me.txtGlyphEditorFileName.Location = New System.Drawing.Point(10, 403)
         Me.txtGlyphEditorFileName.Multiline = True
         Me.txtGlyphEditorFileName.Name = "txtGlyphEditorFileName"
         Me.txtGlyphEditorFileName.Size = New System.Drawing.Size(131, 53)
@@ -809,7 +809,7 @@ Partial Class frmVisualGlyph
         '
         Me.grbBmpBackGround.Controls.Add(Me.rbBmpTransparenscyNo)
         Me.grbBmpBackGround.Controls.Add(Me.rbImgTransparenscyYes)
-        Me.grbBmpBackGround.Location = New System.Drawing.Point(vgMarginObject, 281)
+        Me.grbBmpBackGround.Location = New System.Drawing.Point(10, 281)
         Me.grbBmpBackGround.Name = "grbBmpBackGround"
         Me.grbBmpBackGround.Size = New System.Drawing.Size(132, 88)
         Me.grbBmpBackGround.TabIndex = 77
@@ -842,7 +842,7 @@ Partial Class frmVisualGlyph
         '
         Me.lblGlyphEditorPreView.BackColor = System.Drawing.Color.Gainsboro
         Me.lblGlyphEditorPreView.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblGlyphEditorPreView.Location = New System.Drawing.Point(vgMarginObject, 460)
+        Me.lblGlyphEditorPreView.Location = New System.Drawing.Point(10, 460)
         Me.lblGlyphEditorPreView.Name = "lblGlyphEditorPreView"
         Me.lblGlyphEditorPreView.Size = New System.Drawing.Size(132, 18)
         Me.lblGlyphEditorPreView.TabIndex = 72
@@ -854,7 +854,7 @@ Partial Class frmVisualGlyph
         Me.picGlyphEditorPreView.BackColor = System.Drawing.Color.Transparent
         Me.picGlyphEditorPreView.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
         Me.picGlyphEditorPreView.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.picGlyphEditorPreView.Location = New System.Drawing.Point(vgMarginObject, 477)
+        Me.picGlyphEditorPreView.Location = New System.Drawing.Point(10, 477)
         Me.picGlyphEditorPreView.Name = "picGlyphEditorPreView"
         Me.picGlyphEditorPreView.Size = New System.Drawing.Size(132, 102)
         Me.picGlyphEditorPreView.TabIndex = 50
@@ -864,7 +864,7 @@ Partial Class frmVisualGlyph
         '
         Me.lblGlyphFileName.BackColor = System.Drawing.Color.Gainsboro
         Me.lblGlyphFileName.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblGlyphFileName.Location = New System.Drawing.Point(vgMarginObject, 384)
+        Me.lblGlyphFileName.Location = New System.Drawing.Point(10, 384)
         Me.lblGlyphFileName.Name = "lblGlyphFileName"
         Me.lblGlyphFileName.Size = New System.Drawing.Size(131, 20)
         Me.lblGlyphFileName.TabIndex = 127
@@ -996,7 +996,7 @@ Partial Class frmVisualGlyph
         Me.tbVectorGlyphLineWidth.LargeChange = 1
         Me.tbVectorGlyphLineWidth.Location = New System.Drawing.Point(9, 19)
         Me.tbVectorGlyphLineWidth.Minimum = 1
-        Me.tbVectorGlyphLineWidth.MinimumSize = New System.Drawing.Size(vgMarginObject, vgMarginObject)
+        Me.tbVectorGlyphLineWidth.MinimumSize = New System.Drawing.Size(10, 10)
         Me.tbVectorGlyphLineWidth.Name = "tbVectorGlyphLineWidth"
         Me.tbVectorGlyphLineWidth.Size = New System.Drawing.Size(92, 23)
         Me.tbVectorGlyphLineWidth.TabIndex = 85

@@ -10,7 +10,7 @@ Partial Class frmVisualGlyph
     'btnMirrorVectorGlyphFalse
     '
     Me.btnMirrorVectorGlyphFalse.ForeColor = System.Drawing.Color.Black
-    Me.btnMirrorVectorGlyphFalse.Location = New System.Drawing.Point(vgPageObject, 17)
+    Me.btnMirrorVectorGlyphFalse.Location = New System.Drawing.Point(11, 17)
     Me.btnMirrorVectorGlyphFalse.Name = "btnMirrorVectorGlyphFalse"
     Me.btnMirrorVectorGlyphFalse.Size = New System.Drawing.Size(30, 32)
     Me.btnMirrorVectorGlyphFalse.TabIndex = 27
@@ -51,7 +51,7 @@ Partial Class frmVisualGlyph
     Me.btnVectorGlyphFillOutline.BackColor = System.Drawing.Color.Transparent
     Me.btnVectorGlyphFillOutline.Font = New System.Drawing.Font("vgPlus01", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
     Me.btnVectorGlyphFillOutline.ForeColor = System.Drawing.Color.Black
-    Me.btnVectorGlyphFillOutline.Location = New System.Drawing.Point(vgPageObject, 14)
+    Me.btnVectorGlyphFillOutline.Location = New System.Drawing.Point(11, 14)
     Me.btnVectorGlyphFillOutline.Name = "btnVectorGlyphFillOutline"
     Me.btnVectorGlyphFillOutline.Size = New System.Drawing.Size(29, 32)
     Me.btnVectorGlyphFillOutline.TabIndex = 35
@@ -210,7 +210,7 @@ Partial Class frmVisualGlyph
     Me.cbFontStyle.Location = New System.Drawing.Point(57, 69)
     Me.cbFontStyle.Name = "cbFontStyle"
     Me.cbFontStyle.Size = New System.Drawing.Size(76, 21)
-    Me.cbFontStyle.TabIndex = vgMarginObject
+    Me.cbFontStyle.TabIndex = 10
     '
     'cbFontSizes
     '
@@ -768,7 +768,7 @@ Partial Class frmVisualGlyph
     Me.GroupBox7.Controls.Add(Me.btnChartDraw)
     Me.GroupBox7.Controls.Add(Me.btnChartReset)
     Me.GroupBox7.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-    Me.GroupBox7.Location = New System.Drawing.Point(vgMarginObject, 52)
+    Me.GroupBox7.Location = New System.Drawing.Point(10, 52)
     Me.GroupBox7.Name = "GroupBox7"
     Me.GroupBox7.Size = New System.Drawing.Size(133, 105)
     Me.GroupBox7.TabIndex = 65

@@ -66,7 +66,7 @@ Partial Class frmVisualGlyph
         'chkCenterText
         '
         Me.chkCenterText.AutoSize = True
-        Me.chkCenterText.Location = New System.Drawing.Point(vgMarginObject, 259)
+        Me.chkCenterText.Location = New System.Drawing.Point(10, 259)
         Me.chkCenterText.Name = "chkCenterText"
         Me.chkCenterText.Size = New System.Drawing.Size(92, 17)
         Me.chkCenterText.TabIndex = 132

@@ -745,7 +745,7 @@ Partial Class frmVisualGlyph
         Me.lblObjectXY.Location = New System.Drawing.Point(532, 0)
         Me.lblObjectXY.Name = "lblObjectXY"
         Me.lblObjectXY.Size = New System.Drawing.Size(77, 24)
-        Me.lblObjectXY.TabIndex = vgMarginObject
+        Me.lblObjectXY.TabIndex = 10
         Me.lblObjectXY.Text = "x/y:"
         Me.lblObjectXY.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -835,7 +835,7 @@ Partial Class frmVisualGlyph
         Me.gbSimpleShapes.Controls.Add(Me.btnShapesTriangle)
         Me.gbSimpleShapes.Controls.Add(Me.btnShapesStar)
         Me.gbSimpleShapes.Controls.Add(Me.btnShapesEllipse)
-        Me.gbSimpleShapes.Location = New System.Drawing.Point(vgPageObject, 86)
+        Me.gbSimpleShapes.Location = New System.Drawing.Point(11, 86)
         Me.gbSimpleShapes.Name = "gbSimpleShapes"
         Me.gbSimpleShapes.Size = New System.Drawing.Size(132, 136)
         Me.gbSimpleShapes.TabIndex = 62
@@ -966,7 +966,7 @@ Partial Class frmVisualGlyph
         '
         Me.lblShapesPreview.BackColor = System.Drawing.Color.Gainsboro
         Me.lblShapesPreview.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblShapesPreview.Location = New System.Drawing.Point(vgPageObject, 538)
+        Me.lblShapesPreview.Location = New System.Drawing.Point(11, 538)
         Me.lblShapesPreview.Name = "lblShapesPreview"
         Me.lblShapesPreview.Size = New System.Drawing.Size(132, 18)
         Me.lblShapesPreview.TabIndex = 55
@@ -976,7 +976,7 @@ Partial Class frmVisualGlyph
         'pbShapesPreview
         '
         Me.pbShapesPreview.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.pbShapesPreview.Location = New System.Drawing.Point(vgPageObject, 555)
+        Me.pbShapesPreview.Location = New System.Drawing.Point(11, 555)
         Me.pbShapesPreview.Name = "pbShapesPreview"
         Me.pbShapesPreview.Size = New System.Drawing.Size(132, 96)
         Me.pbShapesPreview.TabIndex = 0
@@ -985,7 +985,7 @@ Partial Class frmVisualGlyph
         'gbShapes
         '
         Me.gbShapes.Controls.Add(Me.btnResetShapes)
-        Me.gbShapes.Location = New System.Drawing.Point(vgPageObject, 26)
+        Me.gbShapes.Location = New System.Drawing.Point(11, 26)
         Me.gbShapes.Name = "gbShapes"
         Me.gbShapes.Size = New System.Drawing.Size(132, 56)
         Me.gbShapes.TabIndex = 61
@@ -1008,7 +1008,7 @@ Partial Class frmVisualGlyph
         '
         Me.gbPattern.Controls.Add(Me.btnShapePatternNone)
         Me.gbPattern.Controls.Add(Me.btnShapeFilling)
-        Me.gbPattern.Location = New System.Drawing.Point(vgPageObject, 456)
+        Me.gbPattern.Location = New System.Drawing.Point(11, 456)
         Me.gbPattern.Name = "gbPattern"
         Me.gbPattern.Size = New System.Drawing.Size(132, 82)
         Me.gbPattern.TabIndex = 58
