@@ -155,7 +155,7 @@ Partial Class frmDrawBitmap
         Me.lblMirror.BackColor = System.Drawing.SystemColors.Control
         Me.lblMirror.Location = New System.Drawing.Point(74, 0)
         Me.lblMirror.Name = "lblMirror"
-        Me.lblMirror.Size = New System.Drawing.Size(29, vgFillHorizontal)
+        Me.lblMirror.Size = New System.Drawing.Size(29, 13)
         Me.lblMirror.TabIndex = 18
         Me.lblMirror.Tag = "Left"
         Me.lblMirror.Text = "Left"
@@ -175,7 +175,7 @@ Partial Class frmDrawBitmap
         'btnUnMirrowedGlyph
         '
         Me.btnUnMirrowedGlyph.Font = New System.Drawing.Font("vgPlus01", 24.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnUnMirrowedGlyph.Location = New System.Drawing.Point(vgDeletePointArray, 18)
+        Me.btnUnMirrowedGlyph.Location = New System.Drawing.Point(11, 18)
         Me.btnUnMirrowedGlyph.Name = "btnUnMirrowedGlyph"
         Me.btnUnMirrowedGlyph.Size = New System.Drawing.Size(40, 40)
         Me.btnUnMirrowedGlyph.TabIndex = 27
@@ -362,7 +362,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnObjectColorWhite.BackColor = System.Drawing.Color.White
         Me.btnObjectColorWhite.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnObjectColorWhite.Location = New System.Drawing.Point(58, vgFillHorizontal)
+        Me.btnObjectColorWhite.Location = New System.Drawing.Point(58, 13)
         Me.btnObjectColorWhite.Name = "btnObjectColorWhite"
         Me.btnObjectColorWhite.Size = New System.Drawing.Size(23, 25)
         Me.btnObjectColorWhite.TabIndex = 99
@@ -372,7 +372,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnObjectAnyColor.BackColor = System.Drawing.SystemColors.AppWorkspace
         Me.btnObjectAnyColor.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnObjectAnyColor.Location = New System.Drawing.Point(86, vgFillHorizontal)
+        Me.btnObjectAnyColor.Location = New System.Drawing.Point(86, 13)
         Me.btnObjectAnyColor.Name = "btnObjectAnyColor"
         Me.btnObjectAnyColor.Size = New System.Drawing.Size(40, 25)
         Me.btnObjectAnyColor.TabIndex = 98
@@ -382,7 +382,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnObjectColor.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.btnObjectColor.Image = CType(resources.GetObject("btnObjectColor.Image"), System.Drawing.Image)
-        Me.btnObjectColor.Location = New System.Drawing.Point(130, vgFillHorizontal)
+        Me.btnObjectColor.Location = New System.Drawing.Point(130, 13)
         Me.btnObjectColor.Name = "btnObjectColor"
         Me.btnObjectColor.Size = New System.Drawing.Size(22, 25)
         Me.btnObjectColor.TabIndex = 96
@@ -393,7 +393,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnObjectColorBlack.BackColor = System.Drawing.Color.Black
         Me.btnObjectColorBlack.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnObjectColorBlack.Location = New System.Drawing.Point(7, vgFillHorizontal)
+        Me.btnObjectColorBlack.Location = New System.Drawing.Point(7, 13)
         Me.btnObjectColorBlack.Name = "btnObjectColorBlack"
         Me.btnObjectColorBlack.Size = New System.Drawing.Size(24, 25)
         Me.btnObjectColorBlack.TabIndex = 34
@@ -403,7 +403,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnObjectColorRed.BackColor = System.Drawing.Color.Red
         Me.btnObjectColorRed.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnObjectColorRed.Location = New System.Drawing.Point(33, vgFillHorizontal)
+        Me.btnObjectColorRed.Location = New System.Drawing.Point(33, 13)
         Me.btnObjectColorRed.Name = "btnObjectColorRed"
         Me.btnObjectColorRed.Size = New System.Drawing.Size(23, 25)
         Me.btnObjectColorRed.TabIndex = 33
@@ -446,7 +446,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnFreehandCircle.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
         Me.btnFreehandCircle.Font = New System.Drawing.Font("vgPlus01", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnFreehandCircle.Location = New System.Drawing.Point(vgBackGroundBitmapDS, vgInActive)
+        Me.btnFreehandCircle.Location = New System.Drawing.Point(103, 101)
         Me.btnFreehandCircle.Name = "btnFreehandCircle"
         Me.btnFreehandCircle.Size = New System.Drawing.Size(30, 30)
         Me.btnFreehandCircle.TabIndex = 63
@@ -469,7 +469,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnFreehandSquare.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
         Me.btnFreehandSquare.Font = New System.Drawing.Font("vgPlus01", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnFreehandSquare.Location = New System.Drawing.Point(vgVectorGraphic, 65)
+        Me.btnFreehandSquare.Location = New System.Drawing.Point(102, 65)
         Me.btnFreehandSquare.Name = "btnFreehandSquare"
         Me.btnFreehandSquare.Size = New System.Drawing.Size(30, 30)
         Me.btnFreehandSquare.TabIndex = 64
@@ -486,7 +486,7 @@ Partial Class frmDrawBitmap
         Me.grbFreehand.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grbFreehand.Location = New System.Drawing.Point(9, 160)
         Me.grbFreehand.Name = "grbFreehand"
-        Me.grbFreehand.Size = New System.Drawing.Size(151, vgActive)
+        Me.grbFreehand.Size = New System.Drawing.Size(151, 100)
         Me.grbFreehand.TabIndex = 64
         Me.grbFreehand.TabStop = False
         Me.grbFreehand.Text = "Freehand"
@@ -519,7 +519,7 @@ Partial Class frmDrawBitmap
         Me.lblSmooth.AutoSize = True
         Me.lblSmooth.Location = New System.Drawing.Point(58, 0)
         Me.lblSmooth.Name = "lblSmooth"
-        Me.lblSmooth.Size = New System.Drawing.Size(21, vgFillHorizontal)
+        Me.lblSmooth.Size = New System.Drawing.Size(21, 13)
         Me.lblSmooth.TabIndex = 63
         Me.lblSmooth.Text = "10"
         '
@@ -527,7 +527,7 @@ Partial Class frmDrawBitmap
         '
         Me.tbFreehand.AutoSize = False
         Me.tbFreehand.LargeChange = 1
-        Me.tbFreehand.Location = New System.Drawing.Point(1, vgFillHorizontal)
+        Me.tbFreehand.Location = New System.Drawing.Point(1, 13)
         Me.tbFreehand.Maximum = 25
         Me.tbFreehand.Minimum = 1
         Me.tbFreehand.Name = "tbFreehand"
@@ -553,7 +553,7 @@ Partial Class frmDrawBitmap
         Me.lblLineWidth.AutoSize = True
         Me.lblLineWidth.Location = New System.Drawing.Point(86, 1)
         Me.lblLineWidth.Name = "lblLineWidth"
-        Me.lblLineWidth.Size = New System.Drawing.Size(vgFloodFill, vgFillHorizontal)
+        Me.lblLineWidth.Size = New System.Drawing.Size(14, 13)
         Me.lblLineWidth.TabIndex = 62
         Me.lblLineWidth.Text = "8"
         '
@@ -773,7 +773,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnGlyphAnyColor.BackColor = System.Drawing.SystemColors.AppWorkspace
         Me.btnGlyphAnyColor.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnGlyphAnyColor.Location = New System.Drawing.Point(86, vgFillVertical)
+        Me.btnGlyphAnyColor.Location = New System.Drawing.Point(86, 12)
         Me.btnGlyphAnyColor.Name = "btnGlyphAnyColor"
         Me.btnGlyphAnyColor.Size = New System.Drawing.Size(40, 25)
         Me.btnGlyphAnyColor.TabIndex = 98
@@ -783,7 +783,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnGlyphColor.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.btnGlyphColor.Image = CType(resources.GetObject("btnGlyphColor.Image"), System.Drawing.Image)
-        Me.btnGlyphColor.Location = New System.Drawing.Point(130, vgFillVertical)
+        Me.btnGlyphColor.Location = New System.Drawing.Point(130, 12)
         Me.btnGlyphColor.Name = "btnGlyphColor"
         Me.btnGlyphColor.Size = New System.Drawing.Size(22, 25)
         Me.btnGlyphColor.TabIndex = 96
@@ -794,7 +794,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnGlyphColorBlack.BackColor = System.Drawing.Color.Black
         Me.btnGlyphColorBlack.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnGlyphColorBlack.Location = New System.Drawing.Point(6, vgFillVertical)
+        Me.btnGlyphColorBlack.Location = New System.Drawing.Point(6, 12)
         Me.btnGlyphColorBlack.Name = "btnGlyphColorBlack"
         Me.btnGlyphColorBlack.Size = New System.Drawing.Size(40, 25)
         Me.btnGlyphColorBlack.TabIndex = 34
@@ -804,7 +804,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnGlyphColorRed.BackColor = System.Drawing.Color.Red
         Me.btnGlyphColorRed.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnGlyphColorRed.Location = New System.Drawing.Point(46, vgFillVertical)
+        Me.btnGlyphColorRed.Location = New System.Drawing.Point(46, 12)
         Me.btnGlyphColorRed.Name = "btnGlyphColorRed"
         Me.btnGlyphColorRed.Size = New System.Drawing.Size(40, 25)
         Me.btnGlyphColorRed.TabIndex = 33
@@ -874,7 +874,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnTextAnyColor.BackColor = System.Drawing.SystemColors.AppWorkspace
         Me.btnTextAnyColor.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnTextAnyColor.Location = New System.Drawing.Point(86, vgFloodFill)
+        Me.btnTextAnyColor.Location = New System.Drawing.Point(86, 14)
         Me.btnTextAnyColor.Name = "btnTextAnyColor"
         Me.btnTextAnyColor.Size = New System.Drawing.Size(40, 25)
         Me.btnTextAnyColor.TabIndex = 98
@@ -884,7 +884,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnTextColor.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.btnTextColor.Image = CType(resources.GetObject("btnTextColor.Image"), System.Drawing.Image)
-        Me.btnTextColor.Location = New System.Drawing.Point(130, vgFloodFill)
+        Me.btnTextColor.Location = New System.Drawing.Point(130, 14)
         Me.btnTextColor.Name = "btnTextColor"
         Me.btnTextColor.Size = New System.Drawing.Size(22, 25)
         Me.btnTextColor.TabIndex = 96
@@ -895,7 +895,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnTextColorBlack.BackColor = System.Drawing.Color.Black
         Me.btnTextColorBlack.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnTextColorBlack.Location = New System.Drawing.Point(6, vgFloodFill)
+        Me.btnTextColorBlack.Location = New System.Drawing.Point(6, 14)
         Me.btnTextColorBlack.Name = "btnTextColorBlack"
         Me.btnTextColorBlack.Size = New System.Drawing.Size(40, 25)
         Me.btnTextColorBlack.TabIndex = 34
@@ -905,7 +905,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnTextColorRed.BackColor = System.Drawing.Color.Red
         Me.btnTextColorRed.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnTextColorRed.Location = New System.Drawing.Point(46, vgFloodFill)
+        Me.btnTextColorRed.Location = New System.Drawing.Point(46, 14)
         Me.btnTextColorRed.Name = "btnTextColorRed"
         Me.btnTextColorRed.Size = New System.Drawing.Size(40, 25)
         Me.btnTextColorRed.TabIndex = 33
@@ -952,7 +952,7 @@ Partial Class frmDrawBitmap
         Me.picFontSigns.Location = New System.Drawing.Point(6, 53)
         Me.picFontSigns.Name = "picFontSigns"
         Me.picFontSigns.Size = New System.Drawing.Size(130, 275)
-        Me.picFontSigns.TabIndex = vgFillVertical
+        Me.picFontSigns.TabIndex = 12
         Me.picFontSigns.TabStop = False
         '
         'picPreViewSign
@@ -1028,7 +1028,7 @@ Partial Class frmDrawBitmap
         Me.btnGrid.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnGrid.ForeColor = System.Drawing.SystemColors.ButtonHighlight
         Me.btnGrid.Image = CType(resources.GetObject("btnGrid.Image"), System.Drawing.Image)
-        Me.btnGrid.Location = New System.Drawing.Point(6, vgFillHorizontal)
+        Me.btnGrid.Location = New System.Drawing.Point(6, 13)
         Me.btnGrid.Name = "btnGrid"
         Me.btnGrid.Size = New System.Drawing.Size(25, 25)
         Me.btnGrid.TabIndex = 34
@@ -1044,7 +1044,7 @@ Partial Class frmDrawBitmap
         Me.grbMirror.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grbMirror.Location = New System.Drawing.Point(43, 0)
         Me.grbMirror.Name = "grbMirror"
-        Me.grbMirror.Size = New System.Drawing.Size(vgVectorGraphic, 46)
+        Me.grbMirror.Size = New System.Drawing.Size(102, 46)
         Me.grbMirror.TabIndex = 65
         Me.grbMirror.TabStop = False
         Me.grbMirror.Text = "Flip / Rotate"
@@ -1095,7 +1095,7 @@ Partial Class frmDrawBitmap
         Me.grbClipboard.Controls.Add(Me.btnPaste)
         Me.grbClipboard.Controls.Add(Me.btnCut)
         Me.grbClipboard.Controls.Add(Me.btnCopy)
-        Me.grbClipboard.Location = New System.Drawing.Point(vgDeletePointArray, 0)
+        Me.grbClipboard.Location = New System.Drawing.Point(11, 0)
         Me.grbClipboard.Name = "grbClipboard"
         Me.grbClipboard.Size = New System.Drawing.Size(107, 45)
         Me.grbClipboard.TabIndex = 8
@@ -1105,7 +1105,7 @@ Partial Class frmDrawBitmap
         'btnPaste
         '
         Me.btnPaste.Image = CType(resources.GetObject("btnPaste.Image"), System.Drawing.Image)
-        Me.btnPaste.Location = New System.Drawing.Point(68, vgFillHorizontal)
+        Me.btnPaste.Location = New System.Drawing.Point(68, 13)
         Me.btnPaste.Name = "btnPaste"
         Me.btnPaste.Size = New System.Drawing.Size(25, 25)
         Me.btnPaste.TabIndex = 3
@@ -1115,7 +1115,7 @@ Partial Class frmDrawBitmap
         'btnCut
         '
         Me.btnCut.Image = CType(resources.GetObject("btnCut.Image"), System.Drawing.Image)
-        Me.btnCut.Location = New System.Drawing.Point(37, vgFillHorizontal)
+        Me.btnCut.Location = New System.Drawing.Point(37, 13)
         Me.btnCut.Name = "btnCut"
         Me.btnCut.Size = New System.Drawing.Size(25, 25)
         Me.btnCut.TabIndex = 2
@@ -1125,7 +1125,7 @@ Partial Class frmDrawBitmap
         'btnCopy
         '
         Me.btnCopy.Image = CType(resources.GetObject("btnCopy.Image"), System.Drawing.Image)
-        Me.btnCopy.Location = New System.Drawing.Point(6, vgFillHorizontal)
+        Me.btnCopy.Location = New System.Drawing.Point(6, 13)
         Me.btnCopy.Name = "btnCopy"
         Me.btnCopy.Size = New System.Drawing.Size(25, 25)
         Me.btnCopy.TabIndex = 1
@@ -1153,7 +1153,7 @@ Partial Class frmDrawBitmap
         Me.btnSelectionFrameRectangle.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnSelectionFrameRectangle.ForeColor = System.Drawing.SystemColors.ButtonHighlight
         Me.btnSelectionFrameRectangle.Image = CType(resources.GetObject("btnSelectionFrameRectangle.Image"), System.Drawing.Image)
-        Me.btnSelectionFrameRectangle.Location = New System.Drawing.Point(6, vgFillHorizontal)
+        Me.btnSelectionFrameRectangle.Location = New System.Drawing.Point(6, 13)
         Me.btnSelectionFrameRectangle.Name = "btnSelectionFrameRectangle"
         Me.btnSelectionFrameRectangle.Size = New System.Drawing.Size(25, 25)
         Me.btnSelectionFrameRectangle.TabIndex = 34
@@ -1167,7 +1167,7 @@ Partial Class frmDrawBitmap
         Me.btnSelectionFrameFree.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.btnSelectionFrameFree.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnSelectionFrameFree.Image = CType(resources.GetObject("btnSelectionFrameFree.Image"), System.Drawing.Image)
-        Me.btnSelectionFrameFree.Location = New System.Drawing.Point(34, vgFillHorizontal)
+        Me.btnSelectionFrameFree.Location = New System.Drawing.Point(34, 13)
         Me.btnSelectionFrameFree.Name = "btnSelectionFrameFree"
         Me.btnSelectionFrameFree.Size = New System.Drawing.Size(25, 25)
         Me.btnSelectionFrameFree.TabIndex = 33
@@ -1202,7 +1202,7 @@ Partial Class frmDrawBitmap
         'btnDeleteSelectedObject
         '
         Me.btnDeleteSelectedObject.Image = CType(resources.GetObject("btnDeleteSelectedObject.Image"), System.Drawing.Image)
-        Me.btnDeleteSelectedObject.Location = New System.Drawing.Point(6, vgFillHorizontal)
+        Me.btnDeleteSelectedObject.Location = New System.Drawing.Point(6, 13)
         Me.btnDeleteSelectedObject.Name = "btnDeleteSelectedObject"
         Me.btnDeleteSelectedObject.Size = New System.Drawing.Size(25, 25)
         Me.btnDeleteSelectedObject.TabIndex = 3
@@ -1224,7 +1224,7 @@ Partial Class frmDrawBitmap
         'btnRedo
         '
         Me.btnRedo.Image = CType(resources.GetObject("btnRedo.Image"), System.Drawing.Image)
-        Me.btnRedo.Location = New System.Drawing.Point(49, vgFloodFill)
+        Me.btnRedo.Location = New System.Drawing.Point(49, 14)
         Me.btnRedo.Name = "btnRedo"
         Me.btnRedo.Size = New System.Drawing.Size(25, 25)
         Me.btnRedo.TabIndex = 2
@@ -1234,7 +1234,7 @@ Partial Class frmDrawBitmap
         'btnUndo
         '
         Me.btnUndo.Image = CType(resources.GetObject("btnUndo.Image"), System.Drawing.Image)
-        Me.btnUndo.Location = New System.Drawing.Point(6, vgFloodFill)
+        Me.btnUndo.Location = New System.Drawing.Point(6, 14)
         Me.btnUndo.Name = "btnUndo"
         Me.btnUndo.Size = New System.Drawing.Size(25, 25)
         Me.btnUndo.TabIndex = 1
@@ -1255,7 +1255,7 @@ Partial Class frmDrawBitmap
         '
         Me.btnClearImage.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnClearImage.Image = CType(resources.GetObject("btnClearImage.Image"), System.Drawing.Image)
-        Me.btnClearImage.Location = New System.Drawing.Point(9, vgFillHorizontal)
+        Me.btnClearImage.Location = New System.Drawing.Point(9, 13)
         Me.btnClearImage.Name = "btnClearImage"
         Me.btnClearImage.Size = New System.Drawing.Size(25, 25)
         Me.btnClearImage.TabIndex = 2
@@ -1275,7 +1275,7 @@ Partial Class frmDrawBitmap
         'btnSmooth
         '
         Me.btnSmooth.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnSmooth.Location = New System.Drawing.Point(9, vgFillHorizontal)
+        Me.btnSmooth.Location = New System.Drawing.Point(9, 13)
         Me.btnSmooth.Name = "btnSmooth"
         Me.btnSmooth.Size = New System.Drawing.Size(38, 25)
         Me.btnSmooth.TabIndex = 2
@@ -1314,7 +1314,7 @@ Partial Class frmDrawBitmap
         Me.lblMouseXY.ForeColor = System.Drawing.Color.White
         Me.lblMouseXY.Location = New System.Drawing.Point(164, 8)
         Me.lblMouseXY.Name = "lblMouseXY"
-        Me.lblMouseXY.Size = New System.Drawing.Size(60, vgFillHorizontal)
+        Me.lblMouseXY.Size = New System.Drawing.Size(60, 13)
         Me.lblMouseXY.TabIndex = 60
         Me.lblMouseXY.Text = "0.00 / 0.00"
         '
