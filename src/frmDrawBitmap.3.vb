@@ -631,7 +631,7 @@ Partial Public Class frmDrawBitmap
         Dim newFont As System.Drawing.Font, xF, yF As Double
         Dim sf As SizeF, gh, gw, x, y As Double, bmpGlyph As Bitmap, fr As IO.FileStream
         Dim textWidth, xPos, yPos As Integer
-        Dim FontFamily As FontFamily, Style As Integer
+        Dim FontFamily As FontFamily, EmSize As Integer
 
         g = e.Graphics
         g.SmoothingMode = SmoothingMode.AntiAlias
@@ -684,8 +684,8 @@ Partial Public Class frmDrawBitmap
 
                 yPos = 0
                 FontFamily = New System.Drawing.FontFamily(SelectedDrawingObject.vgPlusFontName)
-                Style = vgActive
-                newFont = New Font(FontFamily, Style)
+                EmSize = 100
+                newFont = New Font(FontFamily, EmSize)
 
                 sf = g.MeasureString(ChrW(SelectedDrawingObject.vgPlusFontPos), newFont)
                 textWidth = sf.Width

@@ -197,7 +197,7 @@ Partial Public Class frmDrawBitmap
     Private Sub picFontSigns_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles picFontSigns.Paint
         Dim computerFont As FontFamily
         Dim computerFontSign As String
-        Dim zD As Font
+        Dim SignFont As Font
         Dim maxRows As Integer
         Dim sIdx, sIdx1, j, i As Integer
         'Draw signs in picFontSigns
@@ -206,7 +206,7 @@ Partial Public Class frmDrawBitmap
         ' The FontFamily constructor throws ArgumentException when no installed family has this
         ' name.
         computerFont = New FontFamily(SelectedDrawingObject.ComputerFontName)
-        zD = New Font(SelectedDrawingObject.ComputerFontName, 16, FontStyle.Regular)
+        SignFont = New Font(SelectedDrawingObject.ComputerFontName, 16, FontStyle.Regular)
         picFontSignsWidth = Me.picFontSigns.Width
         ' Cells are square: width is the panel width divided by the column count, and height
         ' equals width. Two rows are subtracted from the fitting row count.
@@ -230,14 +230,14 @@ Partial Public Class frmDrawBitmap
                     ' Shifts into the private use area so that scroll value &H20 draws U+E000. For
                     ' example, sIdx = &H21 draws U+E001.
                     computerFontSign = ChrW(sIdx + &HE000 - &H20)
-                    e.Graphics.DrawString(computerFontSign, zD, Brushes.Black, sIdx1, y)
+                    e.Graphics.DrawString(computerFontSign, SignFont, Brushes.Black, sIdx1, y)
                 Else
                     computerFontSign = ChrW(sIdx)
-                    e.Graphics.DrawString(computerFontSign, zD, Brushes.Black, sIdx1, y)
+                    e.Graphics.DrawString(computerFontSign, SignFont, Brushes.Black, sIdx1, y)
                 End If
             Next j
         Next i
-        zD.Dispose()
+        SignFont.Dispose()
         computerFont.Dispose()
         ' Every repaint, whether from a scroll or a font change, resets the selected character to
         ' the first code point of the range. The preview then shows that character until the next
@@ -593,7 +593,7 @@ Partial Public Class frmDrawBitmap
     Private Sub DrawText(ByVal g As Graphics, Optional ByVal BoundRectangle As Boolean = False)
         Dim currentFontSize As Integer
         Dim glyphSize As SizeF
-        Dim zD As Font
+        Dim SignFont As Font
         Dim Scale As Single
         Dim position As Point
         Dim currentColor As Color
@@ -609,25 +609,25 @@ Partial Public Class frmDrawBitmap
         ' Keeps a minimum height of 10 so the measured height cannot scale the font down to
         ' nothing.
         If currentObject.rect.Height < 10 Then currentObject.rect.Height = 10
-        currentFontSize = vgActive
-        zD = New Font(SelectedDrawingObject.ComputerFontName, currentFontSize, FontStyle.Regular)
+        currentFontSize = 100
+        SignFont = New Font(SelectedDrawingObject.ComputerFontName, currentFontSize, FontStyle.Regular)
         ' Measures the glyph at size 100, then scales the size by the wanted height. With rect
         ' height 50 and a measured height of 150, Scale = 50 * 100 / 150 = 33.3.
-        glyphSize = g.MeasureString(ChrW(SelectedDrawingObject.ComputerFontPos), zD)
+        glyphSize = g.MeasureString(ChrW(SelectedDrawingObject.ComputerFontPos), SignFont)
         Scale = (currentObject.rect.Height * currentFontSize) / glyphSize.Height
-        zD.Dispose()
-        zD = New Font(SelectedDrawingObject.ComputerFontName, Scale, FontStyle.Regular)
-        glyphSize = g.MeasureString(ChrW(SelectedDrawingObject.ComputerFontPos), zD)
+        SignFont.Dispose()
+        SignFont = New Font(SelectedDrawingObject.ComputerFontName, Scale, FontStyle.Regular)
+        glyphSize = g.MeasureString(ChrW(SelectedDrawingObject.ComputerFontPos), SignFont)
 
         position.X = currentObject.rect.X
         position.Y = currentObject.rect.Y
-        g.DrawString(ChrW(SelectedDrawingObject.ComputerFontPos), zD, br, position)
+        g.DrawString(ChrW(SelectedDrawingObject.ComputerFontPos), SignFont, br, position)
 
 
         ' The object's width follows the glyph's measured width, so the frame fits whatever the
         ' font draws.
         currentObject.rect.Width = glyphSize.Width
-        zD.Dispose()
+        SignFont.Dispose()
         br.Dispose()
         pn.Dispose()
 

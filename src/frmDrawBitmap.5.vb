@@ -16,7 +16,7 @@ Partial Public Class frmDrawBitmap
     ''' </summary>
     Private Sub DrawHieroglyph(ByVal g As Graphics)
 
-        Dim iVGActive As Integer = vgActive
+        Dim MeasureFontSize As Integer = 100
         Dim iMaxCharSize As Integer = 400
         Dim cb As Brush
         Dim glyphColor As Color = currentObject.GlyphColor
@@ -41,12 +41,12 @@ Partial Public Class frmDrawBitmap
                     currentObject.rect.Height = 10
                 End If
 
-                rf = GetGlyphMetric(SelectedDrawingObject.vgPlusFontName, iVGActive, SelectedDrawingObject.vgPlusFontPos, 0, False)
+                rf = GetGlyphMetric(SelectedDrawingObject.vgPlusFontName, MeasureFontSize, SelectedDrawingObject.vgPlusFontPos, 0, False)
 
                 ' The font size scales linearly with the glyph height measured at size 100. A rect
                 ' 50 high and a measured height of 125 give 50 * 100 / 125 = 40 points, and the
                 ' result is capped at 400.
-                size = (currentObject.rect.Height * iVGActive) / rf.Height
+                size = (currentObject.rect.Height * MeasureFontSize) / rf.Height
                 If size > iMaxCharSize Then
                     size = iMaxCharSize
                 End If
@@ -61,8 +61,8 @@ Partial Public Class frmDrawBitmap
                 If currentObject.rect.Height < 10 Then
                     currentObject.rect.Height = 10
                 End If
-                rf = GetGlyphMetric(SelectedDrawingObject.vgPlusFontName, iVGActive, SelectedDrawingObject.vgPlusFontPos, 0, False)
-                size = (currentObject.rect.Height * iVGActive) / rf.Height
+                rf = GetGlyphMetric(SelectedDrawingObject.vgPlusFontName, MeasureFontSize, SelectedDrawingObject.vgPlusFontPos, 0, False)
+                size = (currentObject.rect.Height * MeasureFontSize) / rf.Height
                 If size > iMaxCharSize Then
                     size = iMaxCharSize
                 End If
