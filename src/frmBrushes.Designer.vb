@@ -643,7 +643,7 @@ Partial Class frmBrushes
         Me.tbLinearGradientBrushRepeat.AutoSize = False
         Me.tbLinearGradientBrushRepeat.LargeChange = 1
         Me.tbLinearGradientBrushRepeat.Location = New System.Drawing.Point(33, 26)
-        Me.tbLinearGradientBrushRepeat.Maximum = imgWidth
+        Me.tbLinearGradientBrushRepeat.Maximum = 50
         Me.tbLinearGradientBrushRepeat.Minimum = 1
         Me.tbLinearGradientBrushRepeat.Name = "tbLinearGradientBrushRepeat"
         Me.tbLinearGradientBrushRepeat.Size = New System.Drawing.Size(217, 24)
@@ -687,7 +687,7 @@ Partial Class frmBrushes
         'lblLinearGradientBrushAlpha
         '
         Me.lblLinearGradientBrushAlpha.AutoSize = True
-        Me.lblLinearGradientBrushAlpha.Location = New System.Drawing.Point(6, imgWidth)
+        Me.lblLinearGradientBrushAlpha.Location = New System.Drawing.Point(6, 50)
         Me.lblLinearGradientBrushAlpha.Name = "lblLinearGradientBrushAlpha"
         Me.lblLinearGradientBrushAlpha.Size = New System.Drawing.Size(54, 13)
         Me.lblLinearGradientBrushAlpha.TabIndex = 89
@@ -926,7 +926,7 @@ Partial Class frmBrushes
         Me.tbPathGradientBrushTile.AutoSize = False
         Me.tbPathGradientBrushTile.LargeChange = 1
         Me.tbPathGradientBrushTile.Location = New System.Drawing.Point(74, 21)
-        Me.tbPathGradientBrushTile.Maximum = imgWidth
+        Me.tbPathGradientBrushTile.Maximum = 50
         Me.tbPathGradientBrushTile.Minimum = 1
         Me.tbPathGradientBrushTile.Name = "tbPathGradientBrushTile"
         Me.tbPathGradientBrushTile.Size = New System.Drawing.Size(164, 24)
