@@ -205,7 +205,7 @@ Public Module modObjects
         Obj_BezierCurve3Points = 1502
     End Enum
 
-    ' The same codes under the names of frmVisualGlyph.7.vb (in progress: Simple*, finished: Obj*).
+    ' The same codes under the names of frmVisualGlyph.ObjectCreation.vb (in progress: Simple*, finished: Obj*).
     Public Const ObjText As Integer = 100
     Public Const ObjTextWithEffects As Integer = 500
     Public Const ObjFormattedText As Integer = 501
@@ -386,8 +386,8 @@ Public Module modObjects
         loDiagonal = 2
     End Enum
 
-    ' What the mouse is doing on the page (MouseAction). The names of frmVisualGlyph.9.vb
-    ' (ent_MouseAction) and of frmVisualGlyph.11.vb (mode*) that mean the same share one value.
+    ' What the mouse is doing on the page (MouseAction). The names of frmVisualGlyph.MouseMove.vb
+    ' (ent_MouseAction) and of frmVisualGlyph.MouseUp.vb (mode*) that mean the same share one value.
     Public Enum ent_MouseAction
         Mouse_None = 1
         Mouse_Up = 2
@@ -417,7 +417,7 @@ Public Module modObjects
     Public MouseUpDown As String = "Up"
     Public Const ClickWidth As Integer = 2
 
-    ' Object types under the names of frmVisualGlyph.9.vb; names no type uses get values of their own.
+    ' Object types under the names of frmVisualGlyph.MouseMove.vb; names no type uses get values of their own.
     Public Enum ent_Objects
         Object_Undefined = -1
         Line = 200
@@ -445,7 +445,7 @@ Public Module modObjects
         Bezier_Area = -1006
     End Enum
     Public Const vgMultiAreaObject As Integer = 1302
-    ''' <summary>Writing directions under the names of frmVisualGlyph.9.vb.</summary>
+    ''' <summary>Writing directions under the names of frmVisualGlyph.MouseMove.vb.</summary>
     Public Enum ent_Direction
         Direction_from_Left_to_Right = eWritingDirection.LeftToRight
         Direction_from_Right_to_Left = eWritingDirection.RightToLeft
