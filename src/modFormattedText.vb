@@ -1038,7 +1038,6 @@ Module modFormattedText
         Dim newLine As Boolean
         Dim scaleUnit As SizeF
         Dim TextItem As structTextItem
-        Dim dBoxWT_y As Single
         Dim blackBox As RectangleF
         Dim FontSize As Single
 
