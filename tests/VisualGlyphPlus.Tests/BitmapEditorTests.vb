@@ -15,26 +15,15 @@ Public Class BitmapEditorTests
     ''' <summary>Runs btnNewGlyph_Click; the modal editor it opens gets a rectangle drawn with the
     ''' rectangle tool and is then closed with Button.</summary>
     Private Shared Sub DrawNewGlyph(main As frmVisualGlyph, Button As String)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each ed As frmDrawBitmap In Application.OpenForms.OfType(Of frmDrawBitmap).ToArray()
-                                   If Not ed.Visible Then Continue For
-                                   t.Stop()
-                                   Invoke(ed, "btnRectangle_Click")
-                                   Drag(ed, "picDraw", 100, 100, 160, 140)
-                                   Invoke(ed, Button)
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            Invoke(main, "btnNewGlyph_Click")
-        Finally
-            t.Stop()
-        End Try
+        InNewEditor(main, Sub(ed)
+                              Invoke(ed, "btnRectangle_Click")
+                              Drag(ed, "picDraw", 100, 100, 160, 140)
+                              Invoke(ed, Button)
+                          End Sub)
     End Sub
 
-    ''' <summary>Runs btnNewGlyph_Click, hands the modal editor it opens to act and then cancels it;
-    ''' what act throws is thrown here.</summary>
+    ''' <summary>Runs btnNewGlyph_Click, hands the modal editor it opens to act and then cancels it
+    ''' if act left it open; what act throws is thrown here.</summary>
     Private Shared Sub InNewEditor(main As frmVisualGlyph, act As Action(Of frmDrawBitmap))
         Dim Failure As Exception = Nothing
         Dim t As New Timer With {.Interval = 100}
@@ -47,7 +36,7 @@ Public Class BitmapEditorTests
                                    Catch ex As Exception
                                        Failure = ex
                                    End Try
-                                   Invoke(ed, "btnCancel_Click")
+                                   If ed.Visible Then Invoke(ed, "btnCancel_Click")
                                Next
                            End Sub
         t.Start()

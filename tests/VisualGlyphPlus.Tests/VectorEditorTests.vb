@@ -118,15 +118,21 @@ Public Class VectorEditorTests
         d.Dispose()
     End Sub
 
-    <Fact>
-    Public Sub FilledContoursDialogTogglesAContour()
+    ''' <summary>The filled-contours dialog shown for one DejaVu Sans letter placed as object 0.</summary>
+    Private Shared Function ShownContoursDialog(Letter As String) As frmEditFontContours
         arrFontNames(0).FontName = "DejaVu Sans"
         ReDim ScreenObjects(pbDrawIndex).Objects(0)
-        ScreenObjects(pbDrawIndex).Objects(0).Glyph = AscW("O")
+        ScreenObjects(pbDrawIndex).Objects(0).Glyph = AscW(Letter)
         ScreenObjects(pbDrawIndex).Objects(0).iFontName = 0
         Dim d As New frmEditFontContours
         d.iCurrentObject = 0 : d.OuterContours = ""
         d.Show()
+        Return d
+    End Function
+
+    <Fact>
+    Public Sub FilledContoursDialogTogglesAContour()
+        Dim d As frmEditFontContours = ShownContoursDialog("O")
         Dim p As PointF = Contours(1).LineBezier(0).P1
         MouseAt(d, "pbDraw_MouseDown", CInt(p.X), CInt(p.Y))
         Invoke(d, "btnApply_Click")
@@ -157,13 +163,7 @@ Public Class VectorEditorTests
 
     <Fact>
     Public Sub FilledContoursDialogHitsTheMirroredContour()
-        arrFontNames(0).FontName = "DejaVu Sans"
-        ReDim ScreenObjects(pbDrawIndex).Objects(0)
-        ScreenObjects(pbDrawIndex).Objects(0).Glyph = AscW("P")
-        ScreenObjects(pbDrawIndex).Objects(0).iFontName = 0
-        Dim d As New frmEditFontContours
-        d.iCurrentObject = 0 : d.OuterContours = ""
-        d.Show()
+        Dim d As frmEditFontContours = ShownContoursDialog("P")
         ContourProperties.Mirror = True
         Dim p As PointF = MirrorContours(Contours, ContourProperties.OriginalBoundingRect)(1).LineBezier(0).P1
         MouseAt(d, "pbDraw_MouseDown", CInt(p.X), CInt(p.Y))
