@@ -239,13 +239,13 @@ Partial Public Class frmDrawBitmap
         Next i
         SignFont.Dispose()
         computerFont.Dispose()
-        ' Every repaint, whether from a scroll or a font change, resets the selected character to
-        ' the first code point of the range. The preview then shows that character until the next
-        ' click.
+        ' A selected character outside the shown font's range, after a change between a vgPlus
+        ' font and another font, is reset to the first code point of the range. A repaint keeps a
+        ' character picked in this range.
         If Mid(SelectedDrawingObject.ComputerFontName, 1, 6) = "vgPlus" Then
-            SelectedDrawingObject.ComputerFontPos = &HE000
+            If SelectedDrawingObject.ComputerFontPos < &HE000 Then SelectedDrawingObject.ComputerFontPos = &HE000
         Else
-            SelectedDrawingObject.ComputerFontPos = &H20
+            If SelectedDrawingObject.ComputerFontPos >= &HE000 Then SelectedDrawingObject.ComputerFontPos = &H20
         End If
 
         picPreViewSign.Invalidate()

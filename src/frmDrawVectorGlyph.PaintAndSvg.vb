@@ -603,7 +603,7 @@ Private Function CreateSvgString() As String
 
     sb.Clear()
     sb.Append("<!-- Created with VisualGlyph+ -->")
-    sb.Append("<svg")
+    sb.Append("<svg xmlns=""http://www.w3.org/2000/svg""")
     sb.Append(" width=""210mm"" height=""297mm""")
     sb.Append(">")
     sb.Append("<path ")

@@ -415,6 +415,8 @@ Partial Public Class frmVisualGlyph
 
             Case ent_MouseAction.Mouse_ReSizeSelectionFrame
                 intIndexMySelectedObject = SelectedObjects.Pointer(0)
+                ' The repaint covers the frame before and after the resize.
+                rectInvalidate = CType(getRectInvalidateFromRect(DragObjects(pbDrawIndex).Objects(iDrawSelectionFrame).Rectangle), RectangleF)
                 With DragObjects(pbDrawIndex).Objects(iDrawSelectionFrame)
                     MouseXY.xDiff = xPos - MouseXY.xPreviousPos
                     MouseXY.yDiff = yPos - MouseXY.yPreviousPos
@@ -436,6 +438,7 @@ Partial Public Class frmVisualGlyph
                 ' the frame, with no per-type adjustment.
                 ScreenObjects(pbDrawIndex).Objects(intIndexMySelectedObject).BoundingRectangle = DragObjects(pbDrawIndex).Objects(iDrawSelectionFrame).Rectangle
                 ScreenObjects(pbDrawIndex).Objects(intIndexMySelectedObject).BlackBox = DragObjects(pbDrawIndex).Objects(iDrawSelectionFrame).Rectangle
+                rectInvalidate = RectangleF.Union(rectInvalidate, CType(getRectInvalidateFromRect(myRect), RectangleF))
                 pbDraw(pbDrawIndex).Invalidate(RectFtoRect(rectInvalidate))
 
             Case ent_MouseAction.Mouse_DragGrip

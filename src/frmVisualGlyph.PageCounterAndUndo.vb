@@ -1,5 +1,6 @@
 Option Explicit On
 Imports System.Math
+Imports System.Globalization
 Imports Microsoft.VisualBasic.PowerPacks
 
 Partial Public Class frmVisualGlyph
@@ -123,7 +124,7 @@ Partial Public Class frmVisualGlyph
                                     ' write them: Alignment, FontName, FontSize, FontStyle,
                                     ' FormatLeft, FormatRight, InitialPageNumber, State. Changing
                                     ' the order on either side breaks undo.
-                                    PageCounterProperties = .ObjectsBeforeEdit.Text1.Split(CChar(","))
+                                    PageCounterProperties = .ObjectsBeforeEdit.Text1.Split(CChar("¦"))
                                     PageCounter.Alignment = PageCounterProperties(0)
                                     PageCounter.FontName = PageCounterProperties(1)
                                     PageCounter.FontSize = CInt(PageCounterProperties(2))
@@ -233,7 +234,7 @@ Partial Public Class frmVisualGlyph
                                     btnSelectedRubric.Invalidate()
                                 Case vgPageCounter
                                     Dim PageCounterProperties() As String
-                                    PageCounterProperties = .ObjectsAfterEdit.Text1.Split(CChar(","))
+                                    PageCounterProperties = .ObjectsAfterEdit.Text1.Split(CChar("¦"))
                                     PageCounter.Alignment = PageCounterProperties(0)
                                     PageCounter.FontName = PageCounterProperties(1)
                                     PageCounter.FontSize = CInt(PageCounterProperties(2))
@@ -362,9 +363,9 @@ ErrHandler:
                 ReDim StackVisualGlyph(VisualGlypStackPointer).CursorLocation(1)
                 .CursorLocation(0) = CursorLocationBeforeNew
                 .CursorLocation(1) = DragObjects(pbDrawIndex).Objects(vgCursorLocationObject).Rectangle
-                ' Undoing a new object only changes its State, so the before snapshot here is just
-                ' a copy of the current object.
-                If Action = vgNewObject Then
+                ' Undoing a new or a deleted object only changes its State, so the before snapshot
+                ' here is just a copy of the current object.
+                If Action = vgNewObject OrElse Action = vgDeleteObject Then
                     .ObjectsBeforeEdit = ScreenObjects(pbDrawIndex).Objects(SelectedObjects.Pointer(i))
                     .ObjectsAfterEdit = ScreenObjects(pbDrawIndex).Objects(SelectedObjects.Pointer(i))
                 Else
@@ -386,10 +387,10 @@ ErrHandler:
         Dim PageCounterProperties As String
         With ScreenObjectsBeforeEdit(0)
             .Type = vgSet
-            PageCounterProperties = PageCounter.Alignment & "," & PageCounter.FontName & "," _
-                      & PageCounter.FontSize & "," & PageCounter.FontStyle & "," _
-                      & PageCounter.FormatLeft & "," & PageCounter.FormatRight & "," _
-                      & PageCounter.InitialPageNumber & "," & PageCounter.State
+            PageCounterProperties = PageCounter.Alignment & "¦" & PageCounter.FontName & "¦" _
+                      & PageCounter.FontSize & "¦" & PageCounter.FontStyle & "¦" _
+                      & PageCounter.FormatLeft & "¦" & PageCounter.FormatRight & "¦" _
+                      & PageCounter.InitialPageNumber & "¦" & PageCounter.State
             .Text2 = RectangleToString(PageCounter.rectPageCounterLeft) & ";" _
                         & RectangleToString(PageCounter.rectPageCounterMiddle) & ";" _
                         & RectangleToString(PageCounter.rectPageCounterRight)
@@ -415,10 +416,10 @@ ErrHandler:
             .iStackGroup = VisualGlypStackGroup
             .ObjectsBeforeEdit = ScreenObjectsBeforeEdit(0)
             .ObjectsAfterEdit.Type = vgSet
-            PageCounterProperties = PageCounter.Alignment & "," & PageCounter.FontName & "," _
-                      & PageCounter.FontSize & "," & PageCounter.FontStyle & "," _
-                      & PageCounter.FormatLeft & "," & PageCounter.FormatRight & "," _
-                      & PageCounter.InitialPageNumber & "," & PageCounter.State
+            PageCounterProperties = PageCounter.Alignment & "¦" & PageCounter.FontName & "¦" _
+                      & PageCounter.FontSize & "¦" & PageCounter.FontStyle & "¦" _
+                      & PageCounter.FormatLeft & "¦" & PageCounter.FormatRight & "¦" _
+                      & PageCounter.InitialPageNumber & "¦" & PageCounter.State
             .ObjectsAfterEdit.Text1 = PageCounterProperties
             With .ObjectsAfterEdit
                 .Text2 = RectangleToString(PageCounter.rectPageCounterLeft) & ";" _
@@ -466,10 +467,11 @@ ErrHandler:
         btnUndo.Enabled = True
     End Sub
     ''' <summary>
-    ''' For example, X=10, Y=20, W=30, H=40 gives "10,20,30,40".
+    ''' For example, X=10.5, Y=20, W=30, H=40 gives "10.5,20,30,40" in every culture.
     ''' </summary>
     Public Function RectangleToString(ByVal rectF As RectangleF) As String
-        Return rectF.X & "," & rectF.Y & "," & rectF.Width & "," & rectF.Height
+        Return rectF.X.ToString(CultureInfo.InvariantCulture) & "," & rectF.Y.ToString(CultureInfo.InvariantCulture) & "," _
+             & rectF.Width.ToString(CultureInfo.InvariantCulture) & "," & rectF.Height.ToString(CultureInfo.InvariantCulture)
     End Function
     ''' <summary>
     ''' Expects exactly four comma-separated numbers in X, Y, Width, Height order, as
@@ -479,10 +481,10 @@ ErrHandler:
         Dim rectProperties() As String
         rectProperties = rectString.Split(CChar(","))
         With StringToRectangle
-            .X = rectProperties(0)
-            .Y = rectProperties(1)
-            .Width = rectProperties(2)
-            .Height = rectProperties(3)
+            .X = MyCsng(rectProperties(0))
+            .Y = MyCsng(rectProperties(1))
+            .Width = MyCsng(rectProperties(2))
+            .Height = MyCsng(rectProperties(3))
         End With
     End Function
 #End Region

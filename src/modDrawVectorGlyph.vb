@@ -1200,7 +1200,7 @@ Partial Module modDrawVectorGlyph
 
         Loop
 
-        d_ElementAsCsv = Mid(path, Pd, PPick - Pd)
+        d_ElementAsCsv = Mid(path, Pd, PPick - Pd + 1)
 
         sbRetValue.Clear()
         ' "N,-1,-1" leads every path. After D_ElementToMContour splits on ";", it marks where each
@@ -1866,7 +1866,7 @@ Partial Module modDrawVectorGlyph
 
                 DistanceX = Math.Abs(DistanceOnLine) * Math.Abs(P1End.X - P1Start.X) / ShortSegmentLength
                 DistanceY = Math.Abs(DistanceOnLine) * Math.Abs(P1End.Y - P1Start.Y) / ShortSegmentLength
-                SplittedLinePoint = New PointF(P1End.X + DistanceX, P1End.Y - DistanceY)
+                SplittedLinePoint = New PointF(P1End.X - DistanceX, P1End.Y - DistanceY)
 
         End Select
 

@@ -1089,6 +1089,7 @@ Module modFormattedText
             ' Locations need every black box, so this runs only after the loop has measured all
             ' glyphs.
             GlyphGroup.Width = getGlyphLocations() 'calculate the next glyph locations along the x-axle
+            If GlyphGroup.Width = -1 Then TextItem.Type = -1 : Return TextItem
 
             'This the central part of the function, where all
             'information are collected and the function compresses it to an unit
@@ -1264,9 +1265,10 @@ Module modFormattedText
                     .LocationXY.Y = 0
                 End With
 
-            ' Other delimiter strings only raise the message. ha stays 0, so the group width is 0.
+            ' Other delimiter strings raise the message and give -1, so the group is not built.
             Case Else
                 GeneralMessage("E07.01.01", "Only two Delimiters (/ +) are allowed")
+                Return -1
         End Select
 
         'Round off the width of the glyphgroup

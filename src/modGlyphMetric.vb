@@ -111,6 +111,8 @@ Module modGlyphMetric
             Next
         Next
         UnlockBitmap()
+        ' A glyph without ink, such as a space, gives the empty rectangle.
+        If Top = -1 Then g.Dispose() : f.Dispose() : Exit Function
 
         ' Offsets are in bytes, so dividing by SampleWidth gives pixels, and the constants add
         ' small margins. For example, Left 63 with ZoomFactor 21 gives X = (63-4)/3/21, about

@@ -3,6 +3,7 @@ Option Compare Text
 Imports System.Drawing.Drawing2D
 Imports System.Text
 Imports System.IO
+Imports System.Globalization
 
 Partial Module modSVG
 
@@ -164,7 +165,7 @@ Partial Module modSVG
         ' The viewBox starts at 0,0 because setXY_Coordinates moves every glyph relative to the
         ' selection frame's top-left. It is in points (0.75 of a pixel), as setXY_Coordinates and
         ' the glyph outlines are, so the signs fill the box of the frame's pixel size.
-        sb.Append(" viewBox=""0 0 " & SelectionFrame.Width * 0.75 & " " & SelectionFrame.Height * 0.75 & """")
+        sb.Append(" viewBox=""0 0 " & (SelectionFrame.Width * 0.75).ToString(CultureInfo.InvariantCulture) & " " & (SelectionFrame.Height * 0.75).ToString(CultureInfo.InvariantCulture) & """")
         sb.Append(">")
     End Sub
     Private Sub closeSVG()
@@ -196,7 +197,7 @@ Partial Module modSVG
                 sb.Append("style = """ & _
                           "fill:#" & hexString & _
                           ";stroke:#" & hexString & _
-                          ";stroke-width:" & LineWidth & _
+                          ";stroke-width:" & LineWidth.ToString(CultureInfo.InvariantCulture) & _
                           ";fill-opacity:1""")
 
             Case "Outline"
@@ -204,7 +205,7 @@ Partial Module modSVG
                 hexString = Mid(hexString, 3)
                 sb.Append("style = """ & _
                           "stroke:#" & hexString & _
-                          ";stroke-width:" & LineWidth & _
+                          ";stroke-width:" & LineWidth.ToString(CultureInfo.InvariantCulture) & _
                           ";fill-opacity:0""")
         End Select
 
@@ -214,7 +215,7 @@ Partial Module modSVG
         For m = 0 To svgContours.Length - 1
             'MoveTo
             First = svgContours(m).LineBezier(0).P1
-            sb.Append(" M " & First.X & "," & First.Y & " ")
+            sb.Append(" M " & First.X.ToString(CultureInfo.InvariantCulture) & "," & First.Y.ToString(CultureInfo.InvariantCulture) & " ")
 
             Point = New PointF(0, 0)
             For n = 0 To svgContours(m).LineBezier.Length - 1
@@ -226,16 +227,16 @@ Partial Module modSVG
                     If vectorType = "L" Then
                         sb.Append(" L ")
                         Point = getNextContourPoint(m, n)
-                        sb.Append(" " & Point.X & "," & Point.Y & " ")
+                        sb.Append(" " & Point.X.ToString(CultureInfo.InvariantCulture) & "," & Point.Y.ToString(CultureInfo.InvariantCulture) & " ")
 
                     ElseIf vectorType = "B" Then
                         ' The curve's end is the next segment's P1. For the last segment this is
                         ' the contour's first point, and z then closes it.
                         sb.Append(" C ")
-                        sb.Append(" " & .P2.X & "," & .P2.Y & " ")
-                        sb.Append(" " & .P3.X & "," & .P3.Y & " ")
+                        sb.Append(" " & .P2.X.ToString(CultureInfo.InvariantCulture) & "," & .P2.Y.ToString(CultureInfo.InvariantCulture) & " ")
+                        sb.Append(" " & .P3.X.ToString(CultureInfo.InvariantCulture) & "," & .P3.Y.ToString(CultureInfo.InvariantCulture) & " ")
                         Point = getNextContourPoint(m, n)
-                        sb.Append(" " & Point.X & "," & Point.Y & " ")
+                        sb.Append(" " & Point.X.ToString(CultureInfo.InvariantCulture) & "," & Point.Y.ToString(CultureInfo.InvariantCulture) & " ")
                     End If
                 End With
             Next n
@@ -316,6 +317,8 @@ Partial Module modSVG
         ' CloseAllFigures gives every figure's last point the CloseSubpath flag. The loop below
         ' relies on that flag to end each contour.
         PathD.CloseAllFigures()
+        ' A glyph without an outline, such as a blank character, leaves no contours to write.
+        If PathD.PointCount = 0 Then svgContours = Nothing : Exit Sub
 
         Dim i As Integer
 

@@ -1,5 +1,7 @@
 Option Compare Text
 
+Imports System.Globalization
+
 Partial Module modUserFile
 
     ''' <summary>
@@ -156,12 +158,12 @@ Partial Module modUserFile
 
         ' These eight fields are comma separated and read back by position, the last two being
         ' optional on reading.
-        Dim RastergraphicsProperties As String = PrinterProperties.Zoom & "," & _
+        Dim RastergraphicsProperties As String = PrinterProperties.Zoom.ToString(CultureInfo.InvariantCulture) & "," & _
                                                  PrinterProperties.Center & "," & _
-                                                 PrinterProperties.ShiftLeft & "," & _
-                                                 PrinterProperties.ShiftRight & "," & _
-                                                 PrinterProperties.ShiftUp & "," & _
-                                                 PrinterProperties.ShiftDown & "," & _
+                                                 PrinterProperties.ShiftLeft.ToString(CultureInfo.InvariantCulture) & "," & _
+                                                 PrinterProperties.ShiftRight.ToString(CultureInfo.InvariantCulture) & "," & _
+                                                 PrinterProperties.ShiftUp.ToString(CultureInfo.InvariantCulture) & "," & _
+                                                 PrinterProperties.ShiftDown.ToString(CultureInfo.InvariantCulture) & "," & _
                                                  PrinterProperties.Duplex & "," & _
                                                  PrinterProperties.DuplexMirror
 
@@ -191,9 +193,9 @@ Partial Module modUserFile
                                 .Location.Y & "," & _
                                 .Width & "," & _
                                 .Height & "," & _
-                                ZoomFactor & "," & _
-                                DragObjects(pbDrawIndex).Objects(4).Rectangle.Y & "," & _
-                                DragObjects(pbDrawIndex).Objects(5).Rectangle.X & "," & _
+                                ZoomFactor.ToString(CultureInfo.InvariantCulture) & "," & _
+                                DragObjects(pbDrawIndex).Objects(4).Rectangle.Y.ToString(CultureInfo.InvariantCulture) & "," & _
+                                DragObjects(pbDrawIndex).Objects(5).Rectangle.X.ToString(CultureInfo.InvariantCulture) & "," & _
                                 .pnlWritingArea.HorizontalScroll.Value & "," & _
                                 .pnlWritingArea.VerticalScroll.Value
         End With
@@ -649,12 +651,12 @@ Partial Module modUserFile
 
                         Dim strSplitRastergraphics() As String = Value.Split(",")
                         With PrinterProperties
-                            .Zoom = CDec(strSplitRastergraphics(0))
+                            .Zoom = CDec(MyCsng(strSplitRastergraphics(0)))
                             .Center = CBool(strSplitRastergraphics(1))
-                            .ShiftLeft = CDec(strSplitRastergraphics(2))
-                            .ShiftRight = CDec(strSplitRastergraphics(3))
-                            .ShiftUp = CDec(strSplitRastergraphics(4))
-                            .ShiftDown = CDec(strSplitRastergraphics(5))
+                            .ShiftLeft = CDec(MyCsng(strSplitRastergraphics(2)))
+                            .ShiftRight = CDec(MyCsng(strSplitRastergraphics(3)))
+                            .ShiftUp = CDec(MyCsng(strSplitRastergraphics(4)))
+                            .ShiftDown = CDec(MyCsng(strSplitRastergraphics(5)))
                             ' Eight fields set Duplex and DuplexMirror. With any other count both
                             ' are False.
                             If strSplitRastergraphics.Length - 1 = 7 Then
@@ -730,9 +732,9 @@ Partial Module modUserFile
                                             StartParameters.frmVisualGlyph_Location_Y = CInt(strSplitRastergraphics2(2))
                                             StartParameters.frmVisualGlyph_Width = CInt(strSplitRastergraphics2(3))
                                             StartParameters.frmVisualGlyph_Height = CInt(strSplitRastergraphics2(4))
-                                            StartParameters.frmVisualGlyph_Zoomfactor = CDec(strSplitRastergraphics2(5))
-                                            StartParameters.RulerHorizontalY = CInt(strSplitRastergraphics2(6))
-                                            StartParameters.RulerVerticalX = CInt(strSplitRastergraphics2(7))
+                                            StartParameters.frmVisualGlyph_Zoomfactor = CDec(MyCsng(strSplitRastergraphics2(5)))
+                                            StartParameters.RulerHorizontalY = CInt(MyCsng(strSplitRastergraphics2(6)))
+                                            StartParameters.RulerVerticalX = CInt(MyCsng(strSplitRastergraphics2(7)))
 
                                             StartParameters.pnlWritingArea_HorizontalScrollValue = CInt(strSplitRastergraphics2(8))
                                             StartParameters.pnlWritingArea_VerticalScrollScrollValue = CInt(strSplitRastergraphics2(9))
@@ -1019,6 +1021,7 @@ Partial Module modUserFile
             sw.Write(arrPages(iPage).Page1)
             sw.Write(vbNewLine)
         Next
+        WritePages = True
     End Function
 
     ''' <summary>

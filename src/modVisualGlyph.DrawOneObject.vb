@@ -475,11 +475,11 @@ Partial Module modVisualGlyph
             Else
               If OneObject.Mirror = True Then
                 RotMatrix.RotateAt(TextAngle, New PointF(BlackBox.X + BlackBox.Width / 2, BlackBox.Y + BlackBox.Height / 2), Drawing2D.MatrixOrder.Append)
+                ' The rotation is set first, so the mirror below is kept and applied inside it.
+                g.Transform = RotMatrix
                 g.TranslateTransform(BlackBox.X + BlackBox.Width, BlackBox.Y)
                 g.ScaleTransform(-1, 1) 'mirror horizontally
-                g.Transform = RotMatrix
-                If ScreenOrPrinter = "Printer" Then g.TranslateTransform(BlackBox.X, BlackBox.Y) : BlackBox = New RectangleF(0, 0, BlackBox.Width * BoxScale, BlackBox.Height * BoxScale)
-                g.DrawString(Text, myFont, MyBrush, New RectangleF(BlackBox.X, BlackBox.Y, BlackBox.Width, BlackBox.Height))
+                g.DrawString(Text, myFont, MyBrush, New RectangleF(0, 0, BlackBox.Width * BoxScale, BlackBox.Height * BoxScale))
               End If
             End If
           End If

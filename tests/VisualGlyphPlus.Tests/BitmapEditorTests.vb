@@ -154,4 +154,26 @@ Public Class BitmapEditorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub A_character_picked_in_the_font_grid_stays_picked_when_the_grid_is_painted_again()
+        Dim f As frmVisualGlyph = MainForm()
+        SavedEmptyDocument()
+        Dim Picked, AfterPaint As Integer
+        InNewEditor(f, Sub(ed)
+                           Dim Pos = Function() CInt(GetType(frmDrawBitmap).GetField("SelectedDrawingObject", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(ed).ComputerFontPos)
+                           Dim Paint = Sub()
+                                           Using bmp As New Bitmap(ed.picFontSigns.Width, ed.picFontSigns.Height), g As Graphics = Graphics.FromImage(bmp)
+                                               Invoke(ed, "picFontSigns_Paint", New PaintEventArgs(g, New Rectangle(Point.Empty, bmp.Size)))
+                                           End Using
+                                       End Sub
+                           Paint()
+                           Invoke(ed, "picFontSigns_MouseDown", New MouseEventArgs(MouseButtons.Left, 1, ed.picFontSigns.Width \ 2, ed.picFontSigns.Height \ 2, 0))
+                           Picked = Pos()
+                           Paint()
+                           AfterPaint = Pos()
+                       End Sub)
+        Assert.NotEqual(&H20, Picked)
+        Assert.Equal(Picked, AfterPaint)
+    End Sub
+
 End Class

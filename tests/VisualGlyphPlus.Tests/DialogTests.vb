@@ -143,4 +143,22 @@ Public Class DialogTests
         Assert.True(GlyphPixels > 0)
     End Sub
 
+    <Fact>
+    Public Sub SVG_export_writes_its_numbers_with_a_point_in_a_comma_culture_and_leaves_out_a_blank_sign()
+        Dim f As frmVisualGlyph = SignsTests.NewDocument()
+        SignsTests.TypeCodes(f, "G17/N35")
+        ScreenObjects(0).Objects(1).Glyph = 32
+        Dim file As String = Path.Combine(Path.GetTempPath(), "vgDialogTests_" & Guid.NewGuid().ToString("N") & ".svg")
+        InCulture("de-DE", Sub() AnswerDialogs(Sub() Invoke(f, "btnExportSVG_Click"), Sub(dlg) CType(dlg, frmExportSVG).btnFilled.PerformClick(), file))
+        Dim svg As XElement = XElement.Load(file)
+        Dim paths As List(Of XElement) = svg.Elements("{http://www.w3.org/2000/svg}path").ToList()
+        Assert.Equal(1, paths.Count)
+        Assert.Equal(4, svg.Attribute("viewBox").Value.Split(" "c).Length)
+        ' Each token of the path data is a command letter or one x,y pair.
+        For Each Token As String In paths(0).Attribute("d").Value.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
+            Assert.Matches("^([A-Za-z]|-?[\d.]+(E-?\d+)?,-?[\d.]+(E-?\d+)?)$", Token)
+        Next
+        Assert.DoesNotContain(",", paths(0).Attribute("style").Value.Split(";"c).First(Function(s) s.StartsWith("stroke-width")))
+    End Sub
+
 End Class

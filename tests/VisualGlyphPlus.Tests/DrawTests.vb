@@ -211,4 +211,34 @@ Public Class DrawTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub A_turned_text_that_is_mirrored_is_drawn_mirrored()
+        NewPage()
+        Dim o As structObjects = NewObject(100, 20, 20, 160, 40)
+        o.Text1 = "Maat" : o.Text2 = "Arial" : o.Text3 = "False" : o.FontSize = 16
+        ' The mean x of the ink: the text stands at the left of its box.
+        Dim InkX = Function(Angle As Short, Mirror As Boolean) As Double
+                       o.Angle = Angle : o.Mirror = Mirror
+                       Dim Xs As New List(Of Integer)
+                       Using bmp As New Bitmap(200, 80), g As Graphics = Graphics.FromImage(bmp)
+                           g.Clear(Color.White)
+                           DrawOneObject(g, o, "Screen")
+                           For x As Integer = 0 To 199
+                               For y As Integer = 0 To 79
+                                   If bmp.GetPixel(x, y).R < 128 Then Xs.Add(x)
+                               Next
+                           Next
+                       End Using
+                       Return Xs.Average()
+                   End Function
+        ' Turned by 180 and mirrored, the text is upside down and still at the left.
+        Assert.InRange(InkX(180, True), InkX(0, False) - 3, InkX(0, False) + 3)
+    End Sub
+
+    <Fact>
+    Public Sub A_sign_without_ink_measures_as_an_empty_box()
+        NewPage()
+        Assert.Equal(RectangleF.Empty, getGlyphMetric("vgPlus01", 12, 32, 0, False))
+    End Sub
+
 End Class

@@ -163,4 +163,35 @@ Public Class EditTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub A_delete_recorded_as_a_delete_is_undone_and_redone()
+        Dim f As frmVisualGlyph = SignsTests.NewDocument()
+        SignsTests.TypeCodes(f, "A1")
+        SelectedObjects.Pointer = {0}
+        f.ObjectsToStackBeforeAction(vgDeleteObject)
+        ScreenObjects(0).Objects(0).State = vgNotSelected
+        f.ObjectsToStackAfterAction(vgDeleteObject)
+        Invoke(f, "btnUndo_Click")
+        Assert.Equal(vgSet, ScreenObjects(0).Objects(0).State)
+        Invoke(f, "btnRedo_Click")
+        Assert.Equal(vgNotSelected, ScreenObjects(0).Objects(0).State)
+    End Sub
+
+    <Fact>
+    Public Sub Undo_gives_back_a_page_counter_format_with_a_comma_and_its_fractional_places_in_a_comma_culture()
+        Dim f As frmVisualGlyph = SignsTests.NewDocument()
+        Dim Place As New RectangleF(10.5F, 20.25F, 30, 40)
+        InCulture("de-DE", Sub()
+                               f.tbPagecountFormatRight.Text = ", "
+                               Invoke(f, "tbPagecountFormatRight_Validating", New ComponentModel.CancelEventArgs())
+                               PageCounter.rectPageCounterMiddle = Place
+                               f.tbPagecountFormatRight.Text = "."
+                               Invoke(f, "tbPagecountFormatRight_Validating", New ComponentModel.CancelEventArgs())
+                               Invoke(f, "btnUndo_Click")
+                           End Sub)
+        Assert.Equal(", ", PageCounter.FormatRight)
+        Assert.Equal(Place, PageCounter.rectPageCounterMiddle)
+        PageCounter.FormatRight = "" : f.tbPagecountFormatRight.Text = ""
+    End Sub
+
 End Class

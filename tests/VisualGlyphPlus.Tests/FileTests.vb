@@ -147,4 +147,32 @@ Public Class FileTests
         Assert.Equal("VisualGlyph+", f.Text)
     End Sub
 
+    <Fact>
+    Public Sub Printer_and_start_settings_with_fractions_are_read_back_in_a_comma_culture()
+        Dim f As frmVisualGlyph = MainForm()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "vgFileTests_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim file As String = Path.Combine(dir, "Page.vgPlus")
+        Dim Keep As structPrinterProperties = PrinterProperties
+        ScreenObjects(0).Objects = Nothing
+        UserFilePathes.Name = "Page.vgPlus" : UserFilePathes.Path = dir : UserFilePathes.PathAndFileName = file
+        CreateSubfolders(dir)
+        InCulture("de-DE", Sub()
+                               PrinterProperties.Zoom = 87.5D : PrinterProperties.ShiftLeft = 2.5D : PrinterProperties.Duplex = True
+                               ZoomFactor = 1.25F
+                               SaveFile(file)
+                               PrinterProperties.Zoom = 100 : PrinterProperties.ShiftLeft = 0 : PrinterProperties.Duplex = False
+                               Assert.Empty(AnswerDialogs(Sub() f.ReadFile(file), Nothing))
+                           End Sub)
+        Try
+            Assert.Equal(87.5D, PrinterProperties.Zoom)
+            Assert.Equal(2.5D, PrinterProperties.ShiftLeft)
+            Assert.True(PrinterProperties.Duplex)
+            Assert.Equal(1.25D, StartParameters.frmVisualGlyph_Zoomfactor)
+        Finally
+            PrinterProperties = Keep
+            Invoke(f, "btnZoom100_Click")
+        End Try
+    End Sub
+
 End Class

@@ -104,4 +104,15 @@ Friend Module TestProgram
         DragObjects(0).Objects(1).State = 0 : DragObjects(0).Objects(1).Rectangle = New RectangleF(90, 110, 70, 80)
     End Sub
 
+    ''' <summary>Runs act with Name as the culture of numbers, as on a machine set to it.</summary>
+    Friend Sub InCulture(Name As String, act As Action)
+        Dim Keep As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(Name)
+        Try
+            act()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Keep
+        End Try
+    End Sub
+
 End Module

@@ -117,4 +117,15 @@ Public Class TextsChartsImagesTests
         Assert.Equal("DejaVu Sans,48,Bold", TextEffectsPreview.FontString)
     End Sub
 
+    <Fact>
+    Public Sub A_group_of_two_signs_joined_by_a_single_plus_is_refused()
+        MainForm()
+        Dim Item As structTextItem
+        Using bmp As New Bitmap(100, 100), g As Graphics = Graphics.FromImage(bmp)
+            Dim Messages As List(Of String) = AnswerDialogs(Sub() Item = CreateGlyphGroupLeftToRight(g, "G17+N35", 14), Nothing)
+            Assert.Contains(Messages, Function(m) m.StartsWith("E07.01.01"))
+        End Using
+        Assert.Equal(-1, Item.Type)
+    End Sub
+
 End Class

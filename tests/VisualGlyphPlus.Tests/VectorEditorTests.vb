@@ -58,6 +58,8 @@ Public Class VectorEditorTests
         Assert.Equal("B", back(1).LineBezier(1).Type)
         Assert.Equal(Contours(1).LineBezier(1).P2.X + dx, back(1).LineBezier(1).P2.X, 3)
         Assert.Equal(Contours(1).LineBezier(1).P3.Y + dy, back(1).LineBezier(1).P3.Y, 3)
+        ' A browser draws only an svg element of the SVG namespace.
+        Assert.Equal("{http://www.w3.org/2000/svg}svg", Xml.Linq.XElement.Load(file).Name.ToString())
         IO.File.Delete(file)
         f.Dispose()
     End Sub
@@ -171,6 +173,13 @@ Public Class VectorEditorTests
         Invoke(d, "btnApply_Click")
         Assert.Equal("1", d.OuterContours)
         d.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SvgPathDataKeepsItsLastNumberAndASplitPointLiesOnTheSegment()
+        Assert.EndsWith(",20,30", getSVGdElements("<path d=""M 10,10 L 20,30""/>"))
+        Dim Split As PointF = SplitLine(New PointF(0, 0), New PointF(3, 4), 2)
+        Assert.Equal(1.2F, Split.X, 3) : Assert.Equal(1.6F, Split.Y, 3)
     End Sub
 
 End Class
