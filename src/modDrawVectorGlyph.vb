@@ -437,6 +437,8 @@ Partial Module modDrawVectorGlyph
         ' closed so that each contour ends on a point carrying the close flag.
         GraphicPath.AddString(Glyph, f.FontFamily, CInt(f.Style), f.Size, GlyphLocation, StringFormat.GenericDefault)
         GraphicPath.CloseAllFigures()
+        ' A glyph without an outline, such as a blank character, gives no contours.
+        If GraphicPath.PointCount = 0 Then Contours = Nothing : Exit Sub
         Dim PointCount = GraphicPath.PathPoints.Length
 
         Dim PointType(PointCount) As Byte
@@ -448,7 +450,6 @@ Partial Module modDrawVectorGlyph
         GraphicPath.Reset()
 
         Dim P1 As PointF
-        ' A string that yields no outline points makes Points(0) throw here.
         Dim P2 = Points(0)
         Dim P3 As PointF
         Dim P4 As PointF

@@ -236,9 +236,14 @@ Public Class DrawTests
     End Sub
 
     <Fact>
-    Public Sub A_sign_without_ink_measures_as_an_empty_box()
+    Public Sub A_sign_without_ink_measures_as_an_empty_box_and_draws_as_filled_contours_without_failing()
         NewPage()
         Assert.Equal(RectangleF.Empty, getGlyphMetric("vgPlus01", 12, 32, 0, False))
+        Dim o As structObjects = NewObject(4, 10, 10, 20, 20)
+        o.Glyph = 32 : o.FontSize = 20
+        Using bmp As New Bitmap(50, 50), g As Graphics = Graphics.FromImage(bmp)
+            DrawOneObject(g, o, "Screen")
+        End Using
     End Sub
 
 End Class
